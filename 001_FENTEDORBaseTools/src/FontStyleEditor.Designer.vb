@@ -1,0 +1,64 @@
+Partial Public Class FontStyleEditor
+
+#Region "Component Designer generated code "
+   Friend WithEvents SvgImageCollection1 As DevExpress.Utils.SvgImageCollection
+   Friend WithEvents PopupContainerControl1 As DevExpress.XtraEditors.PopupContainerControl
+   Private components As System.ComponentModel.IContainer
+   Friend WithEvents fProperties As DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit
+   Friend WithEvents hkSelector As FontStyleSelector
+
+   Private Sub InitializeComponent()
+      components = New System.ComponentModel.Container()
+      Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FontStyleEditor))
+      Me.fProperties = New DevExpress.XtraEditors.Repository.RepositoryItemPopupContainerEdit()
+      Me.SvgImageCollection1 = New DevExpress.Utils.SvgImageCollection(Me.components)
+      Me.PopupContainerControl1 = New DevExpress.XtraEditors.PopupContainerControl()
+      Me.hkSelector = New FENTEDOR.BaseTools.FontStyleSelector()
+      CType(Me.fProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+      CType(Me.SvgImageCollection1, System.ComponentModel.ISupportInitialize).BeginInit()
+      CType(Me.PopupContainerControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+      Me.PopupContainerControl1.SuspendLayout()
+      Me.SuspendLayout()
+      '
+      'fProperties
+      '
+      Me.fProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Down)})
+      Me.fProperties.Name = "fProperties"
+      '
+      'SvgImageCollection1
+      '
+      Me.SvgImageCollection1.Add("dropdown_arrow", CType(resources.GetObject("SvgImageCollection1.Images"), DevExpress.Utils.Svg.SvgImage))
+      '
+      'PopupContainerControl1
+      '
+      Me.PopupContainerControl1.AutoSize = True
+      Me.PopupContainerControl1.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+      Me.PopupContainerControl1.Controls.Add(Me.hkSelector)
+      Me.PopupContainerControl1.Location = New System.Drawing.Point(8, 52)
+      Me.PopupContainerControl1.Name = "PopupContainerControl1"
+      Me.PopupContainerControl1.Size = New System.Drawing.Size(200, 100)
+      Me.PopupContainerControl1.TabIndex = 2
+      '
+      'hkSelector
+      '
+      Me.hkSelector.Appearance.Font = New System.Drawing.Font("Tahoma", 9.75!)
+      Me.hkSelector.Appearance.Options.UseFont = True
+      Me.hkSelector.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
+      Me.hkSelector.FontStyle = System.Drawing.FontStyle.Regular
+      Me.hkSelector.Location = New System.Drawing.Point(0, 0)
+      Me.hkSelector.Margin = New System.Windows.Forms.Padding(0)
+      Me.hkSelector.Name = "hkSelector"
+      Me.hkSelector.Padding = New System.Windows.Forms.Padding(3)
+      Me.hkSelector.Size = New System.Drawing.Size(114, 121)
+      Me.hkSelector.TabIndex = 1
+      CType(Me.fProperties, System.ComponentModel.ISupportInitialize).EndInit()
+      CType(Me.SvgImageCollection1, System.ComponentModel.ISupportInitialize).EndInit()
+      CType(Me.PopupContainerControl1, System.ComponentModel.ISupportInitialize).EndInit()
+      Me.PopupContainerControl1.ResumeLayout(False)
+      Me.ResumeLayout(False)
+
+   End Sub
+
+#End Region
+
+End Class
