@@ -424,6 +424,19 @@ Partial Public Class AppShortcut
     End Class
 #End Region
 
+#Region "Flags"
+    ' Flag values of IShellLinkA/W.GetPath and Resolve.
+    <Flags()> Private Enum ShellLinkGetPathFlags
+        SLGP_SHORTPATH = &H1
+        SLGP_UNCPRIORITY = &H2
+        SLGP_RAWPATH = &H4
+    End Enum
+
+    <Flags()> Private Enum ShellLinkResolveFlags
+        SLR_NO_UI = &H1
+    End Enum
+#End Region
+
 #Region "Vars"
     ''' <summary>
     ''' MAX_PATH is the 1024 character buffer for arguments and descriptions; WIN32_MAX_PATH is the

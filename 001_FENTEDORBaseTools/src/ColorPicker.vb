@@ -191,7 +191,7 @@ Public Class ColorPicker
 
         ' OSVersion and the table entry are compared as strings. Only when it is greater is
         ' the cursor scaled by the GetScreenDpi ratio.
-        If MyServices2.MyProjectModule.Computer.Info.OSVersion > Strings2.StringTable.GetString(6758) Then
+        If My.Computer.Info.OSVersion > Strings2.StringTable.GetString(6758) Then
             caretPos.X = CInt(caretPos.X * dpiScale)
             caretPos.Y = CInt(caretPos.Y * dpiScale)
             ' Shifts by half the block so the cursor lands in the middle, e.g. width 25 gives

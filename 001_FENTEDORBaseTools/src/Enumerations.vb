@@ -23,4 +23,28 @@ Public Class Enumerations
         Shift = 4
         WinKey = 8
     End Enum
+
+    Enum ChangeTypes
+        None
+        Modified
+        Created
+        Deleted
+        Renamed
+    End Enum
+
+    Enum PathType
+        NoteFound
+        Directory
+        File
+    End Enum
+
+    ''' <summary>
+    ''' The values match DevExpress.Utils.Helpers.IconSizeType's, which 003 passes in.
+    ''' </summary>
+    Enum FileIconSizes
+        Small = 0
+        Large = 2
+        ExtraLarge = 3
+        Jumbo = 4
+    End Enum
 End Class

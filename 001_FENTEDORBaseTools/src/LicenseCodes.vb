@@ -125,6 +125,28 @@ Public Module LicenseCodes
 				Return SoftwareName
 		End Select
 	End Function
+
+	''' <summary>
+	''' The edition word, taken out of the software name before an update check.
+	''' </summary>
+	Public Function GetKeyPhrase() As String
+		Return CurrentSoftwareEdition.ToString
+	End Function
+
+	''' <summary>
+	''' Separates the records of an update check's reply.
+	''' </summary>
+	Public Function GetDelimeter() As String
+		Return vbLf
+	End Function
+#End Region
+
+#Region "Messages"
+	Public Const ERROR_CONNECT_FAIL As String = "The activation server could not be reached. Please check your internet connection and try again."
+	Public Const ERROR_NO_EMAIL As String = "This serial number is not registered. Please contact "
+	Public Const ERROR_EXPIRED_TRIAL As String = "The trial period has expired."
+	Public Const ERROR_NO_PLEASE_REPORT As String = " - Please email "
+	Public Const ERROR_UNKNOWN As String = "An unknown error occurred during activation."
 #End Region
 
 #Region "Enums"
@@ -142,12 +164,18 @@ Public Module LicenseCodes
 		MSTECHGLOBAL = 1
 		JalneFen = 2
 		ElneRio = 3
+		FENRATO = 4
+		PridaNo = 5
+		MG_Image_Resize = 6
 	End Enum
 
 	Public Enum IconCollection As Integer
 		None = 0
 		Axialis = 1
 		Icons8 = 2
+		My_Resources = 3
+		Custom = 4
+		Application = 5
 	End Enum
 
 	<Flags>
@@ -168,6 +196,12 @@ Public Module LicenseCodes
 		Business = 7
 		Enterprise = 8
 		Base = 9
+		Premium = 10
+		Free = 11
+		PROI = 12
+		Standard = 13
+		Professional = 14
+		Personal = 15
 	End Enum
 #End Region
 

@@ -57,6 +57,16 @@ Partial Public Class Licenser
 #End Region
     Protected HDDID As String
 
+    Public Sub New()
+        InitializeComponent()
+        frmActive = New frmActivate
+        UpdaterControl = New UpdateControl
+        _ThControl = New Thread(AddressOf cControl) With {.IsBackground = True}
+        _ThControl.SetApartmentState(ApartmentState.STA)
+        _ThcCheck = New Thread(AddressOf cCheck) With {.IsBackground = True}
+        _ThcCheck.SetApartmentState(ApartmentState.STA)
+    End Sub
+
     <System.Diagnostics.DebuggerNonUserCode()>
     Public Sub New(ByVal container As System.ComponentModel.IContainer)
         ' MyClass.New calls this class's own parameterless constructor even in a derived type.

@@ -785,6 +785,9 @@ Public Class ListView : Inherits Windows.Forms.ListView
             ADDOVERLAYS = 32
             OVERLAYINDEX = 64
         End Enum
+        Public Enum FileGetIconOptions
+            FileSmallIcon = SHIL.Small
+        End Enum
         Public Enum SHIL
             Small = 1
             ''' <summary>

@@ -24,6 +24,19 @@ Public Class ListViewItem
         LicenseManager.Validate(GetType(ListViewItem))
     End Sub
 
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' Text and Tag both hold the full path; a file's info feeds GetExtension and SizeToString.
+    ''' </summary>
+    Public Sub New(path As String)
+        MyBase.New(path)
+        mPath = path
+        Tag = path
+        If File.Exists(path) Then mFileInfo = New FileInfo(path)
+    End Sub
+
 
     Public Property Path As System.String
         Get

@@ -7,7 +7,6 @@ Partial Class PaddingEditor
     'Do not modify it using the code editor.
     Friend WithEvents SvgImageCollection1 As DevExpress.Utils.SvgImageCollection
 
-    <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PaddingEditor))

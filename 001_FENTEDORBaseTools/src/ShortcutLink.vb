@@ -105,10 +105,10 @@ Public Class ShortcutLink
     Public Sub Parse(_mpath As String)
         Try
             If _mpath.ToLower.EndsWith(".lnk") Then
-                Dim sh As Shell32.Shell = CType(Activator.CreateInstance(Marshal.GetTypeFromCLSID(New Guid("13709620-C279-11CE-A49E-444553540000"))), Shell32.Shell)
+                Dim sh As New Shell32.Shell()
 
-                Dim dirPath As String = _mpath.Substring(0, _mpath.LastIndexOf("\"))
-                Dim fileName As String = _mpath.Substring(_mpath.LastIndexOf("\") + 1)
+                Dim dirPath As String = IO.Path.GetDirectoryName(_mpath)
+                Dim fileName As String = IO.Path.GetFileName(_mpath)
 
                 If Not fileName.EndsWith(".lnk") Then
                     fileName += ".lnk"

@@ -597,3 +597,10 @@ Public Class Partition
         LicenseManager.Validate(GetType(Partition))
     End Sub
 End Class
+
+Public Enum InterfaceTypes
+    USB
+    SCSI
+    IDE
+    Other
+End Enum

@@ -25,6 +25,38 @@ Partial Public Class frmActivate
     Friend WithEvents btnHelp As DevExpress.XtraEditors.SimpleButton
     Friend WithEvents LayoutControlItem28 As DevExpress.XtraLayout.LayoutControlItem
 
+    Public ExeName As String = ""
+    Private _serialNumber As String = Utilities.LicenseHelper.ComposeLicense(True, False, True, True, False, False)
+    ''' <summary>
+    ''' Mail domains IsFreeMailServer refuses.
+    ''' </summary>
+    Private _serialParts As New List(Of String)
+    Private _offers As New Offers
+    Private _isOfflineMode As Boolean
+    Private _licenser As Licenser
+
+    Private Const SerialNotRightFormated As String = "is not in the right format."
+
+    Private Class ResultsMessage
+        Public Const CritCurrentSerial As String = "The serial number in the clipboard"
+        Public Const Warning As String = "Warning"
+    End Class
+
+    ''' <summary>
+    ''' The entries IsEntriesValid lists after "Please".
+    ''' </summary>
+    Private Class InvalidEntryContatainsAssistent
+        Public Const NoSerial As String = " enter your serial number"
+        Public Const NoSerialProperLenght As String = " enter the whole serial number"
+        Public Const NoTitle As String = " choose your title"
+        Public Const NoSirname As String = " enter your first name"
+        Public Const NoName As String = " enter your last name"
+        Public Const NoCountry As String = " choose your country"
+        Public Const NoEMail As String = " enter your email address"
+        Public Const NoValidMail As String = " enter a valid email address"
+        Public Const NoSpecialMail As String = " use an email address of your own domain"
+    End Class
+
     Public Property ActivationResult() As LicenseCodes.ActivationResults
 
     Public Property LicControl() As Licenser
@@ -421,6 +453,10 @@ Partial Public Class frmActivate
                 Submit()
             End If
 
+    End Sub
+
+    Private Sub RetryActivation(sender As Object, e As EventArgs)
+        CreateRequest(sender, e)
     End Sub
 
     Dim _retryCount As Integer

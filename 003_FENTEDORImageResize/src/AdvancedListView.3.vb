@@ -332,10 +332,6 @@ Partial Public Class AdvancedListView
     Dim _itemsTable As DataTable
 
 
-    ''' <summary>
-    ''' ShowHidden is read only while loading, so a change shows on the next load.
-    ''' </summary>
-    Public Property ShowHidden As Boolean
 
 #End Region
 

@@ -227,7 +227,7 @@ Partial Public Class AdvancedListView
     ''' This handles mouse up, so the menu appears when the right button is released. Explorer modes
     ''' not listed here show no menu.
     ''' </summary>
-    Private Sub ShowContextMenu(sender As Object, e As MouseEventArgs) Handles dgv00.MouseUp
+    Private Sub ShowContextMenu(sender As Object, e As MouseEventArgs) Handles MainGrid.MouseUp
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             If ShowDefaultMenu Then
                 Select Case ExplorerMode

@@ -7,12 +7,14 @@ Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.WinExplorer
 Imports DevExpress.XtraGrid.Views.WinExplorer.ViewInfo
 Imports Magick
 Imports Svg
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
+Imports FENTEDOR.ImageTools
 
 Partial Public Class AdvancedListView
     Inherits DevExpress.XtraEditors.XtraUserControl

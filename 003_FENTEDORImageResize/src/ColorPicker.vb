@@ -246,7 +246,7 @@ Partial Public Class ColorPicker
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         MyBase.OnPaint(e)
-        If isMouseDown Then
+        If _isMouseDown Then
             Dim r As Rectangle = ClientRectangle
             If _allowDraw Then
                 If _backBuffer IsNot Nothing Then

@@ -1,5 +1,6 @@
 Imports System.Drawing.Imaging
 
+Namespace Global.FENTEDOR.ImageTools
 Public Class Filters
 
     ''' <summary>
@@ -329,3 +330,4 @@ Public Class Filters
     End Function
 
 End Class
+End Namespace

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Drawing.Imaging
 ' Class Convertor
 ' Last Update: 05-11-2021
+Namespace Global.FENTEDOR.ImageTools
 Public Class Compressor
 
     Public Shared Sub CompressAndSaveImage(ByVal img As Image, ByVal fileName As String, ByVal quality As Long)
@@ -24,7 +25,7 @@ Public Class Compressor
         ' The name has one-second resolution, so calls within the same second write to the
         ' same temp file.
         Dim namefile As String = Now.ToString("yyyyMMddHHmmss") & ".jpg"
-        Dim tempPath = IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.Temp, namefile)
+        Dim tempPath = IO.Path.Combine(FileIO.SpecialDirectories.Temp, namefile)
 
         Dim imgEncoderParam = New EncoderParameters(1)
         imgEncoderParam.Param(0) = New EncoderParameter(Encoder.Quality, quality)
@@ -206,3 +207,4 @@ Public Class Convertor
         Catch ex As Exception : Debug.WriteLine(ex.Message) : Return Nothing : End Try
     End Function
 End Class
+End Namespace

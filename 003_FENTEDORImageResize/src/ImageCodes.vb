@@ -1,3 +1,4 @@
+Namespace Global.FENTEDOR.ImageTools
 Public Module ImageCodes
     Public Function LoadImage(_Path As String) As Image
         ' A Nothing path also equals "" in Visual Basic and returns Nothing.
@@ -19,3 +20,11 @@ Public Module ImageCodes
 
 
 End Module
+
+' Codes is the name other files load images by: the same loader as ImageCodes.
+Public Module Codes
+    Public Function LoadImage(_Path As String) As Image
+        Return ImageCodes.LoadImage(_Path)
+    End Function
+End Module
+End Namespace

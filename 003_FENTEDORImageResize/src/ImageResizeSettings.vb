@@ -130,6 +130,29 @@ End Class
     Public Property TextBackColor As String = MakeDirectory.DEFAULT_COLOR
     Public Property TextBackColorOpacity As Integer = 50
     Public Property PaddingText As Padding = New Padding(3)
+
+    ' Font style codes as DrawTextWatermark reads them (0 regular ... 5).
+    Public Enum WatermarkTextFontStyle
+        Regular
+        Bold
+        Italic
+        Underline
+        BoldItalic
+        BoldUnderline
+    End Enum
+
+    ' Alignment indexes in the order of the alignment lists of the watermark editors.
+    Public Enum Watermark_Alignment
+        TopLeft
+        TopCenter
+        TopRight
+        CenterLeft
+        Center
+        CenterRight
+        BottomLeft
+        BottomCenter
+        BottomRight
+    End Enum
 End Class
 <Serializable()> Public Class WatermarkImage
     Public Property Enabled As Boolean = False
@@ -139,6 +162,19 @@ End Class
     Public Property Width As Integer = 250
     Public Property Height As Integer = 250
     Public Property AspectRatio As Boolean = True
+
+    ' Alignment indexes in the order of the alignment lists of the watermark editors.
+    Public Enum Watermark_Alignment
+        TopLeft
+        TopCenter
+        TopRight
+        CenterLeft
+        Center
+        CenterRight
+        BottomLeft
+        BottomCenter
+        BottomRight
+    End Enum
 End Class
 <Serializable()> Public Class WatermarkGrid
     Public Property Enabled As Boolean = False

@@ -284,3 +284,11 @@ Public Class AdvancedListViewItem
     End Sub
 
 End Class
+
+''' <summary>
+''' Whether the list's items may be hidden and unhidden through their attributes; while set, the
+''' items are not opened or run from the list.
+''' </summary>
+Public Module settz
+    Public usehcmd As Boolean
+End Module

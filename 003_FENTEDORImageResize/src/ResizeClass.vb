@@ -2,6 +2,7 @@ Imports FENTEDOR.CodeBase
 Imports System.IO
 Imports System.Runtime.CompilerServices
 
+Namespace Global.FENTEDOR.ImageTools
 Public Class ResizeClass
 
     Public Shared Function ResizeImage(ByVal image As Image, ByVal size As Size, Optional preserveAspectRatio As Boolean = True) As Image
@@ -199,3 +200,9 @@ Public Class ResizeClass
     End Function
 
 End Class
+
+' Resize is the name other files resize images by: the same functions as ResizeClass.
+Public Class Resize
+    Inherits ResizeClass
+End Class
+End Namespace

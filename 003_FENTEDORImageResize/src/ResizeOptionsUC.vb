@@ -1,6 +1,7 @@
 Imports DevExpress.XtraEditors.ColorPick.Picker
 Imports DevExpress.XtraEditors.Repository
 Imports FENTEDOR.BaseTools
+Imports FENTEDOR.ImageTools
 
 Public Class ResizeOptionsUC
     Sub New()

@@ -60,7 +60,7 @@ Public Class frmConvertor
 
     ''' <summary>
     ''' Same filter as GetImageList, but subdirectories are always searched without asking. This is
-    ''' the variant used when loading from mduCodes.Path at startup.
+    ''' the variant used when loading from mduCodes.ListPath at startup.
     ''' </summary>
     Public Function GetImageListForced(_Path As String) As List(Of String)
         Dim RetVal As List(Of String) = New List(Of String)() With {.Capacity = 0}
@@ -421,7 +421,7 @@ Public Class frmConvertor
     End Sub
 
     ''' <summary>
-    ''' Preloads the items listed in the file at mduCodes.Path, if one is set, then shows the item
+    ''' Preloads the items listed in the file at mduCodes.ListPath, if one is set, then shows the item
     ''' count.
     ''' </summary>
     Private Async Sub frmConvertor_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
@@ -430,7 +430,7 @@ Public Class frmConvertor
         Catch ex As Exception
         End Try
         Me.Icon = mduCodes.SoftwareIcon
-        If mduCodes.Path <> "" Then
+        If mduCodes.ListPath <> "" Then
             Dim ExtensionsAllowed As String()
             If FENTEDOR.BaseTools.LicenseCodes.CurrentSoftwareEdition = FENTEDOR.BaseTools.LicenseCodes.SoftwareEdition.Professional Then
                 ExtensionsAllowed = {".png", ".jpg", ".jpeg", ".psd", ".tga", ".tif", ".dwg"}
@@ -445,7 +445,7 @@ Public Class frmConvertor
             ' reading starts.
             Await Task.Delay(200)
 
-            Dim Lines As String() = File.ReadAllLines(mduCodes.Path)
+            Dim Lines As String() = File.ReadAllLines(mduCodes.ListPath)
             ' Starts at 1, so the first line of the file is never treated as a path. Each later
             ' line is trimmed and must exist, or GetAttributes throws.
             For i As Integer = 1 To Lines.Count - 1
@@ -462,7 +462,7 @@ Public Class frmConvertor
             Next
 
             ' Clearing the path stops a later Shown from loading the same list again.
-            mduCodes.Path = ""
+            mduCodes.ListPath = ""
             Await Task.Delay(200)
             ssmPleaseWait.CloseWaitForm()
 
@@ -564,3 +564,5 @@ Public Class frmConvertor
     End Sub
 
 End Class
+
+Public Delegate Sub UiInvokeAction()

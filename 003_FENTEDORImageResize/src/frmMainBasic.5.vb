@@ -506,7 +506,7 @@ Partial Public Class frmMainBasic
         ' The setting is saved only while the editor is active, that is, when the user changes it.
         ' Values set from code, such as those loaded at start, are not written back.
         If chkPreview.IsEditorActive Then MySettings.ShowOutputPreview = chkPreview.Checked
-        bbiRefreshPreview_ItemClick(Nothing, Nothing)
+        RefreshPreview()
     End Sub
 
     Private Sub OnFormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs)

@@ -352,7 +352,7 @@ Partial Public Class frmMainBasic
                 txtNaminOptions.Enabled = True
         End Select
 
-        ' Files handed over in ImageFiles are listed before the file read from mduCodes.Path is
+        ' Files handed over in ImageFiles are listed before the file read from mduCodes.ListPath is
         ' processed.
         If ImageFiles.Count > 0 Then
             lvItems.AddItems(ImageFiles.ToArray())
@@ -399,12 +399,12 @@ Partial Public Class frmMainBasic
         ' Runs the handler once so the controls that depend on chkMoveOriginalFiles match the
         ' restored value. The handler must accept Nothing for both arguments.
         Call OnMoveOriginalChanged(Nothing, Nothing)
-        If mduCodes.Path <> "" Then
+        If mduCodes.ListPath <> "" Then
             ssmPleaseWait.ShowWaitForm()
             ' Awaiting yields to the message loop so the wait form can paint before the
             ' synchronous file reads below.
             Await Task.Delay(200)
-            Dim Rows As String() = System.IO.File.ReadAllLines(mduCodes.Path)
+            Dim Rows As String() = System.IO.File.ReadAllLines(mduCodes.ListPath)
             ' The first line of the file is skipped. Every later line, after trimming, must be an
             ' existing path, because GetAttributes throws for a missing file and for an empty
             ' line.
@@ -425,7 +425,7 @@ Partial Public Class frmMainBasic
             lvItems.AddItems(_selectedFiles.ToArray())
             lblStats.Text = String.Format(My.Resources.NumberFiles, lvItems.ExplorerView.RowCount)
             ' Path is cleared so the same list is not loaded again.
-            mduCodes.Path = ""
+            mduCodes.ListPath = ""
             Await Task.Delay(200)
             ssmPleaseWait.CloseWaitForm()
         End If

@@ -4,7 +4,7 @@ Imports FENTEDOR.ImageResize.MakeDirectory
 
 Public Module mduCodes
     Public ImageFiles As New List(Of String)(0)
-    Public Path As String = ""
+    Public ListPath As String = ""
     Public MySettings As New ImageResizeSettings
     Public SoftwareIcon As Icon = Global.ImageResize.Resources.Resources2.Icon
     Public MainWin As frmMainBasic
@@ -52,6 +52,13 @@ Public Module mduCodes
         Return bmp
     End Function
 
+    ''' <summary>
+    ''' A text the code keeps as a number (hidden): gives the number's own digits.
+    ''' </summary>
+    Public Function GetStringNumbers(value As ULong) As String
+        Return value.ToString()
+    End Function
+
     Public Enum ResizeModes As Long
         None = 0
         Percentage = 1
@@ -64,5 +71,16 @@ Public Module mduCodes
         FixedHeight = 8
         LimitToLargestSide = 9
         InstaFit = 10
+        ' The names CalculateTargetSize and ProcessImages use for the same modes.
+        Auto = None
+        PRESET_HD = Small
+        PRESET_FHD = Medium
+        PRESET_4K = Large
+        FIXED_DIMENSIONS = CustomSize
+        FIXED_ICON = IconSize
+        WIDTH_PROPORTIONAL = FixedWidth
+        HEIGHT_PROPORTIONAL = FixedHeight
+        SQUARE_PROPORTIONAL = LimitToLargestSide
+        SQUARE_IMAGE = InstaFit
     End Enum
 End Module

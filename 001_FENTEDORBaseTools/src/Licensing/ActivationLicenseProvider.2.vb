@@ -3,6 +3,8 @@ Imports System.ComponentModel
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Text
+' The RSA key a licence is verified with (004's LicenseDefaults, 003's XmlRsaAlgorithm).
+Imports LicenseMode = System.Security.Cryptography.RSACryptoServiceProvider
 
 Namespace Global.Licensing
 Partial Friend Class ActivationLicenseProvider

@@ -177,7 +177,7 @@ Namespace Global.Licensing
                                 AllowTheme = Me.ParseFlag(key(i * 2 + 1))
                                 value1 = True
                             Case Strings2.StringTable.GetString(67342)
-                                AllowCloud = Me.ParseFlag(key(i * 2 + 1))
+                                AllowTemplates = Me.ParseFlag(key(i * 2 + 1))
                                 value1 = True
                             Case Strings2.StringTable.GetString(67378)
                                 AllowMacros = Me.ParseFlag(key(i * 2 + 1))

@@ -15,7 +15,7 @@ Namespace Global.Licensing
         ''' Must be assigned before the first call to GetMachineCode, because SyncLock on Nothing
         ''' throws ArgumentNullException.
         ''' </summary>
-        Friend Shared LockObject As Object
+        Friend Shared LockObject As Object = New Object
 
         Friend Shared KeyPrefix As String
 

@@ -14,6 +14,7 @@ Public Module SunCalendar
     Enum ShSplitTime As Integer
         Hour = 1
         Minute = 2
+        Minut = 2
         Second = 3
     End Enum
 
@@ -655,7 +656,7 @@ Public Module SunCalendar
         If IsDate(mdate) Then
             ' Whole days since 1900/01/01. Both strings are converted to dates under the current
             ' culture. Day 0 comes out as 1331/01/01.
-            ndate = DateDiff(DateInterval.Day, "1900/01/01", mdate)
+            ndate = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(mdate))
             i = 4
             ' Each pass strips one year of 365 days, and every fourth pass strips one day more, so
             ' four years take 1461 days. The number of passes is the year offset from 1331.
@@ -752,7 +753,7 @@ Public Module SunCalendar
         Miladi2ShamsiLong = ""
 
         If IsDate(mdate) Then
-            ndate = DateDiff(DateInterval.Day, "1900/01/01", mdate)
+            ndate = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(mdate))
             i = 4
             While ndate >= 365
                 ndate = ndate - 365
@@ -1152,7 +1153,7 @@ Public Module SunCalendar
         Dim i As Integer
         shMonth = ""
         shDay = ""
-        year = DateDiff(DateInterval.Day, "1900/01/01", DateTime.Now.ToString)
+        year = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(DateTime.Now.ToString))
         i = 4
         While year >= 365
             year = year - 365

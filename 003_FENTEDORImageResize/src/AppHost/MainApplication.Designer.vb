@@ -3,8 +3,8 @@ Option Explicit On
 
 
 Imports FENTEDOR.ImageResize
-Namespace Global.AppHost
-Partial Friend Class MainApplication
+Namespace My
+Partial Friend Class MyApplication
     Inherits Global.Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase
     
     <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _

@@ -2,8 +2,8 @@ Imports FENTEDOR.ImageResize
 Imports FENTEDOR.BaseTools.LicenseCodes
 Imports FENTEDOR.ImageResize.mduCodes
 
-Namespace Global.AppHost
-Partial Class MainApplication
+Namespace My
+Partial Class MyApplication
 
     Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
 
@@ -13,9 +13,9 @@ Partial Class MainApplication
 
         If e.CommandLine.Count > 0 Then
 
-            Path = e.CommandLine.Item(0)
+            ListPath = e.CommandLine.Item(0)
 
-            Dim s = System.IO.File.ReadAllLines(Path)
+            Dim s = System.IO.File.ReadAllLines(ListPath)
 
             If s(0) = "**" Then
 

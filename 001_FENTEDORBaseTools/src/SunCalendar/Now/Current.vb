@@ -1,5 +1,10 @@
 Imports System.ComponentModel
 Imports System.Globalization
+Imports DateFormat2 = FENTEDOR.BaseTools.SunCalendar.SunCalendar.DateFormat
+Imports DatePart = FENTEDOR.BaseTools.SunCalendar.SunCalendar.ShSplit
+Imports TimePart = FENTEDOR.BaseTools.SunCalendar.SunCalendar.ShSplitTime
+Imports WeekDayName = FENTEDOR.BaseTools.SunCalendar.SunCalendar.DayName
+Imports MonthName2 = FENTEDOR.BaseTools.SunCalendar.SunCalendar.MonthName
 Namespace SunCalendar.Now
 <LicenseProvider(GetType(Global.Licensing.ActivationLicenseProvider))>
 Partial Public Module Current
@@ -249,19 +254,19 @@ Partial Public Module Current
         Dim detP As WeekDayName
         Select Case dd
             Case 5 '5 panj
-                detP = WeekDayName.Panjshanbeh
+                detP = WeekDayName.پنجشنبه
             Case 6 '6 jom
-                detP = WeekDayName.jomeh
+                detP = WeekDayName.جمعه
             Case 7 '7 sha
-                detP = WeekDayName.Shanbeh
+                detP = WeekDayName.شنبه
             Case 1 '1 yek
-                detP = WeekDayName.Yekshanbeh
+                detP = WeekDayName.يکشنبه
             Case 2 '2 do
-                detP = WeekDayName.Doushanbeh
+                detP = WeekDayName.دوشنبه
             Case 3 '3 se
-                detP = WeekDayName.Seshanbeh
+                detP = WeekDayName.Seshanbe
             Case 4 '4 cha
-                detP = WeekDayName.Chaharshanbeh
+                detP = WeekDayName.چهارشنبه
             Case Else
                 Return String.Empty
         End Select
@@ -300,19 +305,19 @@ Partial Public Module Current
         Dim detP As WeekDayName
         Select Case dd
             Case 5
-                detP = WeekDayName.Panjshanbeh
+                detP = WeekDayName.پنجشنبه
             Case 6
-                detP = WeekDayName.jomeh
+                detP = WeekDayName.جمعه
             Case 7
-                detP = WeekDayName.Shanbeh
+                detP = WeekDayName.شنبه
             Case 1
-                detP = WeekDayName.Yekshanbeh
+                detP = WeekDayName.يکشنبه
             Case 2
-                detP = WeekDayName.Doushanbeh
+                detP = WeekDayName.دوشنبه
             Case 3
-                detP = WeekDayName.Seshanbeh
+                detP = WeekDayName.Seshanbe
             Case 4
-                detP = WeekDayName.Chaharshanbeh
+                detP = WeekDayName.چهارشنبه
             Case Else
                 Return String.Empty
         End Select

@@ -1,4 +1,5 @@
 Namespace FENTEDOR.ImageResize
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class FlatProgressBarControl
     Inherits System.Windows.Forms.Control
 

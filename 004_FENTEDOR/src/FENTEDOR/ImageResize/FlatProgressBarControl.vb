@@ -5,7 +5,7 @@ Imports System.Windows.Forms.ToolTipIcon
 
 Namespace FENTEDOR.ImageResize
 <Serializable, ToolboxBitmap(GetType(FlatProgressBarControl), "ProgressBar_16x.png")>
-Public Class FlatProgressBarControl
+Partial Public Class FlatProgressBarControl
     Inherits Control
 
 #Region "定义变量和控件"

@@ -4,7 +4,7 @@ Imports System.Drawing.Drawing2D
 Namespace FENTEDOR.ImageResize
 <DefaultEvent("TextChanged"), DefaultProperty("Text")>
 <ToolboxBitmap(GetType(FlatTextBox), "TextBox_16x.png")>
-Public Class FlatTextBox
+Partial Public Class FlatTextBox
 
     ''' <summary>
     ''' This hides the inherited TextChanged and is raised only from the inner box's TextChanged.

@@ -7,7 +7,7 @@ Imports FENTEDOR.Colors
 Imports System.Windows.Media.Imaging
 
 Namespace FENTEDOR.ImageResize
-Public Class frmMain
+Partial Public Class frmMain
 
   ''' <summary>
   ''' The numeric values must match the order of lstMode.Items (None, Percentage, Small, Medium,
@@ -263,7 +263,7 @@ Public Class frmMain
 
         End If
 
-        _image = Codes.LoadImage(List(x))
+        _image = ImageTools.Codes.LoadImage(List(x))
 
         My.Application.DoEvents()
 
@@ -377,7 +377,7 @@ Public Class frmMain
 
       Catch ex As Exception
 
-        MessageBoxMdu.ShowMessage(Me, "Error", ex.Message, MessageBoxButtons.OK)
+        MessageBoxMdu.ShowMessage(Me, ex.Message, "Error", MessageBoxButtons.OK)
 
       End Try
 
@@ -448,7 +448,7 @@ Public Class frmMain
 
       My.Application.DoEvents()
 
-      _image = Codes.LoadImage(filename)
+      _image = ImageTools.Codes.LoadImage(filename)
 
       If lstMode.SelectedIndex Then
 
@@ -690,6 +690,35 @@ Public Class frmMain
 #End Region
 
 #Region "Events"
+
+  ''' <summary>
+  ''' Reads the list file the shell menu passes: line 1 is the mode (2 Quick Resize, 3 Quick
+  ''' Convert), the other lines files and folders; a folder gives its image files, subfolders too.
+  ''' </summary>
+  Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+    Dim _Rows As String() = IO.File.ReadAllLines(Codes.FilePath)
+    Dim _Extensions As String() = {".png", ".jpeg", ".jpg", ".gif", ".bmp", ".ico", ".tiff"}
+
+    List = New List(Of String)
+    _FailedItems = New List(Of String)
+    _Settings = New ImageResizeSettings
+    _Settings.LoadSettings()
+
+    For Each _Row As String In _Rows.Skip(1).Select(Function(r) r.Trim)
+
+      Dim _Files As String() = If(IO.Directory.Exists(_Row), IO.Directory.GetFiles(_Row, "*", SearchOption.AllDirectories), {_Row})
+
+      List.AddRange(_Files.Where(Function(f) _Extensions.Contains(Path.GetExtension(f).ToLower)))
+
+    Next
+
+    lstMode.SelectedIndex = _Settings.ResizeMode
+
+    tblMain.Visible = _Rows(0).Trim = "2"
+    tblConvert.Visible = _Rows(0).Trim = "3"
+
+  End Sub
 
   Private Sub CloseAlle(sender As Object, e As EventArgs) Handles btnClose.Click
 
@@ -1007,7 +1036,7 @@ Public Class frmMain
 
     If _IsChanged Then
 
-      If MessageBoxMdu.ShowMessage(Me, "Cancel", "Do you want to stop processing?",
+      If MessageBoxMdu.ShowMessage(Me, "Do you want to stop processing?", "Cancel",
         MessageBoxButtons.YesNo) = DialogResult.Yes Then
 
         _IsStopped = True
@@ -1045,7 +1074,7 @@ Public Class frmMain
 
     If _IsChanged Then
 
-      If MessageBoxMdu.ShowMessage(Me, "Cancel", "Do you want to stop processing?",
+      If MessageBoxMdu.ShowMessage(Me, "Do you want to stop processing?", "Cancel",
         MessageBoxButtons.YesNo) = DialogResult.Yes Then
 
         _IsStopped = True
@@ -1101,13 +1130,13 @@ Public Class frmMain
 
   Private Sub SelecteerAchtergrond(sender As Object, e As EventArgs) Handles btnSelectBack.Click
 
-    Using fr As New frmBackground
+    Using fr As New frmBackgrounds
 
       If fr.ShowDialog(Me) = DialogResult.OK Then
 
         ' The chosen image is kept in Tag and cloned on each use. The Tomato colour marks that a
         ' background is set.
-        btnSelectBack.Tag = fr.Image
+        btnSelectBack.Tag = ImageTools.Codes.LoadImage(fr.Path)
 
         btnSelectBack.ForeColor = Color.Tomato
 
@@ -1123,8 +1152,8 @@ Public Class frmMain
 
     If btnSelectBack.Tag IsNot Nothing Then
 
-      If MessageBoxMdu.ShowMessage(Me, "Remove background",
-                                   "Do you want to remove the background?", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+      If MessageBoxMdu.ShowMessage(Me, "Do you want to remove the background?",
+                                   "Remove background", MessageBoxButtons.YesNo) = DialogResult.Yes Then
 
         btnSelectBack.Tag = Nothing
 
@@ -1167,13 +1196,13 @@ Public Class frmMain
 
   End Sub
 
-  Private Sub BufferedPanel1_MouseEnter(sender As Object, e As EventArgs)
+  Private Sub BufferedPanel1_MouseEnter(sender As Object, e As EventArgs) Handles BufferedPanel1.MouseEnter
 
     BufferedPanel1.BorderColor = Color.FromArgb(112, 95, 229)
 
   End Sub
 
-  Private Sub BufferedPanel1_MouseLeave(sender As Object, e As EventArgs)
+  Private Sub BufferedPanel1_MouseLeave(sender As Object, e As EventArgs) Handles BufferedPanel1.MouseLeave
 
     BufferedPanel1.BorderColor = Color.Gray
 
@@ -1183,7 +1212,7 @@ Public Class frmMain
   ''' Saves only the values of the current mode. An empty box keeps the previous setting, and
   ''' non-numeric text throws. CustomSize, InstaFit and Largest side all share CustomWidth.
   ''' </summary>
-  Private Sub UnLoading(sender As Object, e As FormClosingEventArgs)
+  Private Sub UnLoading(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
     With _Settings
 
@@ -1268,7 +1297,7 @@ Public Class frmMain
 
         Dim Succeeded As Boolean = Await Task.Run(Function()
 
-                                                    Dim _image As Image = Codes.LoadImage(_File)
+                                                    Dim _image As Image = ImageTools.Codes.LoadImage(_File)
 
                                                     If _image IsNot Nothing Then
 
@@ -1341,6 +1370,8 @@ Public Class frmMain
       End Try
 
     Next
+
+    ProcessImagesDone(Me, EventArgs.Empty)
 
     DisableProcessing(True)
 

@@ -1,0 +1,31 @@
+' Stands in for the missing Popup: shows a control in a drop-down under its Parent control.
+Public Class Popup
+    Inherits System.ComponentModel.Component
+
+    Private _DropDown As ToolStripDropDown
+
+    Public Property AnimationSpeed As Integer
+    Public Property AutoClose As Boolean = True
+    Public Property BorderColor As Color = SystemColors.ControlDark
+    Public Property IsVisible As Boolean
+    Public Property MinWidth As Integer = -1
+    Public Property Parent As Control
+    Public Property ShowShadow As Boolean
+    Public Property UserControl As Control
+
+    Public Sub Show()
+        If _DropDown Is Nothing Then
+            _DropDown = New ToolStripDropDown With {.AutoClose = AutoClose, .DropShadowEnabled = ShowShadow, .Padding = Padding.Empty}
+            _DropDown.Items.Add(New ToolStripControlHost(UserControl) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty})
+            AddHandler _DropDown.Closed, Sub(s, e) IsVisible = False
+        End If
+        _DropDown.Items(0).Size = New Size(Math.Max(If(MinWidth < 0, Parent.Width, MinWidth), UserControl.Width), UserControl.Height)
+        _DropDown.Show(Parent, New Point(0, Parent.Height))
+        IsVisible = True
+    End Sub
+
+    Public Sub Hide()
+        If _DropDown IsNot Nothing Then _DropDown.Close()
+        IsVisible = False
+    End Sub
+End Class

@@ -1,0 +1,45 @@
+' Stands in for the missing lookups the code reads its own hidden strings through
+' (StringResources.StringTable, Localization.ResourceAccess, MLangT). Nothing here recovers a
+' hidden text: each lookup gives the id's own digits, and CreateCipher a plain AES instance.
+Imports System.Security.Cryptography
+
+Namespace Global.StringResources
+
+    Friend NotInheritable Class StringTable
+
+        Public Shared Function GetString(id As Integer) As String
+            Return id.ToString()
+        End Function
+
+        Public Shared Function CreateCipher() As SymmetricAlgorithm
+            Return Aes.Create()
+        End Function
+
+    End Class
+
+End Namespace
+
+Namespace Global.Localization
+
+    Friend NotInheritable Class ResourceAccess
+
+        Public Shared Function GetString(id As Integer) As String
+            Return id.ToString()
+        End Function
+
+    End Class
+
+End Namespace
+
+Friend Module MLangT
+
+    ''' <summary>
+    ''' The language the messages are asked in.
+    ''' </summary>
+    Public Language As Integer
+
+    Public Function GetMessage(id As Integer, langID As Integer) As String
+        Return id.ToString()
+    End Function
+
+End Module

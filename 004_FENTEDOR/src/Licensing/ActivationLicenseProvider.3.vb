@@ -1,0 +1,281 @@
+' Stands in for the members of 004's licence provider that its files call but do not hold: the
+' hidden-string lookups (GetString2, ResourceHost.StringTable, CreateSymmetricAlgorithm), GetLicense
+' with its saved state (SaveLicense), the licence host, the process and window calls, the usage
+' counter and the big numbers of LicenseDefaults. Written from the callers. Hidden strings stay
+' hidden: a lookup gives the id's own digits, and the saved state is written as numbers only.
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Numerics
+Imports System.Security.Cryptography
+Imports System.Xml
+
+Namespace Licensing
+    Partial Friend Class ActivationLicenseProvider
+
+        Friend Shared LockObject As New Object
+
+        Friend Shared UseExitTimer As Boolean = True
+
+        Friend Shared ExitTimerDelay As Integer = 30000
+
+        ''' <summary>
+        ''' The saved state (dates and counts), encrypted with a key of this machine, in the
+        ''' user's local application data.
+        ''' </summary>
+        Friend Shared StateFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), GetType(ActivationLicenseProvider).Assembly.GetName().Name & ".state")
+
+        ''' <summary>
+        ''' A licence file whose package verifies gives a licence, one that does not gives none.
+        ''' Without one, the trial is granted while its day count (Version, counted as
+        ''' DayCountExpiryWatcher counts it) stays within GraceDays. A saved state that does not
+        ''' read back, or cannot be written, ends the trial.
+        ''' </summary>
+        Public Overrides Function GetLicense(context As LicenseContext, type As Type, instance As Object, allowExceptions As Boolean) As License
+            Dim license As License = Nothing
+            SyncLock LockObject
+                Dim settings As New LicenseSettings
+                If File.Exists(LicenseHost.GetInstance().GetLicensePath()) Then
+                    If settings.VerifyPackage(File.ReadAllBytes(LicenseHost.GetInstance().GetLicensePath())) Then license = New TrialLicense(instance, "")
+                ElseIf settings.AllowTrial Then
+                    Dim state As ClientState = LoadLicense()
+                    If state IsNot Nothing AndAlso DateTime.Now.Subtract(state.LastVerified).Days > 0 Then
+                        state.Version += DateTime.Now.Subtract(state.LastVerified).Days
+                        state.LastVerified = DateTime.Now
+                    End If
+                    If state IsNot Nothing AndAlso SaveLicense(state, type, True, Nothing) AndAlso state.Version <= settings.GraceDays Then license = New TrialLicense(instance, "")
+                End If
+            End SyncLock
+            If license Is Nothing AndAlso allowExceptions Then Throw New LicenseException(type, instance)
+            Return license
+        End Function
+
+        ''' <summary>
+        ''' The saved state, a new one when none is saved, Nothing when the saved one does not read.
+        ''' </summary>
+        Friend Shared Function LoadLicense() As ClientState
+            Dim state As New ClientState
+            Try
+                If File.Exists(StateFile) Then
+                    Dim data() As Byte = File.ReadAllBytes(StateFile)
+                    data = StateCipher().CreateDecryptor().TransformFinalBlock(data, 0, data.Length)
+                    state.CreatedOn = New Date(BitConverter.ToInt64(data, 0))
+                    state.LastVerified = New Date(BitConverter.ToInt64(data, 8))
+                    state.Version = CInt(BitConverter.ToInt64(data, 16))
+                    state.MaxUsers = CInt(BitConverter.ToInt64(data, 24))
+                End If
+                Return state
+            Catch
+                Return Nothing
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' Writes the dates and counts of the state. False when it cannot be written.
+        ''' </summary>
+        Friend Shared Function SaveLicense(state As ClientState, type As Type, overwrite As Boolean, data As Object) As Boolean
+            Try
+                Dim plain() As Byte = {state.CreatedOn.Ticks, state.LastVerified.Ticks, state.Version, state.MaxUsers}.SelectMany(Function(v) BitConverter.GetBytes(v)).ToArray()
+                Directory.CreateDirectory(Path.GetDirectoryName(StateFile))
+                File.WriteAllBytes(StateFile, StateCipher().CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length))
+                Return True
+            Catch
+                Return False
+            End Try
+        End Function
+
+        Private Shared Function StateCipher() As SymmetricAlgorithm
+            Dim cipher As SymmetricAlgorithm = CreateSymmetricAlgorithm()
+            cipher.Key = SHA256.Create().ComputeHash(Text.Encoding.Unicode.GetBytes(Environment.MachineName))
+            cipher.IV = cipher.Key.Take(16).ToArray()
+            Return cipher
+        End Function
+
+        Friend Shared Function GetString2(id As Integer) As String
+            Return id.ToString()
+        End Function
+
+        Friend Shared Function CreateSymmetricAlgorithm() As SymmetricAlgorithm
+            Return Aes.Create()
+        End Function
+
+        Friend Class ResourceHost
+            Friend Class StringTable
+                Friend Shared Function GetString(id As Integer) As String
+                    Return id.ToString()
+                End Function
+            End Class
+        End Class
+
+        ''' <summary>
+        ''' The type a hidden id names stays hidden: the handle given is the empty one, so no type
+        ''' is validated through it.
+        ''' </summary>
+        Friend Class FormResourceHolder
+            Friend Shared Function GetTypeHandle(id As Integer) As RuntimeTypeHandle
+                Return Nothing
+            End Function
+        End Class
+
+        Friend Shared Sub ShowMessage(text As String)
+            MessageBox.Show(text)
+        End Sub
+
+        Friend Declare Function SetWindowEnabled Lib "user32.dll" Alias "EnableWindow" (handle As IntPtr, enable As Boolean) As Boolean
+
+        Friend Shared Function GetProcessHandle() As IntPtr
+            Return Process.GetCurrentProcess().Handle
+        End Function
+
+        Friend Shared Sub EndProcess(handle As IntPtr, exitCode As Integer)
+            Environment.Exit(exitCode)
+        End Sub
+
+        ''' <summary>
+        ''' Ends the program once the expiry message has been up for ExitTimerDelay ms.
+        ''' </summary>
+        Friend Class ExpiryTimerHandler
+            Friend Shared ExpiryTimer As System.Threading.Timer
+
+            Friend Sub OnExpiry(state As Object)
+                EndProcess(GetProcessHandle(), &H1)
+            End Sub
+        End Class
+
+        Friend Class MessageKind
+            Friend Enum Notice
+                Expired
+                Locked
+            End Enum
+        End Class
+
+        Friend Class HostKind
+            Friend Enum HostLocation
+                Local
+                ExternalAssembly
+            End Enum
+        End Class
+
+        ''' <summary>
+        ''' The licence file in the program's folder, and what the watchers report to it.
+        ''' </summary>
+        Friend Class LicenseHost
+            Private Shared _instance As LicenseHost
+
+            Friend Notice As MessageKind.Notice
+            Friend DayCount As Integer
+            Friend UsageCount As Integer
+
+            Friend Shared Function GetInstance() As LicenseHost
+                If _instance Is Nothing Then _instance = New LicenseHost
+                Return _instance
+            End Function
+
+            Friend Shared Sub Close()
+                _instance = Nothing
+            End Sub
+
+            Friend Function GetLocation() As HostKind.HostLocation
+                Return HostKind.HostLocation.Local
+            End Function
+
+            Friend Function GetLicensePath() As String
+                Return Path.Combine(Path.GetDirectoryName(GetType(LicenseHost).Assembly.Location), GetType(LicenseHost).Assembly.GetName().Name & ".lic")
+            End Function
+
+            Friend Sub SetNotice(notice As MessageKind.Notice)
+                Me.Notice = notice
+            End Sub
+
+            Friend Sub RemoveLocalLicense(path As String)
+                File.Delete(path)
+            End Sub
+
+            ''' <summary>
+            ''' The licence is a local file (GetLocation), so there is no embedded one to remove.
+            ''' </summary>
+            Friend Sub RemoveEmbeddedLicense(path As String)
+            End Sub
+
+            Friend Sub UpdateDayCount(count As Integer)
+                DayCount = count
+            End Sub
+
+            Friend Sub UpdateUsageCount(count As Integer)
+                UsageCount = count
+            End Sub
+        End Class
+
+        ''' <summary>
+        ''' How many limits have fired (CurrentCount) and how many close the program (MaxCount).
+        ''' </summary>
+        Friend Class UsageCounter
+            Friend CurrentCount As Integer
+            Friend MaxCount As Integer = 1
+        End Class
+
+        Partial Friend Class LicenseSettings
+            Friend IsLocked As Boolean
+        End Class
+
+        Friend Shared Function CreateRsaKey(xml As String, bits As Integer) As LicenseDefaults
+            Dim key As New LicenseDefaults(bits)
+            key.FromXmlString(xml)
+            Return key
+        End Function
+
+        Friend Shared Function VerifySignature(key As LicenseDefaults, data() As Byte, signature() As Byte) As Boolean
+            Using rsa As New RSACryptoServiceProvider
+                rsa.ImportParameters(key.ExportParameters(False))
+                Return rsa.VerifyData(data, New SHA1CryptoServiceProvider(), signature)
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Reads the element's Base64 text into value when the element is the one expected.
+        ''' </summary>
+        Friend Shared Function ReadParameter(reader As XmlTextReader, name As String, expected As String, ByRef value As BigNumber) As Boolean
+            If name <> expected Then Return False
+            value = New BigNumber(Convert.FromBase64String(reader.ReadString()))
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Puts zeros in front of a big-endian number up to length bytes.
+        ''' </summary>
+        Friend Shared Function PadBytes(data() As Byte, length As Integer) As Byte()
+            Return New Byte(length - data.Length - 1) {}.Concat(data).ToArray()
+        End Function
+
+        ''' <summary>
+        ''' An unsigned big-endian number, as RSA parameters hold them.
+        ''' </summary>
+        Friend Class BigNumber
+            Private ReadOnly _value As BigInteger
+
+            Public Sub New(data() As Byte)
+                _value = New BigInteger(Enumerable.Reverse(data).Concat({CByte(0)}).ToArray())
+            End Sub
+
+            Private Sub New(value As BigInteger)
+                _value = value
+            End Sub
+
+            Public Function GetBytes() As Byte()
+                Return Enumerable.Reverse(_value.ToByteArray()).SkipWhile(Function(b) b = 0).ToArray()
+            End Function
+
+            Public Function ModPow(exponent As BigNumber, modulus As BigNumber) As BigNumber
+                Return New BigNumber(BigInteger.ModPow(_value, exponent._value, modulus._value))
+            End Function
+
+            Public Shared Operator >=(a As BigNumber, b As BigNumber) As Boolean
+                Return a._value >= b._value
+            End Operator
+
+            Public Shared Operator <=(a As BigNumber, b As BigNumber) As Boolean
+                Return a._value <= b._value
+            End Operator
+        End Class
+
+    End Class
+End Namespace

@@ -1,0 +1,12 @@
+// Stand-in for DevExpress.Utils.AppearanceOptions (DevExpress is not served): which appearance values are in use.
+namespace DevExpress.Utils
+{
+    public class AppearanceOptions
+    {
+        public bool UseBackColor { get; set; }
+        public bool UseForeColor { get; set; }
+        public bool UseFont { get; set; }
+        public bool UseTextOptions { get; set; }
+        public bool UseImage { get; set; }
+    }
+}

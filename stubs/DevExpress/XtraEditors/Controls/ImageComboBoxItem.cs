@@ -1,0 +1,18 @@
+// Stand-in for DevExpress.XtraEditors.Controls.ImageComboBoxItem (DevExpress is not served): an item of
+// an ImageComboBoxEdit, shown by its description and standing for its value.
+namespace DevExpress.XtraEditors.Controls
+{
+    public class ImageComboBoxItem
+    {
+        public ImageComboBoxItem(string description, object value, int imageIndex)
+        {
+            Description = description; Value = value; ImageIndex = imageIndex;
+        }
+
+        public string Description { get; set; }
+        public object Value { get; set; }
+        public int ImageIndex { get; set; }
+
+        public override string ToString() => Description;
+    }
+}
