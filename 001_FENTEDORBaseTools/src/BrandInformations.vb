@@ -12,10 +12,19 @@ Public Class BrandInformations
     End Sub
 
     ''' <summary>
+    ''' For runs and tests on this machine: the FENTEDOR_SERVER environment variable (e.g.
+    ''' http://127.0.0.1:8080), when set, takes the maker's server's place in the links below.
+    ''' </summary>
+    Public Shared Function LocalServer() As String
+        Return Environment.GetEnvironmentVariable("FENTEDOR_SERVER")
+    End Function
+
+    ''' <summary>
     ''' Each getter returns an empty string when the selected brand is not one listed here, so
     ''' callers must expect "".
     ''' </summary>
     Public Function GetOffersLink() As String
+        If LocalServer() <> "" Then Return LocalServer() & "/downloads/baseoffers.pdf"
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.ElneRio Then Return "https://www.vendor-a.example/downloads/baseoffers.pdf"
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.JalneFen Then Return "https://www.vendor-b.example/downloads/baseoffers.pdf"
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.TelvaLin Then Return "https://www.vendor-c.example/downloads/baseoffers.pdf"
@@ -39,6 +48,7 @@ Public Class BrandInformations
     End Function
 
     Public Function GetLink() As String
+        If LocalServer() <> "" Then Return LocalServer()
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.ElneRio Then Return "https://www.vendor-a.example"
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.JalneFen Then Return "https://www.vendor-b.example"
         If LicenseCodes.SelectedBrand = LicenseCodes.Brands.TelvaLin Then Return "https://www.vendor-c.example"

@@ -187,11 +187,11 @@ Public Class ColorPicker
     ''' </summary>
     Private Sub UpdateSample()
         Dim caretPos As Point = MousePosition
-        Dim dpiScale As Double = GetScreenDpi()
 
         ' OSVersion and the table entry are compared as strings. Only when it is greater is
         ' the cursor scaled by the GetScreenDpi ratio.
         If My.Computer.Info.OSVersion > Strings2.StringTable.GetString(6758) Then
+            Dim dpiScale As Double = GetScreenDpi()
             caretPos.X = CInt(caretPos.X * dpiScale)
             caretPos.Y = CInt(caretPos.Y * dpiScale)
             ' Shifts by half the block so the cursor lands in the middle, e.g. width 25 gives

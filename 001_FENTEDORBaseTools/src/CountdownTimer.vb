@@ -34,11 +34,18 @@ Imports System.Windows.Forms
         LicenseManager.Validate(GetType(CountdownTimer))
     End Sub
 
+    Public Sub New()
+        _UnitInTicks = TimeSpan.TicksPerSecond
+        _TimerMinutes = _UnitInTicks
+        _SpanTick = New TimeSpan(_UnitInTicks)
+        tmrTimer = New Timer With {.Interval = 1000}
+    End Sub
+
     ''' <summary>
     ''' Countdown mode raises CountDownFinished on the tick after the span has reached zero or
     ''' below, not on the tick that reaches it. Status is left unchanged there.
     ''' </summary>
-    Private Sub tmrTimer_Tick(e As Object, h As EventArgs)
+    Private Sub tmrTimer_Tick(e As Object, h As EventArgs) Handles tmrTimer.Tick
 
 
         Select Case Mode

@@ -402,9 +402,12 @@ Partial Public Class Licenser
                 Return Windows.Forms.DialogResult.None
             End If
         Next
-        ' This line has no Try, so a missing edition file or non-numeric text throws out of
-        ' ShowMessage to the caller.
-        LicenseCodes.CurrentSoftwareEdition = CType(FileIO.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & Strings2.StringTable.GetString(49946)), LicenseCodes.SoftwareEdition)
+        ' The edition file is named by a hidden string; when it can't be read, the edition the
+        ' program read at its start stays.
+        Try
+            LicenseCodes.CurrentSoftwareEdition = CType(FileIO.FileSystem.ReadAllText(My.Application.Info.DirectoryPath & Strings2.StringTable.GetString(49946)), LicenseCodes.SoftwareEdition)
+        Catch ex As Exception
+        End Try
         If ClientShell.FileInstaller.GetSettings.ApproveCode = NotificationAction.NotificationKind.BasicApproved Then
             If ClientShell.FileInstaller.GetSettings.IsTrial Then
                 If ShowActivate Then

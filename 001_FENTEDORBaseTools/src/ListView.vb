@@ -22,7 +22,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
     Public Event CurrentPathChanged(ByVal sender As Object, ByVal e As EventArgs)
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
         MyBase.OnHandleCreated(e)
-        NativeMethods.SetWindowTheme(Handle, "Explorer", Nothing)
+        If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Handle, "Explorer", Nothing)
         StateImageList = mStateImageList
         mStateImageList.Images.Add(ImageResources.Resources2.Selected)
     End Sub
@@ -520,13 +520,13 @@ Public Class ListView : Inherits Windows.Forms.ListView
             itms.AddRange(GetFiles(_Path, ShowHiddenItems))
             If SmallImageList IsNot Nothing Then SmallImageList.Images.Clear()
             If LargeImageList IsNot Nothing Then LargeImageList.Images.Clear()
-            Items.Clear()
+            If Not VirtualMode Then Items.Clear()
             AddRangeVirtualMode(itms.ToArray)
         ElseIf _Path = "@THISPC@" Then
             CurrentPath = _Path
             If SmallImageList IsNot Nothing Then SmallImageList.Images.Clear()
             If LargeImageList IsNot Nothing Then LargeImageList.Images.Clear()
-            Items.Clear()
+            If Not VirtualMode Then Items.Clear()
             Dim itms As New List(Of String)
             For Each itm As IO.DriveInfo In FileIO.FileSystem.Drives
                 itms.Add(String.Format("{0}", itm.Name))
@@ -541,7 +541,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 itms.AddRange(GetFiles(_Path, ShowHiddenItems))
                 If SmallImageList IsNot Nothing Then SmallImageList.Images.Clear()
                 If LargeImageList IsNot Nothing Then LargeImageList.Images.Clear()
-                Items.Clear()
+                If Not VirtualMode Then Items.Clear()
                 AddRangeVirtualMode(itms.ToArray)
             End If
         End If
@@ -566,7 +566,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 Dim da As New SQLiteDataAdapter(String.Format("SELECT *,CAST(THUMB as VARBINARY) FROM thumbs where SIZE={0}", imList.ImageSize.Width), thumbConnection)
                 Dim dt As New DataTable
                 da.Fill(dt)
-                dt.Rows.Add(-1, path, ImageTools.Convertor.ByteFromImage(thumb))
+                dt.Rows.Add(Nothing, path, ImageTools.Convertor.ByteFromImage(thumb), imList.ImageSize.Width)
                 Dim cmd As SQLiteCommandBuilder = New SQLiteCommandBuilder(da)
                 da.InsertCommand = cmd.GetInsertCommand()
                 da.DeleteCommand = cmd.GetDeleteCommand()
@@ -579,7 +579,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
     End Sub
     Dim thumbConnection As SQLiteConnection
     ''' <summary>
-    ''' Only tables whose names start with "imgs" are emptied; their schema stays.
+    ''' Only tables whose names start with "thumbs" are emptied; their schema stays.
     ''' </summary>
     Public Sub ClearThumbDb()
         Try
@@ -594,7 +594,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
             If thumbConnection.State <> ConnectionState.Open Then thumbConnection.Open()
             Dim dt As DataTable = thumbConnection.GetSchema("TABLES")
             For Each row As DataRow In dt.Rows
-                If row("TABLE_NAME").ToString.StartsWith("imgs") Then
+                If row("TABLE_NAME").ToString.StartsWith("thumbs") Then
                     Dim delcmd As New SQLiteCommand(String.Format("Delete from [{0}];", row("TABLE_NAME")), thumbConnection)
                     delcmd.ExecuteNonQuery()
                 End If
@@ -637,9 +637,9 @@ Public Class ListView : Inherits Windows.Forms.ListView
             Else
                 Dim nm As String = itms(e.ItemIndex)
                 Dim imgitem As New ListViewItem(nm)
-                imgitem.ImageIndex = Math.Max(0, NativeMethods.GetIconIndex(nm))
                 imgitem.Tag = nm
                 e.Item = imgitem
+                imgitem.ImageIndex = Math.Max(0, NativeMethods.GetIconIndex(nm))
             End If
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
@@ -1354,6 +1354,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                         ' as id, path, thumb, SIZE. Only the first matching row is read.
                         Image = ImageTools.Convertor.ImageFromByte(Reader.GetValue(2))
                     End If
+                    Reader.Close()
                 Catch ex As Exception
                     ReadError = ex
                     Debug.WriteLine(ReadError.Message)

@@ -888,7 +888,10 @@ Public Class ListViewOld
     End Function
 
     Public Sub New()
-
+        _largeImageList = New ImageList
+        _smallImageList = New ImageList
+        m_colWidth = New List(Of String)
+        InitializeHelpComponent()
     End Sub
     ''' <summary>
     ''' Attaches the backing lists only where no list is set, so lists assigned in the designer are

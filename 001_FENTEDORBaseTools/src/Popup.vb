@@ -18,6 +18,8 @@ Public Class Popup
             _DropDown = New ToolStripDropDown With {.AutoClose = AutoClose, .DropShadowEnabled = ShowShadow, .Padding = Padding.Empty}
             _DropDown.Items.Add(New ToolStripControlHost(UserControl) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty})
             AddHandler _DropDown.Closed, Sub(s, e) IsVisible = False
+            ' Mono leaves the hosted control's window at its old Location unless it is moved first.
+            UserControl.Location = Point.Empty
         End If
         _DropDown.Items(0).Size = New Size(Math.Max(If(MinWidth < 0, Parent.Width, MinWidth), UserControl.Width), UserControl.Height)
         _DropDown.Show(Parent, New Point(0, Parent.Height))

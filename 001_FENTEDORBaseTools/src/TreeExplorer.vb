@@ -16,6 +16,10 @@ Public Class TreeExplorer
         LicenseManager.Validate(GetType(TreeExplorer))
     End Sub
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         MyBase.OnHandleCreated(e)
         If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then

@@ -116,16 +116,16 @@ Partial Public Class frmActivate
 
         End Try
     End Sub
-    Private Sub Application_Deactivate(e As Object, h As EventArgs)
+    Private Sub Application_Deactivate(e As Object, h As EventArgs) Handles Me.Deactivate
         Me.TopMost = False
 
     End Sub
-    Private Sub frmActivate_FormClosing(e As Object, h As FormClosingEventArgs)
+    Private Sub frmActivate_FormClosing(e As Object, h As FormClosingEventArgs) Handles Me.FormClosing
         If Me.LicControl IsNot Nothing Then
             Me.LicControl.MainForm.WindowState = FormWindowState.Normal
         End If
     End Sub
-    Private Sub frmActivate_Shown(e As Object, h As EventArgs)
+    Private Sub frmActivate_Shown(e As Object, h As EventArgs) Handles Me.Shown
         Me.TopMost = False
         Me.BringToFront()
         Me.Activate()

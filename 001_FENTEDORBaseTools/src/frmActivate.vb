@@ -128,7 +128,7 @@ Partial Public Class frmActivate
 #End Region
 #Region "Activation"
     Private Sub AtictionLoad(sender As Object,
-                             e As EventArgs)
+                             e As EventArgs) Handles MyBase.Load
         TopMost = True
 
         If LicenseCodes.CurrentSoftwareEdition = LicenseCodes.SoftwareEdition.Default Then

@@ -38,7 +38,7 @@ Public Class frmUpdate
     Public Function CheckForInternetConnection() As Boolean
         Try
             Using client As New WebClient()
-                Using stream = client.OpenRead("http://65.22.64.1/")
+                Using stream = client.OpenRead(If(BrandInformations.LocalServer(), "http://65.22.64.1") & "/")
                     Return True
                 End Using
             End Using

@@ -63,7 +63,7 @@ Partial Public Class AdvancedListView
     <Category("Advanced ListView")>
     Public Property DataSource As DataTable
         Get
-            Return mDataSource
+            Return _itemsTable
         End Get
         Private Set(value As DataTable)
             mDataSource = value

@@ -41,8 +41,10 @@ Namespace Global.FENTEDOR.DataBase
 
         ''' <summary>
         ''' Reads text back as an object of the type of obj; text that is no such object throws.
+        ''' Nothing saved yet (empty text): obj itself.
         ''' </summary>
         Public Shared Function DeserializeObject(Of T)(text As String, obj As T) As T
+            If text = "" Then Return obj
             Using reader As New StringReader(text)
                 Dim serializer As New XmlSerializer(obj.GetType())
                 Return CType(serializer.Deserialize(reader), T)

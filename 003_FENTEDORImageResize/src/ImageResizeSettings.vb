@@ -28,17 +28,17 @@ Imports FENTEDOR.DataBase
     Public Property FilterValue As Integer
     Public Property ShowOutputPreview As Boolean
     Public Property MoveOriginal As Boolean
-    Public Property MoveOriginalList As List(Of String)
+    Public Property MoveOriginalList As New List(Of String)
     Public Property DefaultMoveTo As String
     Public Property OverwriteOriginal As Boolean
     Public Property ShellMenu As Boolean
     Public Property NamingFormat As String
     Public Property DefaultFormat As String
-    Public Property Outputs As List(Of String)
+    Public Property Outputs As New List(Of String)
     Public Property ExitWhenFinished As Boolean
-    Public Property WatermarkTextOptions As WatermarkText
-    Public Property WatermarkImageOptions As WatermarkImage
-    Public Property WatermarkGridOptions As WatermarkGrid
+    Public Property WatermarkTextOptions As New WatermarkText
+    Public Property WatermarkImageOptions As New WatermarkImage
+    Public Property WatermarkGridOptions As New WatermarkGrid
 
     Public Sub SaveSettings()
         ' Nothing is written before the main window exists or while it is still loading, so calls
@@ -83,7 +83,6 @@ Imports FENTEDOR.DataBase
                 Me.MoveOriginalList = .MoveOriginalList
                 Me.DefaultMoveTo = .DefaultMoveTo
                 Me.OverwriteOriginal = .OverwriteOriginal
-                ' A Nothing list throws here and ends up in the catch block.
                 If .MoveOriginalList.Count = 0 Then
                     .MoveOriginalList.Add("DEFAULT PHOTOS: " & FOLDER_TO_MOVE_ORIGINALS)
                     .MoveOriginalList.Add("DEFAULT MUSIC: " & FOLDER_TO_MOVE_ORIGINALS)
@@ -96,16 +95,16 @@ Imports FENTEDOR.DataBase
                     DefaultMoveTo = MoveOriginalList(0)
                 End If
                 Me.ShellMenu = .ShellMenu
-                ' This is the same shared list, so the four default formats reach Me.Outputs
+                ' This is the same shared list, so the four default folders reach Me.Outputs
                 ' through it.
                 Me.Outputs = .Outputs
                 Me.DefaultFormat = .DefaultFormat
                 Me.NamingFormat = .NamingFormat
                 If .Outputs.Count = 0 Then
-                    .Outputs.Add("JPG")
-                    .Outputs.Add("PNG")
-                    .Outputs.Add("GIF")
-                    .Outputs.Add("BMP")
+                    .Outputs.Add(Str_Text_SameFolder)
+                    .Outputs.Add(Str_Text_Documents)
+                    .Outputs.Add(Str_Text_Images)
+                    .Outputs.Add(Str_Text_Desktop)
                 End If
             End With
         Catch ex As Exception

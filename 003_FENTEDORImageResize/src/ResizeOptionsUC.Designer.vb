@@ -267,7 +267,7 @@ Partial Class ResizeOptionsUC
         '
         'txtIconSize
         '
-        Me.txtIconSize.EditValue = "Auto"
+        Me.txtIconSize.EditValue = "64 x 64"
         Me.txtIconSize.Location = New System.Drawing.Point(540, 2)
         Me.txtIconSize.MinimumSize = New System.Drawing.Size(90, 26)
         Me.txtIconSize.Name = "txtIconSize"
@@ -277,7 +277,7 @@ Partial Class ResizeOptionsUC
         EditorButtonImageOptions7.AllowGlyphSkinning = DevExpress.Utils.DefaultBoolean.[True]
         EditorButtonImageOptions7.Image = Global.ImageResize.Resources.Resources2.DownArrowImage
         Me.txtIconSize.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", -1, True, True, False, EditorButtonImageOptions7, New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.None), SerializableAppearanceObject25, SerializableAppearanceObject26, SerializableAppearanceObject27, SerializableAppearanceObject28, "", Nothing, Nothing, DevExpress.Utils.ToolTipAnchor.[Default])})
-        Me.txtIconSize.Properties.Items.AddRange(New Object() {"Very Small", "Small", "Normal", "Large", "Very Large", "Extra large 1", "Extra large 2", "Extra large 3", "Extra large 4", "Viva Architecture", "Viva Impact", "Viva Landing", "Auto"})
+        Me.txtIconSize.Properties.Items.AddRange(New Object() {"16 x 16", "24 x 24", "32 x 32", "48 x 48", "64 x 64", "72 x 72", "80 x 80", "96 x 96", "128 x 128", "256 x 256", "512 x 512"})
         Me.txtIconSize.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor
         Me.txtIconSize.Size = New System.Drawing.Size(91, 27)
         Me.txtIconSize.StyleController = Me.LockedLayoutControl1
@@ -348,7 +348,7 @@ Partial Class ResizeOptionsUC
         EditorButtonImageOptions11.AllowGlyphSkinning = DevExpress.Utils.DefaultBoolean.[True]
         EditorButtonImageOptions11.Image = Global.ImageResize.Resources.Resources2.DownArrowImage
         Me.txtResizeMode.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", -1, True, True, False, EditorButtonImageOptions11, New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.None), SerializableAppearanceObject41, SerializableAppearanceObject42, SerializableAppearanceObject43, SerializableAppearanceObject44, "", Nothing, Nothing, DevExpress.Utils.ToolTipAnchor.[Default])})
-        Me.txtResizeMode.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom Size (Set Width & Height)", CType(0L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage(%) (Set Width & Height)", CType(1L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("K Resize (Set Width & Height)", CType(2L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("4K Resize (Set Width & Height)", CType(3L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("HD Resize (Set Width & Height)", CType(4L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("FullHD Resize (Set Width & Height)", CType(5L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Custom Width (Auto Height)", CType("Set Custom Width (Auto Height)", Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Custom Height (Auto Width)", CType("Set Custom Height (Auto Width)", Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Fixed Height (Auto Width)", CType("Set Fixed Height (Auto Width)", Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Fixed Width (Auto Height)", CType("Set Fixed Width (Auto Height)", Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Add Background (Use Custom Size)", CType("Add Background (Use Custom Size)", Object), -1)})
+        Me.txtResizeMode.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("None", CType(0L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage", CType(1L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Small (480p)", CType(2L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Medium (720p)", CType(3L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Large (1080p)", CType(4L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom", CType(5L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Icon", CType(6L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Fixed width", CType(7L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Fixed height", CType(8L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Largest side", CType(9L, Object), -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Insta Fit", CType(10L, Object), -1)})
         Me.txtResizeMode.Size = New System.Drawing.Size(151, 27)
         Me.txtResizeMode.StyleController = Me.LockedLayoutControl1
         Me.txtResizeMode.TabIndex = 0

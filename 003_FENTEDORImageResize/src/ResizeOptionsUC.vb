@@ -39,25 +39,25 @@ Public Class ResizeOptionsUC
         txtResizeMode.Properties.Items.Clear()
         With txtResizeMode.Properties.Items
             If IsBasic = True Then
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom Size (Set Width & Height)", 0L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage(%) (Set Width & Height)", 1L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("K Resize (Set Width & Height)", 2L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("4K Resize (Set Width & Height)", 3L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("HD Resize (Set Width & Height)", 4L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("FullHD Resize (Set Width & Height)", 5L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("None", 0L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage", 1L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Small (480p)", 2L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Medium (720p)", 3L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Large (1080p)", 4L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom", 5L, -1))
 
             Else
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom Size (Set Width & Height)", 0L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage(%) (Set Width & Height)", 1L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("K Resize (Set Width & Height)", 2L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("4K Resize (Set Width & Height)", 3L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("HD Resize (Set Width & Height)", 4L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("FullHD Resize (Set Width & Height)", 5L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Custom Width (Auto Height)", 6L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Custom Height (Auto Width)", 7L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Fixed Height (Auto Width)", 8L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Set Fixed Width (Auto Height)", 9L, -1))
-                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Add Background (Use Custom Size)", 10L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("None", 0L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Percentage", 1L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Small (480p)", 2L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Medium (720p)", 3L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Large (1080p)", 4L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Custom", 5L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Icon", 6L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Fixed width", 7L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Fixed height", 8L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Largest side", 9L, -1))
+                .Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Insta Fit", 10L, -1))
             End If
         End With
     End Sub
@@ -361,10 +361,10 @@ Public Class ResizeOptionsUC
             frmm.StartPosition = FormStartPosition.CenterScreen
             ' The colour is rebuilt from RGB only, so alpha is dropped, which matches
             ' AllowTransparency = False.
-            frmm.SelectedColor = Color.FromArgb(sender.SelectedColor.Red, sender.SelectedColor.Green, sender.SelectedColor.Blue)
+            frmm.SelectedColor = Color.FromArgb(sender.Color.R, sender.Color.G, sender.Color.B)
             frmm.TopMost = True
             If frmm.ShowDialog(Me) = DialogResult.OK Then
-                sender.SelectedColor = frmm.SelectedColor
+                sender.Color = frmm.SelectedColor
             End If
             ' A form shown with ShowDialog is not disposed when it closes, so it is disposed here.
             frmm.Dispose()

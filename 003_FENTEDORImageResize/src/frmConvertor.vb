@@ -115,16 +115,24 @@ Public Class frmConvertor
             imgMagick.Write(targetFile, MagickFormat.WebP)
             imgMagick.Dispose()
         Else
-            Using oStream = FENTEDOR.ImageTools.Convertor.StreamFromImage(sourceFile)
-                ' BitmapCacheOption.None decodes lazily from oStream, so the frame must be encoded
-                ' before this Using block disposes the stream.
-                Dim bm As BitmapFrame = ReadBitmapFrame(oStream)
-                ' The encoder is chosen by the combo's SelectedIndex, not by the extension in
-                ' targetFile. Only the ".webp" branch above looks at the extension.
-                Dim result = ConvertBitmapFrame(bm, txtFormat.SelectedIndex)
-                IO.File.WriteAllBytes(targetFile, result)
-            End Using
+            SaveImageWpf(sourceFile, targetFile)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The WPF encoders sit in a method of their own, so SaveImage (and its WebP branch) runs
+    ''' where WPF is missing; there this call throws and the caller records the file as failed.
+    ''' </summary>
+    Private Sub SaveImageWpf(sourceFile As Image, targetFile As String)
+        Using oStream = FENTEDOR.ImageTools.Convertor.StreamFromImage(sourceFile)
+            ' BitmapCacheOption.None decodes lazily from oStream, so the frame must be encoded
+            ' before this Using block disposes the stream.
+            Dim bm As BitmapFrame = ReadBitmapFrame(oStream)
+            ' The encoder is chosen by the combo's SelectedIndex, not by the extension in
+            ' targetFile. Only the ".webp" branch above looks at the extension.
+            Dim result = ConvertBitmapFrame(bm, txtFormat.SelectedIndex)
+            IO.File.WriteAllBytes(targetFile, result)
+        End Using
     End Sub
 
     ''' <summary>
@@ -482,9 +490,9 @@ Public Class frmConvertor
         ' output extension in BuildTargetPath.
         txtFormat.Properties.Items.Clear()
         If FENTEDOR.BaseTools.LicenseCodes.CurrentSoftwareEdition = FENTEDOR.BaseTools.LicenseCodes.SoftwareEdition.Professional Then
-            txtFormat.Properties.Items.AddRange({".png", ".jpg", ".jpeg", ".psd", ".tga", ".tif", ".dwg"})
+            txtFormat.Properties.Items.AddRange({"PNG", "JPEG", "BMP", "TIF"})
         Else
-            txtFormat.Properties.Items.AddRange({".png", ".jpg", ".jpeg", ".psd", ".tga", ".tif", ".dwg", ".pic", ".heic", ".jxl", ".webp"})
+            txtFormat.Properties.Items.AddRange({"PNG", "JPEG", "BMP", "TIF", "WEBP"})
         End If
     End Sub
 

@@ -1008,7 +1008,7 @@ Partial Class frmMainBasic
         EditorButtonImageOptions1.AllowGlyphSkinning = DevExpress.Utils.DefaultBoolean.[True]
         EditorButtonImageOptions1.Image = Global.ImageResize.Resources.Resources2.DownArrowImage
         Me.txtFilter.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", 20, True, True, False, EditorButtonImageOptions1, New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.None), SerializableAppearanceObject1, SerializableAppearanceObject2, SerializableAppearanceObject3, SerializableAppearanceObject4, "", Nothing, Nothing, DevExpress.Utils.ToolTipAnchor.Default)})
-        Me.txtFilter.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("None", 0L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Blur ", 1L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Smooth", 2L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Sharpen", 3L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Grayscale", 4L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Negative", 5L, -1)})
+        Me.txtFilter.Properties.Items.AddRange(New DevExpress.XtraEditors.Controls.ImageComboBoxItem() {New DevExpress.XtraEditors.Controls.ImageComboBoxItem("None", 0L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Sepia", 1L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("X-Ray", 2L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Negative", 3L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Grayscale", 4L, -1), New DevExpress.XtraEditors.Controls.ImageComboBoxItem("Blur", 5L, -1)})
         Me.txtFilter.Size = New System.Drawing.Size(344, 26)
         Me.txtFilter.StyleController = Me.LayoutControl1
         Me.txtFilter.TabIndex = 1
@@ -1365,7 +1365,7 @@ Partial Class frmMainBasic
         EditorButtonImageOptions7.AllowGlyphSkinning = DevExpress.Utils.DefaultBoolean.[True]
         EditorButtonImageOptions7.Image = Global.ImageResize.Resources.Resources2.DownArrowImage
         Me.txtFormat.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "", 20, True, True, False, EditorButtonImageOptions7, New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.None), SerializableAppearanceObject25, SerializableAppearanceObject26, SerializableAppearanceObject27, SerializableAppearanceObject28, "", Nothing, Nothing, DevExpress.Utils.ToolTipAnchor.Default)})
-        Me.txtFormat.Properties.Items.AddRange(New Object() {"Same as Source", "TIFF", "PNG", "JPEG", "GIF", "BMP", "ICO"})
+        Me.txtFormat.Properties.Items.AddRange(New Object() {"*get original format*", ".tif", ".png", ".jpg", ".gif", ".bmp", ".ico"})
         Me.txtFormat.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.DisableTextEditor
         Me.txtFormat.Size = New System.Drawing.Size(87, 26)
         Me.txtFormat.StyleController = Me.LayoutControl2
@@ -1832,7 +1832,7 @@ Partial Class frmMainBasic
         'ofdFile
         '
         Me.ofdFile.Filter = "Supported Formats|*.png;*.gif;*.jpg;*.jpeg;*.tif;*.ico;*.bmp;|Bitmaps, PNG Images" & _
-    " and Icons|*.bmp;*.jpg;*.jpeg;*.gif;*.tif;*.ico;|All files|*.*|"
+    " and Icons|*.bmp;*.jpg;*.jpeg;*.gif;*.tif;*.ico;|All files|*.*"
         Me.ofdFile.Multiselect = True
         '
         'mstLicenser

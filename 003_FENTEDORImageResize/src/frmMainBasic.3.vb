@@ -410,7 +410,7 @@ Partial Public Class frmMainBasic
         '%MM%	Month (01-12)
         nameUsed = nameUsed.Replace("%MM%", DateAndTime.Now.ToString("MM"))
         '%MMM%	Month Abbreviated (Jan-Dec)
-        nameUsed = nameUsed.Replace("%MMM%", DateAndTime.Now.ToString("MMMM"))
+        nameUsed = nameUsed.Replace("%MMM%", DateAndTime.Now.ToString("MMM"))
         '%yy%	Year 2 digit (00-99)
         nameUsed = nameUsed.Replace("%yy%", DateAndTime.Now.ToString("yy"))
         '%YYY%	Year 4 digit (2000-9999)

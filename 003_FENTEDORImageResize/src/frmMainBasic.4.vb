@@ -132,7 +132,7 @@ Partial Public Class frmMainBasic
                 If ucResizeOptions.ResizeMode = mduCodes.ResizeModes.InstaFit Then
                     img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), True)
                 Else
-                    img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), ucResizeOptions.chkRatio.Checked)
+                    img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), ucResizeOptions.chkRatio.Checked AndAlso ucResizeOptions.LayoutControlItem2.ContentVisible)
                 End If
             End If
             If ucResizeOptions.ResizeMode = mduCodes.ResizeModes.InstaFit Then
@@ -170,6 +170,7 @@ Partial Public Class frmMainBasic
 
             DrawTextWatermark(img, ghr)
 
+            _backgroundImage = LoadWatermarkImage()
             DrawImageWatermark(img, ghr)
             ghr.Dispose()
 
@@ -299,14 +300,14 @@ Partial Public Class frmMainBasic
         If bbiEnabled.Checked Then
             ' The setting is stored before the refresh so the handler sees the new value.
             mduCodes.MySettings.ShellMenu = True
-            mduCodes.RefreshShellMenuHandler()
+            If Not _IsLoading Then mduCodes.RefreshShellMenuHandler()
         End If
     End Sub
 
     Private Sub OnShellMenuDisabledClick(sender As Object, e As ItemClickEventArgs) Handles bbiDisabled.CheckedChanged
         If bbiDisabled.Checked Then
             mduCodes.MySettings.ShellMenu = False
-            mduCodes.RefreshShellMenuHandler()
+            If Not _IsLoading Then mduCodes.RefreshShellMenuHandler()
         End If
     End Sub
 
@@ -390,7 +391,7 @@ Partial Public Class frmMainBasic
     End Sub
 
     Private Sub UpdateStats()
-        lblStats.Text = String.Format("", lvItems.ExplorerView.RowCount)
+        lblStats.Text = String.Format(My.Resources.NumberFiles, lvItems.ExplorerView.RowCount)
         ucResizeOptions.NumberOfFiles = lvItems.ItemCount()
     End Sub
 

@@ -267,11 +267,8 @@ Partial Public Class frmMainBasic
             Return Nothing
         End Try
     End Function
-    ''' <summary>
-    ''' The bitmap is returned unchanged.
-    ''' </summary>
     Public Function Filter_Xray(ByVal img As Bitmap) As Image
-        Return img
+        Return Filters.XRay(img)
     End Function
     ''' <summary>
     ''' The main form stays hidden while the converter dialog is open. Only an Abort result, or OK
@@ -322,7 +319,11 @@ Partial Public Class frmMainBasic
         Return Codes.LoadImage(lvItems.SelectedItems(0).Path())
     End Function
 
-    Private Async Sub InitializeFormAsync(b As Object, e As EventArgs)
+    Private Async Sub InitializeFormAsync(b As Object, e As EventArgs) Handles Me.Load
+        MainWin = Me
+        MySettings.LoadSettings()
+        SupportedExtensions = If(LicenseCodes.CurrentSoftwareEdition = LicenseCodes.SoftwareEdition.Premium, {".png", ".jpeg", ".jpg", ".gif", ".bmp", ".ico", ".tiff"}, {".png", ".jpeg", ".jpg", ".gif", ".bmp", ".ico", ".tiff", ".webp", ".heic", ".heif"})
+        _textMark = TextWatermarkUC1 : _imageMark = ImageWatermarkUC1 : _gridMark = GridWatermarkUC1
         Me.Text = My.Application.Info.ProductName + " - " + LicenseCodes.CurrentSoftwareEdition.ToString
         LicenseCodes.SoftwareIcon = mduCodes.SoftwareIcon
         ' Filter is reset before it is copied into txtFilter, so the filter selection always
@@ -367,6 +368,9 @@ Partial Public Class frmMainBasic
             Case DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.ExtraLarge
                 chkExtraLarge.Checked = True
         End Select
+        ' The saved theme and Explorer menu choice are checked again (their handlers run).
+        If MySettings.DarkMode Then chkDark.Checked = True Else chkLight.Checked = True
+        If MySettings.ShellMenu Then bbiEnabled.Checked = True Else bbiDisabled.Checked = True
         With ucResizeOptions
             .ResizeMode = MySettings.ResizeMode
             .txtCompress.Value = MySettings.JpgCompressionValue

@@ -14,13 +14,13 @@ Partial Public Class frmMainBasic
         If lvItems.NumberOfSelection = 0 Then
             If pbPreview.Image IsNot Nothing Then
                 pbPreview.Image.Dispose()
-                pbPreview.Refresh()
+                pbPreview.Image = Nothing
                 ucResizeOptions.lblSize.Tag = Nothing
                 ucResizeOptions.lblSize.Text = MLangT.GetMessage(33450, langID:=Language)
             End If
         ElseIf lvItems.NumberOfSelection > 1 Then
             If pbPreview.Image IsNot Nothing Then pbPreview.Image.Dispose()
-            pbPreview.Refresh()
+            pbPreview.Image = Nothing
             ucResizeOptions.lblSize.Tag = Nothing
             ucResizeOptions.lblSize.Text = MLangT.GetMessage(33450, langID:=Language)
             ' Returns before the file count update at the end.

@@ -77,10 +77,7 @@ Partial Public Class frmMainBasic
     ''' This field has no initializer, so the array is Nothing until it is assigned.
     ''' </summary>
     Private SupportedExtensions() As String
-    ''' <summary>
-    ''' This field has no initializer and is Nothing until a list is assigned.
-    ''' </summary>
-    Private _selectedFiles As List(Of String)
+    Private _selectedFiles As New List(Of String)
 
     ''' <summary>
     ''' These three fields are not WithEvents, so Handles clauses cannot bind to them. They are
@@ -94,7 +91,7 @@ Partial Public Class frmMainBasic
     Private _cancelRequested As Boolean
     Private _rotationAngle As Integer
 
-    Public _IsLoading As Boolean
+    Public _IsLoading As Boolean = True
 
     ''' <summary>
     ''' System.Drawing.Image holds unmanaged GDI+ resources. An instance replaced in this field is
@@ -102,9 +99,6 @@ Partial Public Class frmMainBasic
     ''' </summary>
     Private _backgroundImage As Image
 
-    ''' <summary>
-    ''' This field has no initializer and is Nothing until a list is assigned.
-    ''' </summary>
-    Private _outputFolders As List(Of String)
+    Private _outputFolders As New List(Of String)
 
 End Class

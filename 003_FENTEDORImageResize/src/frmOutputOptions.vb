@@ -34,63 +34,63 @@ Public Class frmOutputOptions
     End Sub
 
     Private Sub FullDateyyyyMMddToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FullDateyyyyMMddToolStripMenuItem.Click
-        InsertText("{YEAR}{MONTH}{DAY}")
+        InsertText("%YYY%%MM%%DD%")
     End Sub
 
     Private Sub FullDateToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FullDateToolStripMenuItem.Click
-        InsertText("{DAY}-{MONTH}-{YEAR}")
+        InsertText("%DD%-%MM%-%YYY%")
     End Sub
 
     Private Sub YearyyyyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles YearyyyyToolStripMenuItem.Click
-        InsertText("{YEAR}")
+        InsertText("%YYY%")
     End Sub
 
     Private Sub YearyyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles YearyyToolStripMenuItem.Click
-        InsertText("{YY}")
+        InsertText("%yy%")
     End Sub
 
     Private Sub MonthMMMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MonthMMMToolStripMenuItem.Click
-        InsertText("{MONTH}")
+        InsertText("%MMM%")
     End Sub
 
     Private Sub MonthMMToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MonthMMToolStripMenuItem.Click
-        InsertText("{MM}")
+        InsertText("%MM%")
     End Sub
 
     Private Sub DaydddToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DaydddToolStripMenuItem.Click
-        InsertText("{DAY}")
+        InsertText("%DDD%")
     End Sub
 
     Private Sub DatddToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DatddToolStripMenuItem.Click
-        InsertText("{DD}")
+        InsertText("%DD%")
     End Sub
 
     Private Sub FillTimeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FillTimeToolStripMenuItem.Click
-        InsertText("{HOUR}{MINUTE}{SECOND}")
+        InsertText("%hh%%mm%%ss%")
     End Sub
 
     Private Sub HourHHToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HourHHToolStripMenuItem.Click
-        InsertText("{HH}")
+        InsertText("%hh%")
     End Sub
 
     Private Sub MinutemmToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MinutemmToolStripMenuItem.Click
-        InsertText("{MM}")
+        InsertText("%mm%")
     End Sub
 
     Private Sub SecondssToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SecondssToolStripMenuItem.Click
-        InsertText("{SS}")
+        InsertText("%ss%")
     End Sub
     Private Sub DefaultFormatToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DefaultFormatToolStripMenuItem.Click
         ' This replaces the whole pattern instead of inserting at the caret.
-        txtNaminOptions.Text = "{ORIGINALNAME}"
+        txtNaminOptions.Text = "%n%"
     End Sub
 
     Private Sub OriginalNameToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OriginalNameToolStripMenuItem.Click
-        InsertText("{ORIGINALNAME}")
+        InsertText("%n%")
     End Sub
 
     Private Sub OriginalExtensionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OriginalExtensionToolStripMenuItem.Click
-        InsertText("{ORIGINALEXTENSION}")
+        InsertText("%c%")
     End Sub
 
     Private Sub DashToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DashToolStripMenuItem.Click
@@ -106,19 +106,19 @@ Public Class frmOutputOptions
     End Sub
 
     Private Sub FileIndexToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FileIndexToolStripMenuItem.Click
-        InsertText("{INDEX}")
+        InsertText("%#%")
     End Sub
 
     Private Sub FullSizeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FullSizeToolStripMenuItem.Click
-        InsertText("{WIDTH}x{HEIGHT}")
+        InsertText("%os%")
     End Sub
 
     Private Sub WidthToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WidthToolStripMenuItem.Click
-        InsertText("{WIDTH}")
+        InsertText("%ow%")
     End Sub
 
     Private Sub HeightToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HeightToolStripMenuItem.Click
-        InsertText("{HEIGHT}")
+        InsertText("%oh%")
     End Sub
     Private Sub BtnDefault_Click(sender As Object, e As EventArgs) Handles BtnDefault.Click
         If MessageBoxMdu.ShowMessage(Me, "Do you want to reset to default settings? (This procedure cannot undo)", "Set Default Settings", MessageBoxButtons.YesNo) = DialogResult.Yes Then
@@ -126,10 +126,10 @@ Public Class frmOutputOptions
             With MySettings
                 .Outputs.Clear()
                 ' These four entries must stay first, because btnRemove protects indexes 0 to 3.
-                .Outputs.Add("{FOLDER}")
-                .Outputs.Add("{DATA}")
-                .Outputs.Add("{SORTED}")
-                .Outputs.Add("{SORTED}\{YEAR}\{MONTH}\")
+                .Outputs.Add(mduResources.Str_Text_SameFolder)
+                .Outputs.Add(mduResources.Str_Text_Documents)
+                .Outputs.Add(mduResources.Str_Text_Images)
+                .Outputs.Add(mduResources.Str_Text_Desktop)
             End With
             ' Both collections are cleared and the list is refilled from Outputs, which keeps
             ' their indexes aligned.

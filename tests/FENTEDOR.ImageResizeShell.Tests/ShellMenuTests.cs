@@ -13,6 +13,7 @@ public class ShellMenuTests : IDisposable
 
     public ShellMenuTests()
     {
+        File.Delete(_dataFile);
         Directory.CreateDirectory(Path.Combine(_folder, "sub"));
         foreach (var name in new[] { "a.JPG", "b.png", "c.txt", "d.webp" })
             File.WriteAllText(Path.Combine(_folder, name), "x");

@@ -55,17 +55,10 @@ Namespace Global.Licensing
         ''' a record that does not read back, or one that cannot be written ends the trial.
         ''' </summary>
         Private Shared Function IsTrialRunning(trialDays As Integer) As Boolean
-            Dim record As New LicenseRecord With {.IssuedOn = Date.UtcNow, .CheckedOn = Date.UtcNow}
             Try
-                If File.Exists(TrialFile) Then
-                    Dim dates() As Byte = File.ReadAllBytes(TrialFile)
-                    dates = TrialCipher().CreateDecryptor().TransformFinalBlock(dates, 0, dates.Length)
-                    record.IssuedOn = New Date(BitConverter.ToInt64(dates, 0))
-                    record.CheckedOn = New Date(BitConverter.ToInt64(dates, 8))
-                End If
-                Dim now As Date = Date.UtcNow
-                If now < record.CheckedOn OrElse now >= record.IssuedOn.AddDays(trialDays) Then Return False
-                record.CheckedOn = now
+                Dim record As LicenseRecord = If(ReadTrialRecord(), New LicenseRecord With {.IssuedOn = Date.UtcNow, .CheckedOn = Date.UtcNow})
+                If Not IsTrialOpen(record, trialDays) Then Return False
+                record.CheckedOn = Date.UtcNow
                 Dim data() As Byte = BitConverter.GetBytes(record.IssuedOn.Ticks).Concat(BitConverter.GetBytes(record.CheckedOn.Ticks)).ToArray()
                 Directory.CreateDirectory(Path.GetDirectoryName(TrialFile))
                 File.WriteAllBytes(TrialFile, TrialCipher().CreateEncryptor().TransformFinalBlock(data, 0, data.Length))
@@ -73,6 +66,23 @@ Namespace Global.Licensing
                 Return False
             End Try
             Return True
+        End Function
+
+        ''' <summary>
+        ''' The trial record's dates, Nothing before the first check; throws when it does not read back.
+        ''' </summary>
+        Friend Shared Function ReadTrialRecord() As LicenseRecord
+            If Not File.Exists(TrialFile) Then Return Nothing
+            Dim dates() As Byte = File.ReadAllBytes(TrialFile)
+            dates = TrialCipher().CreateDecryptor().TransformFinalBlock(dates, 0, dates.Length)
+            Return New LicenseRecord With {.IssuedOn = New Date(BitConverter.ToInt64(dates, 0)), .CheckedOn = New Date(BitConverter.ToInt64(dates, 8))}
+        End Function
+
+        ''' <summary>
+        ''' A clock set back behind the latest time seen (UTC), or the trial's days used up, ends it.
+        ''' </summary>
+        Friend Shared Function IsTrialOpen(record As LicenseRecord, trialDays As Integer) As Boolean
+            Return Date.UtcNow >= record.CheckedOn AndAlso Date.UtcNow < record.IssuedOn.AddDays(trialDays)
         End Function
 
         Private Shared Function TrialCipher() As SymmetricAlgorithm

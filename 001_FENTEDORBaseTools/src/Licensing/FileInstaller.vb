@@ -21,8 +21,8 @@ End Namespace
 
 Namespace LicenseData
     ''' <summary>
-    ''' What a licence file holds: Empty when there is none, Undefined when it does not check
-    ''' out, BasicApproved with its items when it does.
+    ''' What a licence file holds: the trial's state when there is none, Undefined when it does
+    ''' not check out, BasicApproved with its items when it does.
     ''' </summary>
     Friend Class LicenseDetails
         Friend ApproveCode As NotificationAction.NotificationKind = NotificationAction.NotificationKind.Empty
@@ -61,7 +61,10 @@ Namespace ClientShell
 
         Friend Shared Sub LoadFile(path As String)
             _details = New LicenseData.LicenseDetails
-            If Not File.Exists(path) Then Return
+            If Not File.Exists(path) Then
+                ReadTrial()
+                Return
+            End If
             Dim settings = Licensing.ActivationLicenseProvider.ReadLicense(File.ReadAllBytes(path))
             If settings Is Nothing Then
                 _details.ApproveCode = NotificationAction.NotificationKind.Undefined
@@ -69,6 +72,24 @@ Namespace ClientShell
                 _details.ApproveCode = NotificationAction.NotificationKind.BasicApproved
                 _details.Items = New SortedList(settings.Cache)
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Without a licence: Empty before the trial's first check, TrialApproved while the trial runs
+        ''' (its days and the days used), Expired once it has ended or its record does not read back.
+        ''' </summary>
+        Private Shared Sub ReadTrial()
+            Try
+                Dim record = Licensing.ActivationLicenseProvider.ReadTrialRecord()
+                If record Is Nothing Then Return
+                _details.IsTrial = True
+                _details.HasExpiration = True
+                _details.ExpirationDays = New Licensing.ActivationLicenseProvider.LicenseSettings().TrialDays
+                _details.DaysPassedSinceConversion = CInt(Math.Floor(Date.UtcNow.Subtract(record.IssuedOn).TotalDays))
+                _details.ApproveCode = If(Licensing.ActivationLicenseProvider.IsTrialOpen(record, _details.ExpirationDays), NotificationAction.NotificationKind.TrialApproved, NotificationAction.NotificationKind.Expired)
+            Catch
+                _details.ApproveCode = NotificationAction.NotificationKind.Expired
+            End Try
         End Sub
 
         Friend Shared Sub LoadLicense(path As String)

@@ -559,7 +559,7 @@ Public Module SunCalendar
 
     ''' <summary>
     ''' Day numbers count from 1331/01/01, which comes out as 0 and which Shamsi2Miladi maps to
-    ''' 1900/01/01. Miladi2Shamsi, ShamsiIncrease and ShamsiDecrease invert this count, so a change
+    ''' 1952/03/20. Miladi2Shamsi, ShamsiIncrease and ShamsiDecrease invert this count, so a change
     ''' here must be matched there.
     ''' </summary>
     Public Function Shamsi2Day(ByVal shdate As String) As Long
@@ -654,9 +654,9 @@ Public Module SunCalendar
         Miladi2Shamsi = ""
 
         If IsDate(mdate) Then
-            ' Whole days since 1900/01/01. Both strings are converted to dates under the current
+            ' Whole days since 1952/03/20. Both strings are converted to dates under the current
             ' culture. Day 0 comes out as 1331/01/01.
-            ndate = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(mdate))
+            ndate = DateDiff(DateInterval.Day, CDate("1952/03/20"), CDate(mdate))
             i = 4
             ' Each pass strips one year of 365 days, and every fourth pass strips one day more, so
             ' four years take 1461 days. The number of passes is the year offset from 1331.
@@ -753,7 +753,7 @@ Public Module SunCalendar
         Miladi2ShamsiLong = ""
 
         If IsDate(mdate) Then
-            ndate = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(mdate))
+            ndate = DateDiff(DateInterval.Day, CDate("1952/03/20"), CDate(mdate))
             i = 4
             While ndate >= 365
                 ndate = ndate - 365
@@ -825,7 +825,7 @@ Public Module SunCalendar
         Dim fd As New DateTime
         ' The base date is parsed with the en-US culture so that it does not depend on the
         ' machine's settings.
-        fd = DateTime.Parse("1900/01/01", New CultureInfo("en-US"))
+        fd = DateTime.Parse("1952/03/20", New CultureInfo("en-US"))
         Dim day As Double
         Shamsi2Miladi = ""
 
@@ -842,7 +842,7 @@ Public Module SunCalendar
     Public Function Shamsi2MiladiD(ByVal shdate As String) As DateTime 'm = miladi (georgian)
 
         Dim fd As New DateTime
-        fd = DateTime.Parse("1900/01/01", New CultureInfo("en-US"))
+        fd = DateTime.Parse("1952/03/20", New CultureInfo("en-US"))
         Dim day As Double
         ' Nothing assigned to a DateTime gives its default value, 01/01/0001, and that is what
         ' invalid text returns.
@@ -1153,7 +1153,7 @@ Public Module SunCalendar
         Dim i As Integer
         shMonth = ""
         shDay = ""
-        year = DateDiff(DateInterval.Day, CDate("1900/01/01"), CDate(DateTime.Now.ToString))
+        year = DateDiff(DateInterval.Day, CDate("1952/03/20"), CDate(DateTime.Now.ToString))
         i = 4
         While year >= 365
             year = year - 365

@@ -20,7 +20,7 @@ Imports Licensing.LicenseChecker
 #End Region
 Namespace Global.Licensing
     Partial Friend Class LicenseChecker
-        Inherits LicenseProvider
+        Inherits System.ComponentModel.LicenseProvider
 
 
         Partial Friend Class LicenseConstants
@@ -86,6 +86,7 @@ Namespace Global.Licensing
             Friend ExpiresOn As DateTime = New DateTime(1700, 1, 1)
             Friend LicenseEdition As Integer
             Friend LicenseCount As Integer
+            Friend ElapsedDays As Integer
             Friend Revision As Integer = 1
             Friend FeatureFlags As ULong
             Friend Tier As Integer

@@ -6,6 +6,7 @@ Imports HostEnvironment
 Imports HostOperations
 Imports HostKind
 Imports StringResources
+Imports Xml = System.Xml
 
 Namespace Global.Licensing
 Partial Friend Class LicenseChecker

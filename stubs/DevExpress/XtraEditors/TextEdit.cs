@@ -99,7 +99,7 @@ namespace DevExpress.XtraEditors
             Rectangle r = DisplayRectangle;
             foreach (Control c in Controls)
             {
-                if (c == editor || !c.Visible) continue;
+                if (c == editor) continue;
                 if (c.Dock == DockStyle.Right) r.Width -= c.Width;
                 else if (c.Dock == DockStyle.Left) { r.X += c.Width; r.Width -= c.Width; }
             }

@@ -52,11 +52,14 @@ namespace DevExpress.XtraLayout
         }
 
         /// <summary>Shows or hides each item's control as the item tree says, and redraws the captions.</summary>
+        private bool applied;
+
         internal void UpdateItems()
         {
             if (initCount > 0 || root == null) return;
             Apply(root, true);
             foreach (BaseLayoutItem item in HiddenItems) Apply(item, false);
+            applied = true;
             Invalidate();
         }
 
@@ -72,7 +75,8 @@ namespace DevExpress.XtraLayout
             else if (item is TabbedControlGroup t) foreach (BaseLayoutItem page in t.TabPages) Apply(page, shown && page == SelectedPage(t));
         }
 
-        /// <summary>Hides a control, or shows again one this layout hid (never one the code hid itself).</summary>
+        /// <summary>Hides a control, or shows again one this layout hid (never one the code hid itself). At the first
+        /// layout the controls of shown items are shown, whatever the designer left in their Visible.</summary>
         private void SetShown(Control c, bool shown)
         {
             if (c == null) return;
@@ -81,7 +85,7 @@ namespace DevExpress.XtraLayout
                 c.Visible = false;
                 hiddenByLayout.Add(c);
             }
-            else if (hiddenByLayout.Remove(c)) c.Visible = true;
+            else if (hiddenByLayout.Remove(c) || !applied) c.Visible = true;
         }
 
         /// <summary>Gives a control the designer left without a Location (e.g. one read from localized resources)

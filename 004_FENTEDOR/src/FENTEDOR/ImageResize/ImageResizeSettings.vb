@@ -38,7 +38,7 @@ Public Class ImageResizeSettings
     Public Function RetrieveAppDataPath() As String
         ' The folder is per user: the roaming AppData folder, then the company name, then the
         ' product name.
-        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), My.Application.Info.CompanyName, My.Application.Info.ProductName)
+        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Global.My.Application.Info.CompanyName, Global.My.Application.Info.ProductName)
     End Function
 
     ''' <summary>

@@ -49,8 +49,8 @@ Partial Public Class frmMain
 
   ''' <summary>
   ''' Computes the target size for a mode from the text boxes. CInt uses banker's rounding, so 50%
-  ''' of 1001 gives 500. Largest side on 4000x3000 with width 1200 gives 1200x900, and a portrait
-  ''' source uses txtHeight instead. Fixed width 800 on 1600x1200 gives 800x600. Non-numeric text
+  ''' of 1001 gives 500. Largest side on 4000x3000 with width 1200 gives 1200x900, and 900x1200
+  ''' for a portrait source. Fixed width 800 on 1600x1200 gives 800x600. Non-numeric text
   ''' makes CInt/CDbl throw.
   ''' </summary>
   Private Function GetImageSize(Mode As ResizeModes, CurrentSize As Size) As Size
@@ -92,7 +92,7 @@ Partial Public Class frmMain
 
         Else
 
-          _NewSize = CInt(txtHeight.Text)
+          _NewSize = CInt(txtWidth.Text)
 
           _CurrentSize = New Size(CInt((CurrentSize.Width * _NewSize) / CurrentSize.Height), _NewSize)
 
@@ -138,7 +138,7 @@ Partial Public Class frmMain
 
     Dim folderPath As String
 
-    folderPath = ""
+    folderPath = "$filename$"
 
     folderPath = folderPath.Replace("$year$", Now.ToString("yyyy"))
     folderPath = folderPath.Replace("$Year$", Now.ToString("yy"))
@@ -265,7 +265,7 @@ Partial Public Class frmMain
 
         _image = ImageTools.Codes.LoadImage(List(x))
 
-        My.Application.DoEvents()
+        Global.My.Application.DoEvents()
 
         If Not _image Is Nothing Then
 
@@ -373,7 +373,7 @@ Partial Public Class frmMain
         ' file gives 100.
         prgProgress.Value = CInt((x + 1) / List.Count * 100)
 
-        My.Application.DoEvents()
+        Global.My.Application.DoEvents()
 
       Catch ex As Exception
 
@@ -391,7 +391,7 @@ Partial Public Class frmMain
 
     DisableProcessing(True)
 
-    My.Application.DoEvents()
+    Global.My.Application.DoEvents()
 
     DialogResult = DialogResult.OK
     Close()
@@ -446,7 +446,7 @@ Partial Public Class frmMain
 
       pbPreview.Image = DirectCast(AppResources.AppResources2.PleaseWait.Clone, Image)
 
-      My.Application.DoEvents()
+      Global.My.Application.DoEvents()
 
       _image = ImageTools.Codes.LoadImage(filename)
 
@@ -566,7 +566,7 @@ Partial Public Class frmMain
     Dim retval As String
     Dim i As Integer
 
-    extension = String.Format(".{0}", btnExt.Text.ToLower)
+    extension = btnExt.Text.ToLower
 
     retval = ""
 
@@ -609,17 +609,25 @@ Partial Public Class frmMain
 
     Else
 
-      Using streamPhoto As IO.Stream = Convertor.StreamFromImage(sourceFile)
-
-        Dim bmpFrame = ReadBitmapFrame(streamPhoto)
-
-        bytes = GetBytes(bmpFrame, btnExt.Text)
-
-        IO.File.WriteAllBytes(targetFile, bytes)
-
-      End Using
+      SaveImageWpf(sourceFile, targetFile)
 
     End If
+
+  End Sub
+
+  ''' <summary>
+  ''' The WPF branch of SaveImage, a method of its own so that the .ico path runs where WPF is
+  ''' missing (the JIT fails on a method that touches WPF types).
+  ''' </summary>
+  Private Sub SaveImageWpf(sourceFile As Image, targetFile As String)
+
+    Using streamPhoto As IO.Stream = Convertor.StreamFromImage(sourceFile)
+
+      Dim bmpFrame = ReadBitmapFrame(streamPhoto)
+
+      IO.File.WriteAllBytes(targetFile, GetBytes(bmpFrame, btnExt.Text))
+
+    End Using
 
   End Sub
 
@@ -635,7 +643,7 @@ Partial Public Class frmMain
 
       Select Case Extention
 
-        Case ".jpg"
+        Case ".png"
 
           Dim pngEncoder As New PngBitmapEncoder
 
@@ -645,7 +653,7 @@ Partial Public Class frmMain
 
           outputBytes = outputStream.ToArray
 
-        Case ".png"
+        Case ".jpg"
 
           Dim jpegEncoder As New JpegBitmapEncoder
 
@@ -1329,7 +1337,7 @@ Partial Public Class frmMain
         ' both times.
         prgConvert.Value = CInt((List.IndexOf(_File) + 1) / List.Count * 100)
 
-        My.Application.DoEvents()
+        Global.My.Application.DoEvents()
 
         If lblStatus.InvokeRequired Then
 

@@ -1,0 +1,25 @@
+Imports FENTEDOR.BaseTools
+
+' Job 10 (the part that runs here): Invoker shows a dialog on an STA thread of its own and returns
+' the dialog's answer.
+Public Class InvokerJobTests
+
+    Private Class RecordingDialog
+        Inherits CommonDialog
+        Public Apartment As Threading.ApartmentState
+        Public Overrides Sub Reset()
+        End Sub
+        Protected Overrides Function RunDialog(hwndOwner As IntPtr) As Boolean
+            Apartment = Threading.Thread.CurrentThread.GetApartmentState()
+            Return True
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub InvokerRunsTheDialogOnAnStaThread()
+        Dim dialog As New RecordingDialog
+        Assert.Equal(DialogResult.OK, New Invoker(dialog).Invoke())
+        Assert.Equal(Threading.ApartmentState.STA, dialog.Apartment)
+    End Sub
+
+End Class
