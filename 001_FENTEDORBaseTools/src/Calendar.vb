@@ -314,7 +314,7 @@ Public Class Calendar
         ' Adds one day per four whole years since 1331. For "1335/01/01", yy = 4 * 365 = 1460 plus
         ' 1 gives 1461. IsKabiseh is then true, so 1 is taken off again, and the result is 1460 +
         ' 1 = 1461.
-        yy = yy + Fix((yy) \ (365) / 4)
+        yy = yy + Fix(((yy) \ (365)) / 4)
         If IsKabiseh(Mid(shdate, 1, 4) + "/01/01") Then
             yy = yy - 1
         End If

@@ -25,4 +25,21 @@ Public Class CalendarJobTests
         Assert.False(SunCalendar.SunCalendar.IsKabiseh(1400))
     End Sub
 
+    <Fact>
+    Public Sub SunCalendarConvertsShamsiToMiladiAcrossLeapYearEnd()
+        Assert.Equal(New DateTime(2000, 3, 20), SunCalendar.SunCalendar.Shamsi2MiladiD("1379/01/01"))
+        Assert.Equal(New DateTime(2021, 3, 20), SunCalendar.SunCalendar.Shamsi2MiladiD("1399/12/30"))
+        Assert.Equal(New DateTime(2021, 3, 21), SunCalendar.SunCalendar.Shamsi2MiladiD("1400/01/01"))
+        Assert.Equal(New DateTime(2022, 3, 20), SunCalendar.SunCalendar.Shamsi2MiladiD("1400/12/29"))
+    End Sub
+
+    <Fact>
+    Public Sub NowCurrentGivesTodaysPersianDateParts()
+        Dim pc As New Globalization.PersianCalendar
+        Dim today As DateTime = DateTime.Now
+        Assert.Equal(pc.GetYear(today), SunCalendar.Now.Current.CurrentYear)
+        Assert.Equal(pc.GetMonth(today).ToString("00"), SunCalendar.Now.Current.CurrentMonth)
+        Assert.Equal(pc.GetDayOfMonth(today).ToString("00"), SunCalendar.Now.Current.CurrentDay)
+    End Sub
+
 End Class

@@ -501,7 +501,7 @@ Public Module SunCalendar
             day = CDbl(Mid(shdate, 9, 2))
             year = year - 1331
             year = year * 365
-            year = year + Fix(year \ 365 / 4)
+            year = year + Fix((year \ 365) / 4)
             If IsKabiseh(Mid(shdate, 1, 4) & "/01/01") Then year = year - 1
             If month <= 6 Then tmp_day1 = month * 31
             If Val(month) >= 7 And Val(month) <= 11 Then
@@ -574,7 +574,7 @@ Public Module SunCalendar
             day = CDbl(Mid(shdate, 9, 2))
             year = year - 1331
             year = year * 365
-            year = year + Fix(year \ 365 / 4)
+            year = year + Fix((year \ 365) / 4)
             If IsKabiseh(Mid(shdate, 1, 4) & "/01/01") Then year = year - 1
             If month <= 6 Then
                 tmp_day1 = month * 31
@@ -1083,7 +1083,7 @@ Public Module SunCalendar
             day = CDbl(Mid(shdate, 9, 2))
             year = year - 1331
             year = year * 365
-            year = year + Fix(year \ 365 / 4)
+            year = year + Fix((year \ 365) / 4)
             If IsKabiseh(Mid(shdate, 1, 4) & "/01/01") Then year = year - 1
             If month <= 6 Then tmp_day1 = month * 31
             If Val(month) >= 7 And Val(month) <= 11 Then

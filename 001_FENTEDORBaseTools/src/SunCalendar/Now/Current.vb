@@ -1010,9 +1010,8 @@ Partial Public Module Current
         Dim As2 As String = ""
         Dim yy As Double
         Dim mm As Double
-        ' Days from the fixed reference date to now. The string literal is converted to a Date
-        ' using the current culture's day and month order.
-        mm = DateDiff("d", "22/9/1931", DateTime.Now.ToString("", EnCulture.DateTimeFormat))
+        ' Days from 1331/01/01 (1952/03/20) to now.
+        mm = DateDiff("d", #3/20/1952#, DateTime.Now)
         Dim i As Integer = 4
         ' Strips whole years: 365 days per pass, plus one extra day every fourth pass. Example: mm
         ' = 1000 becomes 635, then 270, with yy = 2, which is year 1333 before the adjustment
