@@ -233,10 +233,10 @@ Public Class Calendar
                                          JalaliC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
-            nInternalStartDate = DateTime.Parse("3/21/622", New CultureInfo("en-US"))
+            nInternalStartDate = DateTime.Parse("3/20/1952", New CultureInfo("en-US"))
             dblDaysDiff = Shamsi2Day([Date])
             nInternalStartDate = DateAdd(DateInterval.Day, dblDaysDiff, nInternalStartDate)
-            Return fc.ToString("yyyy/MM/dd")
+            Return nInternalStartDate.ToString("yyyy/MM/dd", GregorianC.DateTimeFormat)
         Catch
             Return ""
         End Try
@@ -253,9 +253,9 @@ Public Class Calendar
                                          JalaliC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
-            ' The US culture reads this text as month/day/year, giving 21 March 622 as the base
-            ' for the day count below.
-            nInternalStartDate = DateTime.Parse("3/21/622", New CultureInfo("en-US"))
+            ' The US culture reads this text as month/day/year: 20 March 1952, the day before
+            ' 1331/01/01, day 1 of Shamsi2Day.
+            nInternalStartDate = DateTime.Parse("3/20/1952", New CultureInfo("en-US"))
             dblDaysDiff = Shamsi2Day([Date])
             nInternalStartDate = DateAdd(DateInterval.Day, dblDaysDiff, nInternalStartDate)
             If (i_HijriDiff <> 0) Then

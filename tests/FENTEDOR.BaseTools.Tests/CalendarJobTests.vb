@@ -14,6 +14,15 @@ Public Class CalendarJobTests
     End Sub
 
     <Fact>
+    Public Sub CalendarConvertsJalaliToGregorianAndHijriOnTheYearTurn()
+        Dim cal As New Calendar
+        Assert.Equal("2021/03/20", cal.JalaliToGregorian("1399/12/30"))
+        Assert.Equal("2021/03/21", cal.JalaliToGregorian("1400/01/01"))
+        Assert.Equal("1442/08/07", cal.JalaliToHijri("1399/12/30"))
+        Assert.Equal("1442/08/08", cal.JalaliToHijri("1400/01/01"))
+    End Sub
+
+    <Fact>
     Public Sub SunCalendarConvertsKnownDatesAndLeapYearEnds()
         ' 1399 is a Persian leap year (its last month has 30 days); 1400 is not.
         Assert.Equal("1379/01/01", SunCalendar.SunCalendar.Miladi2Shamsi("2000/03/20"))

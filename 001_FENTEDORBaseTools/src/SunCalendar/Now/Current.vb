@@ -498,7 +498,7 @@ Partial Public Module Current
             dd = Mid(strdate, 9, 2)
             yy = yy - 1331
             yy = (yy * 365)
-            yy = yy + Fix(yy \ 365 / 4)
+            yy = yy + Fix((yy \ 365) / 4)
 
             If (IsKhr4(Mid(strdate, 1, 4) & "/12/30") = True) Then
                 yy = yy - 1
@@ -585,7 +585,7 @@ Partial Public Module Current
             yy = yy - 1331
             yy = (yy * 365)
             ' yy \ 365 recovers the year offset, so this adds the offset divided by 4, truncated.
-            yy = yy + Fix(yy \ 365 / 4)
+            yy = yy + Fix((yy \ 365) / 4)
 
             ' One day less for years that IsKhr4 marks.
             If (IsKhr4(Mid(strDate, 1, 4) & "/12/30") = True) Then
@@ -949,14 +949,14 @@ Partial Public Module Current
         Dim xx As Double
         Dim ss As Double
         Dim hh As Double
-        strDate = splitDate1(strDate) & "/" & splitDate2(strDate) & ""
+        strDate = splitDate1(strDate) & "/" & splitDate2(strDate) & "/" & splitDate3(strDate)
         If (CheckDate(strDate) = True) Then
             yy = Mid(strDate, 1, 4)
             mm = Mid(strDate, 6, 2) - 1
             dd = Mid(strDate, 9, 2)
             yy = yy - 1331
             yy = (yy * 365)
-            yy = yy + Fix(yy \ 365 / 4)
+            yy = yy + Fix((yy \ 365) / 4)
 
             If (IsKhr4(Mid(strDate, 1, 4) & "/12/30") = True) Then
                 yy = yy - 1
