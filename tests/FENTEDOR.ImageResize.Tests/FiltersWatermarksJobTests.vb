@@ -17,14 +17,7 @@ Public Class FiltersWatermarksJobTests
     End Sub
 
     Private Shared Function NewImage(name As String, width As Integer, height As Integer, color As Color) As String
-        Dim file = Path.Combine(Path.GetTempPath(), "mgir-filters-" & Guid.NewGuid().ToString("N") & "-" & name)
-        Using bmp As New Bitmap(width, height)
-            Using g = Graphics.FromImage(bmp)
-                g.Clear(color)
-            End Using
-            bmp.Save(file, Imaging.ImageFormat.Png)
-        End Using
-        Return file
+        Return ResizeJobTests.NewImage(Path.GetTempPath(), "mgir-filters-" & Guid.NewGuid().ToString("N") & "-" & name, width, height, color)
     End Function
 
     <Fact>

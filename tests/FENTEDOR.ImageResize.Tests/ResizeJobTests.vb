@@ -17,7 +17,7 @@ Public Class ResizeJobTests
         Return folder
     End Function
 
-    Private Shared Function NewImage(folder As String, name As String, width As Integer, height As Integer, color As Color) As String
+    Friend Shared Function NewImage(folder As String, name As String, width As Integer, height As Integer, color As Color) As String
         Dim file = Path.Combine(folder, name)
         Using bmp As New Bitmap(width, height)
             Using g = Graphics.FromImage(bmp)
