@@ -52,12 +52,12 @@ namespace DevExpress.XtraBars.Ribbon
             RequestRebuild();
         }
 
-        /// <summary>Rebuilds the tabs and buttons once the current event is over.</summary>
+        /// <summary>Rebuilds the tabs and buttons once the current event is over, unless the ribbon is disposed by then.</summary>
         internal void RequestRebuild()
         {
             if (initCount > 0 || rebuildPending || !IsHandleCreated) return;
             rebuildPending = true;
-            BeginInvoke((Action)Rebuild);
+            BeginInvoke((Action)(() => { if (!IsDisposed) Rebuild(); }));
         }
 
         protected override void OnHandleCreated(EventArgs e)
