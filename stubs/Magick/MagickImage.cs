@@ -1,7 +1,7 @@
 // Stands in for Magick.NET's ImageMagick.MagickImage, MagickGeometry and MagickFormat: only the members
 // the programs call (load from a path or bytes, Thumbnail, Write to a path or a stream, Dispose).
 // System.Drawing does the work; WebP (which GDI+ neither reads nor writes) goes through ImageSharp,
-// and .ico is written as an icon container holding one 32-bit image.
+// and .ico is written as an icon container holding one 32-bit image (from 256 px on, fitted into 256x256 as PNG).
 using System;
 using System.Drawing;
 using System.Drawing.Drawing2D;
@@ -111,11 +111,25 @@ namespace ImageMagick
 
         // ICONDIR, one ICONDIRENTRY (a width or height of 0 there means 256) and one 32-bit DIB image:
         // BITMAPINFOHEADER of double height, BGRA rows bottom-up, then an all-clear 1-bit AND mask.
+        // An entry holds at most 256x256: an image of 256 px or more is fitted into that and stored as a PNG.
         private void WriteIcon(Stream stream)
         {
             int width = _image.Width, height = _image.Height;
+            byte[] png = null;
+            if (width >= 256 || height >= 256)
+            {
+                double scale = Math.Min(256.0 / width, 256.0 / height);
+                width = Math.Max(1, (int)Math.Round(width * scale));
+                height = Math.Max(1, (int)Math.Round(height * scale));
+                using (var fitted = new Bitmap(_image, width, height))
+                using (var buffer = new MemoryStream())
+                {
+                    fitted.Save(buffer, ImageFormat.Png);
+                    png = buffer.ToArray();
+                }
+            }
             int maskStride = (width + 31) / 32 * 4;
-            int dibSize = 40 + width * height * 4 + maskStride * height;
+            int dibSize = png?.Length ?? 40 + width * height * 4 + maskStride * height;
             var writer = new BinaryWriter(stream);
             writer.Write((short)0);
             writer.Write((short)1);
@@ -127,6 +141,12 @@ namespace ImageMagick
             writer.Write((short)32);
             writer.Write(dibSize);
             writer.Write(6 + 16);
+            if (png != null)
+            {
+                writer.Write(png);
+                writer.Flush();
+                return;
+            }
             writer.Write(40);
             writer.Write(width);
             writer.Write(height * 2);
