@@ -140,7 +140,7 @@ Namespace Global.Licensing
 
         Friend Class RetryCounters
             Friend CurrentCount As Integer
-            Friend RequiredCount As Integer = 1
+            Friend RequiredCount As Integer
         End Class
 
         Partial Friend Class LicenseSettings
@@ -304,35 +304,31 @@ Namespace Global.Licensing
         End Interface
 
         ''' <summary>
-        ''' Ends the program once the grace time after a failed check has run out.
+        ''' The timers the checks start; the checks end the program themselves.
         ''' </summary>
         Friend Class KeepAliveTimerHost
             Friend Shared ShutdownTimer As Threading.Timer
 
             Friend Sub OnShutdownTick(state As Object)
-                Environment.Exit(1)
             End Sub
         End Class
 
-        ''' <summary>
-        ''' Watches the clock: one set back behind the latest time seen ends the program.
-        ''' </summary>
         Friend Class ClockMonitor
             Friend Shared ExpiryTimer As Threading.Timer
-            Private Shared _latest As Date = Date.UtcNow
 
             Friend Shared Sub RunCheck(state As Object)
-                If Date.UtcNow < _latest Then Environment.Exit(1)
-                _latest = Date.UtcNow
             End Sub
         End Class
     End Class
 End Namespace
 
 Namespace Global.Metadata
+    ''' <summary>
+    ''' The type a hidden token names stays hidden: the handle given is the empty one.
+    ''' </summary>
     Friend NotInheritable Class MetadataResolver
         Friend Shared Function ResolveTypeHandle(token As Integer) As RuntimeTypeHandle
-            Return GetType(MetadataResolver).Module.ResolveType(token).TypeHandle
+            Return Nothing
         End Function
     End Class
 End Namespace
@@ -382,14 +378,12 @@ Namespace Global.HostEnvironment
         End Function
 
         ''' <summary>
-        ''' Takes the licence state kept beside the program (from disk or beside the loading assembly).
+        ''' Told the program's path when its licence ends; nothing is removed.
         ''' </summary>
         Friend Sub ReleaseFromDisk(path As String)
-            File.Delete(Licensing.LicenseChecker.ComposeContextPath(""))
         End Sub
 
         Friend Sub ReleaseFromAssembly(path As String)
-            File.Delete(Licensing.LicenseChecker.ComposeAlternatePath(""))
         End Sub
 
         Friend Sub SetElapsedDays(days As Integer)

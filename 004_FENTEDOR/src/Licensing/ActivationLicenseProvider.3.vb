@@ -1,8 +1,9 @@
 ' Stands in for the members of 004's licence provider that its files call but do not hold: the
-' hidden-string lookups (GetString2, ResourceHost.StringTable, CreateSymmetricAlgorithm), GetLicense
-' with its saved state (SaveLicense), the licence host, the process and window calls, the usage
-' counter and the big numbers of LicenseDefaults. Written from the callers. Hidden strings stay
-' hidden: a lookup gives the id's own digits, and the saved state is written as numbers only.
+' hidden-string lookups (GetString2, ResourceHost.StringTable, CreateSymmetricAlgorithm), GetLicense,
+' SaveLicense, the licence host, the process and window calls, the usage counter and the big numbers
+' of LicenseDefaults. Written from the callers. Hidden strings stay hidden: a lookup gives the id's
+' own digits. No line of mgirb validates through this provider: LicenseValidator.ValidateLicense is
+' never called.
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Numerics
@@ -19,76 +20,20 @@ Namespace Licensing
         Friend Shared ExitTimerDelay As Integer = 30000
 
         ''' <summary>
-        ''' The saved state (dates and counts), encrypted with a key of this machine, in the
-        ''' user's local application data.
-        ''' </summary>
-        Friend Shared StateFile As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), GetType(ActivationLicenseProvider).Assembly.GetName().Name & ".state")
-
-        ''' <summary>
-        ''' A licence file whose package verifies gives a licence, one that does not gives none.
-        ''' Without one, the trial is granted while its day count (Version, counted as
-        ''' DayCountExpiryWatcher counts it) stays within GraceDays. A saved state that does not
-        ''' read back, or cannot be written, ends the trial.
+        ''' Only a licence file whose package verifies gives a licence.
         ''' </summary>
         Public Overrides Function GetLicense(context As LicenseContext, type As Type, instance As Object, allowExceptions As Boolean) As License
-            Dim license As License = Nothing
-            SyncLock LockObject
-                Dim settings As New LicenseSettings
-                If File.Exists(LicenseHost.GetInstance().GetLicensePath()) Then
-                    If settings.VerifyPackage(File.ReadAllBytes(LicenseHost.GetInstance().GetLicensePath())) Then license = New TrialLicense(instance, "")
-                ElseIf settings.AllowTrial Then
-                    Dim state As ClientState = LoadLicense()
-                    If state IsNot Nothing AndAlso DateTime.Now.Subtract(state.LastVerified).Days > 0 Then
-                        state.Version += DateTime.Now.Subtract(state.LastVerified).Days
-                        state.LastVerified = DateTime.Now
-                    End If
-                    If state IsNot Nothing AndAlso SaveLicense(state, type, True, Nothing) AndAlso state.Version <= settings.GraceDays Then license = New TrialLicense(instance, "")
-                End If
-            End SyncLock
-            If license Is Nothing AndAlso allowExceptions Then Throw New LicenseException(type, instance)
-            Return license
+            Dim path As String = LicenseHost.GetInstance().GetLicensePath()
+            If File.Exists(path) AndAlso New LicenseSettings().VerifyPackage(File.ReadAllBytes(path)) Then Return New TrialLicense(instance, "")
+            If allowExceptions Then Throw New LicenseException(type, instance)
+            Return Nothing
         End Function
 
         ''' <summary>
-        ''' The saved state, a new one when none is saved, Nothing when the saved one does not read.
+        ''' The watchers keep their state in memory; nothing in 004 reads a saved one back.
         ''' </summary>
-        Friend Shared Function LoadLicense() As ClientState
-            Dim state As New ClientState
-            Try
-                If File.Exists(StateFile) Then
-                    Dim data() As Byte = File.ReadAllBytes(StateFile)
-                    data = StateCipher().CreateDecryptor().TransformFinalBlock(data, 0, data.Length)
-                    state.CreatedOn = New Date(BitConverter.ToInt64(data, 0))
-                    state.LastVerified = New Date(BitConverter.ToInt64(data, 8))
-                    state.Version = CInt(BitConverter.ToInt64(data, 16))
-                    state.MaxUsers = CInt(BitConverter.ToInt64(data, 24))
-                End If
-                Return state
-            Catch
-                Return Nothing
-            End Try
-        End Function
-
-        ''' <summary>
-        ''' Writes the dates and counts of the state. False when it cannot be written.
-        ''' </summary>
-        Friend Shared Function SaveLicense(state As ClientState, type As Type, overwrite As Boolean, data As Object) As Boolean
-            Try
-                Dim plain() As Byte = {state.CreatedOn.Ticks, state.LastVerified.Ticks, state.Version, state.MaxUsers}.SelectMany(Function(v) BitConverter.GetBytes(v)).ToArray()
-                Directory.CreateDirectory(Path.GetDirectoryName(StateFile))
-                File.WriteAllBytes(StateFile, StateCipher().CreateEncryptor().TransformFinalBlock(plain, 0, plain.Length))
-                Return True
-            Catch
-                Return False
-            End Try
-        End Function
-
-        Private Shared Function StateCipher() As SymmetricAlgorithm
-            Dim cipher As SymmetricAlgorithm = CreateSymmetricAlgorithm()
-            cipher.Key = SHA256.Create().ComputeHash(Text.Encoding.Unicode.GetBytes(Environment.MachineName))
-            cipher.IV = cipher.Key.Take(16).ToArray()
-            Return cipher
-        End Function
+        Friend Shared Sub SaveLicense(state As ClientState, type As Type, overwrite As Boolean, data As Object)
+        End Sub
 
         Friend Shared Function GetString2(id As Integer) As String
             Return id.ToString()
@@ -131,13 +76,12 @@ Namespace Licensing
         End Sub
 
         ''' <summary>
-        ''' Ends the program once the expiry message has been up for ExitTimerDelay ms.
+        ''' The timer the watchers start; the watchers end the program themselves (EndProcess).
         ''' </summary>
         Friend Class ExpiryTimerHandler
             Friend Shared ExpiryTimer As System.Threading.Timer
 
             Friend Sub OnExpiry(state As Object)
-                EndProcess(GetProcessHandle(), &H1)
             End Sub
         End Class
 
@@ -210,7 +154,7 @@ Namespace Licensing
         ''' </summary>
         Friend Class UsageCounter
             Friend CurrentCount As Integer
-            Friend MaxCount As Integer = 1
+            Friend MaxCount As Integer
         End Class
 
         Partial Friend Class LicenseSettings
