@@ -132,7 +132,7 @@ Partial Public Class frmMainBasic
                 If ucResizeOptions.ResizeMode = mduCodes.ResizeModes.InstaFit Then
                     img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), True)
                 Else
-                    img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), ucResizeOptions.chkRatio.Checked AndAlso ucResizeOptions.LayoutControlItem2.ContentVisible)
+                    img = ImageTools.Resize.ResizeImage(img, CalculateTargetSize(ucResizeOptions.ResizeMode, img.Size), ucResizeOptions.chkRatio.Checked)
                 End If
             End If
             If ucResizeOptions.ResizeMode = mduCodes.ResizeModes.InstaFit Then
@@ -300,14 +300,14 @@ Partial Public Class frmMainBasic
         If bbiEnabled.Checked Then
             ' The setting is stored before the refresh so the handler sees the new value.
             mduCodes.MySettings.ShellMenu = True
-            If Not _IsLoading Then mduCodes.RefreshShellMenuHandler()
+            mduCodes.RefreshShellMenuHandler()
         End If
     End Sub
 
     Private Sub OnShellMenuDisabledClick(sender As Object, e As ItemClickEventArgs) Handles bbiDisabled.CheckedChanged
         If bbiDisabled.Checked Then
             mduCodes.MySettings.ShellMenu = False
-            If Not _IsLoading Then mduCodes.RefreshShellMenuHandler()
+            mduCodes.RefreshShellMenuHandler()
         End If
     End Sub
 

@@ -262,12 +262,12 @@ Partial Public Class frmMainBasic
 
 
                         ' Auto keeps the loaded size. InstaFit always keeps the aspect ratio,
-                        ' whatever chkRatio says; chkRatio counts only in the modes that show it.
+                        ' whatever chkRatio says.
                         If ucResizeOptions.ResizeMode <> ResizeModes.Auto Then
                             If ucResizeOptions.ResizeMode = ResizeModes.InstaFit Then
                                 Photo = FENTEDOR.ImageTools.Resize.ResizeImage(Photo, CalculateTargetSize(ucResizeOptions.ResizeMode, Photo.Size), True)
                             Else
-                                Photo = FENTEDOR.ImageTools.Resize.ResizeImage(Photo, CalculateTargetSize(ucResizeOptions.ResizeMode, Photo.Size), ucResizeOptions.chkRatio.Checked AndAlso ucResizeOptions.LayoutControlItem2.ContentVisible)
+                                Photo = FENTEDOR.ImageTools.Resize.ResizeImage(Photo, CalculateTargetSize(ucResizeOptions.ResizeMode, Photo.Size), ucResizeOptions.chkRatio.Checked)
                             End If
                         Else
 
@@ -396,7 +396,31 @@ Partial Public Class frmMainBasic
 
                         ' The original is moved only after its output has been written. When the
                         ' target path equals the source path, the file stays where it is.
-                        If chkMoveOriginalFiles.Checked Then MoveOriginal(LvItemList(i))
+                        If chkMoveOriginalFiles.Checked Then
+                            Dim OriginalPath As String = GetOriginalPath(txtMoveOriginalTo.Text, LvItemList(i).Path)
+                            Dim NewOriginalFilePath As String = Path.Combine(OriginalPath, LvItemList(i).ItemName)
+                            FileIO.FileSystem.CreateDirectory(OriginalPath)
+                            If NewOriginalFilePath <> LvItemList(i).Path Then
+                                If FileIO.FileSystem.FileExists(NewOriginalFilePath) AndAlso chkOverwiteOrig.Checked = True Then
+                                    FileIO.FileSystem.MoveFile(LvItemList(i).Path, NewOriginalFilePath, True)
+                                ElseIf FileIO.FileSystem.FileExists(NewOriginalFilePath) AndAlso chkOverwiteOrig.Checked = False Then
+                                    ' Without overwrite, a number is put in front of the name
+                                    ' until a free one is found: "0 photo.jpg", then "1
+                                    ' photo.jpg", and so on.
+                                    Dim FileNumber As Integer = 0
+                                    NewOriginalFilePath = Path.Combine(OriginalPath, String.Format("{0} {1}", FileNumber, LvItemList(i).ItemName))
+                                    While FileIO.FileSystem.FileExists(NewOriginalFilePath) = True
+                                        FileNumber += 1
+                                        NewOriginalFilePath = Path.Combine(OriginalPath, String.Format("{0} {1}", FileNumber, LvItemList(i).ItemName))
+                                    End While
+                                    FileIO.FileSystem.MoveFile(LvItemList(i).Path, NewOriginalFilePath, True)
+                                Else
+                                    FileIO.FileSystem.MoveFile(LvItemList(i).Path, NewOriginalFilePath, True)
+                                End If
+                            Else
+
+                            End If
+                        End If
                     End If
                 End If
 
@@ -443,36 +467,6 @@ Partial Public Class frmMainBasic
 
         ChangeMode(True)
         lvItems.RefreshThumb()
-    End Sub
-
-    ''' <summary>
-    ''' Moves one original to the folder chosen in txtMoveOriginalTo; ProcessImages calls it after
-    ''' the file's output was written.
-    ''' </summary>
-    Private Sub MoveOriginal(item As AdvancedListViewItem)
-        Dim OriginalPath As String = GetOriginalPath(txtMoveOriginalTo.Text, item.Path)
-        Dim NewOriginalFilePath As String = Path.Combine(OriginalPath, item.ItemName)
-        FileIO.FileSystem.CreateDirectory(OriginalPath)
-        If NewOriginalFilePath <> item.Path Then
-            If FileIO.FileSystem.FileExists(NewOriginalFilePath) AndAlso chkOverwiteOrig.Checked = True Then
-                FileIO.FileSystem.MoveFile(item.Path, NewOriginalFilePath, True)
-            ElseIf FileIO.FileSystem.FileExists(NewOriginalFilePath) AndAlso chkOverwiteOrig.Checked = False Then
-                ' Without overwrite, a number is put in front of the name
-                ' until a free one is found: "0 photo.jpg", then "1
-                ' photo.jpg", and so on.
-                Dim FileNumber As Integer = 0
-                NewOriginalFilePath = Path.Combine(OriginalPath, String.Format("{0} {1}", FileNumber, item.ItemName))
-                While FileIO.FileSystem.FileExists(NewOriginalFilePath) = True
-                    FileNumber += 1
-                    NewOriginalFilePath = Path.Combine(OriginalPath, String.Format("{0} {1}", FileNumber, item.ItemName))
-                End While
-                FileIO.FileSystem.MoveFile(item.Path, NewOriginalFilePath, True)
-            Else
-                FileIO.FileSystem.MoveFile(item.Path, NewOriginalFilePath, True)
-            End If
-        Else
-
-        End If
     End Sub
 
     Private Sub OnStartClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnResize.Click

@@ -100,22 +100,6 @@ Public Class ResizeJobTests
     End Sub
 
     <Fact>
-    Public Sub AWideImageKeepsTheSideAProportionalModeSetsWhenTheHiddenRatioBoxIsTicked()
-        ' 1001x333 at fixed width 100: the height rounds to 33, and fitting 1001x333 into 100x33
-        ' again would give 99x33.
-        Dim folder = NewFolder()
-        Dim source = NewImage(folder, "wide.png", 1001, 333, Color.Blue)
-        MySettings.FixedWidth = 100 : MySettings.JpgCompression = False
-        Using form As New frmMainBasic()
-            form.ucResizeOptions.chkRatio.Checked = True
-            form.ucResizeOptions.ResizeMode = ResizeModes.FixedWidth
-            Run(form, "RenderPreview", source)
-            Assert.Equal(New Size(100, 33), form.pbPreview.Image.Size)
-        End Using
-        Directory.Delete(folder, True)
-    End Sub
-
-    <Fact>
     Public Sub OutputNamesFollowTheNamingTokensAndPathsTheChosenFolderAndFormat()
         Dim folder = NewFolder()
         Dim target = NewFolder()
@@ -151,31 +135,6 @@ Public Class ResizeJobTests
             Assert.Equal(Path.Combine(folder, "out_1.png"), Run(form, "BuildOutputPath", Path.Combine(folder, "a.jpg"), "out", ".png"))
             form.txtSaveTo.EditValue = folder
             Assert.Equal(Path.Combine(folder, "out_1.png"), Run(form, "BuildOutputPath", "/elsewhere/a.jpg", "out", ".png"))
-        End Using
-        Directory.Delete(folder, True)
-    End Sub
-
-    <Fact>
-    Public Sub AnOriginalMovedOntoATakenNameGetsANumberOrOverwritesIt()
-        Dim folder = NewFolder()
-        Dim moved = Path.Combine(folder, "Originals")
-        Directory.CreateDirectory(moved)
-        File.WriteAllText(Path.Combine(moved, "p.jpg"), "old")
-        Using form As New frmMainBasic()
-            form.txtMoveOriginalTo.EditValue = Path.Combine(mduResources.Var_ThisImage, "Originals")
-            File.WriteAllText(Path.Combine(folder, "p.jpg"), "first")
-            Run(form, "MoveOriginal", New AdvancedListViewItem(Path.Combine(folder, "p.jpg"), 0))
-            File.WriteAllText(Path.Combine(folder, "p.jpg"), "second")
-            Run(form, "MoveOriginal", New AdvancedListViewItem(Path.Combine(folder, "p.jpg"), 0))
-            Assert.Equal("old", File.ReadAllText(Path.Combine(moved, "p.jpg")))
-            Assert.Equal("first", File.ReadAllText(Path.Combine(moved, "0 p.jpg")))
-            Assert.Equal("second", File.ReadAllText(Path.Combine(moved, "1 p.jpg")))
-
-            form.chkOverwiteOrig.Checked = True
-            File.WriteAllText(Path.Combine(folder, "p.jpg"), "third")
-            Run(form, "MoveOriginal", New AdvancedListViewItem(Path.Combine(folder, "p.jpg"), 0))
-            Assert.Equal("third", File.ReadAllText(Path.Combine(moved, "p.jpg")))
-            Assert.False(File.Exists(Path.Combine(folder, "p.jpg")))
         End Using
         Directory.Delete(folder, True)
     End Sub

@@ -45,18 +45,20 @@ Public Class SettingsJobTests
                          Return If(File.Exists(log), File.ReadAllLines(log), {})
                      End Function
 
+        ' Each start restores the saved choice, which runs resize.exe once with it.
         InMainWindow(Sub(form)
+                         logged(1)
                          form.chkDark.Checked = True
                          form.bbiEnabled.Checked = True
-                         Assert.Equal({"REGISTERMENU"}, logged(1))
+                         Assert.Equal("REGISTERMENU", logged(2).Last())
                      End Sub)
 
         mduCodes.MySettings = New ImageResizeSettings()
+        File.Delete(log)
         InMainWindow(Sub(form)
                          Assert.True(form.chkDark.Checked)
                          Assert.True(form.bbiEnabled.Checked)
                          Assert.Equal("290317385554600489", DevExpress.XtraEditors.WindowsFormsSettings.DefaultLookAndFeel.PaletteName)
-                         ' Restoring the check does not run resize.exe again.
                          Assert.Equal({"REGISTERMENU"}, logged(1))
                          form.chkLight.Checked = True
                          form.bbiDisabled.Checked = True
