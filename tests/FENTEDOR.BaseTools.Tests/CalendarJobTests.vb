@@ -5,7 +5,7 @@ Imports FENTEDOR.BaseTools.SunCalendar
 Public Class CalendarJobTests
 
     <Fact>
-    Public Sub CalendarConvertsBetweenGregorianJalaliAndHijri()
+    Public Sub CalendarConvertsGregorianToJalali()
         Dim cal As New Calendar
         Assert.Equal("1379/01/01", cal.GregorianToJalali("2000/03/20"))
         Assert.Equal("1399/12/30", cal.GregorianToJalali("2021-03-20"))

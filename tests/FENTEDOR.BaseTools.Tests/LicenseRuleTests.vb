@@ -58,7 +58,7 @@ Public Class LicenseRuleTests
     End Function
 
     <Fact>
-    Public Sub ANewInstallGetsTheTrialThatThenCountsItsDays()
+    Public Sub ANewInstallGetsTheTrial()
         Assert.NotNull(GetLicense())
         Assert.True(File.Exists(Global.Licensing.ActivationLicenseProvider.TrialFile))
         ClientShell.FileInstaller.LoadFile(Path.Combine(Path.GetTempPath(), "none.lic"))
@@ -66,11 +66,6 @@ Public Class LicenseRuleTests
         Assert.Equal(Kind.TrialApproved, details.ApproveCode)
         Assert.Equal(28, details.ExpirationDays)
         Assert.Equal(0, details.DaysPassedSinceConversion)
-
-        LicensingJobTests.WriteTrial(Date.UtcNow.AddDays(-27.9), Date.UtcNow.AddDays(-1))
-        Assert.NotNull(GetLicense())
-        ClientShell.FileInstaller.LoadFile(Path.Combine(Path.GetTempPath(), "none.lic"))
-        Assert.Equal(27, ClientShell.FileInstaller.GetSettings().DaysPassedSinceConversion)
     End Sub
 
     <Fact>

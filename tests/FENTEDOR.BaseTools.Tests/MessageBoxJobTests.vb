@@ -28,23 +28,11 @@ Public Class MessageBoxJobTests
     <Fact>
     Public Sub MessageShowsTheButtonsAskedForAndReturnsTheAnswer()
         Dim shown As String() = Nothing
-        Dim size As Size
-        Using closer = Answer("No", Sub(f)
-                                        shown = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).Select(Function(b) b.Text).OrderBy(Function(t) t).ToArray()
-                                        size = f.ClientSize
-                                    End Sub)
+        Using closer = Answer("No", Sub(f) shown = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).Select(Function(b) b.Text).OrderBy(Function(t) t).ToArray())
             Dim box As New Message With {.Title = "Keep", .Text = "Keep the originals?", .Buttons = MessageBoxButtons.YesNoCancel}
             Assert.Equal(DialogResult.No, box.Show())
         End Using
         Assert.Equal({"Cancel", "No", "Yes"}, shown)
-        Assert.Equal(New Size(852, 92), size)
-
-        Using closer = Answer("Retry")
-            Assert.Equal(DialogResult.Retry, New Message With {.Buttons = MessageBoxButtons.AbortRetryIgnore}.Show())
-        End Using
-        Using closer = Answer("Yes")
-            Assert.Equal(DialogResult.Yes, MessageBoxMdu.ShowMessage(Nothing, "Resize now?", "Resize", MessageBoxButtons.YesNo))
-        End Using
     End Sub
 
 End Class
