@@ -15,7 +15,7 @@ Public Class Popup
 
     Public Sub Show()
         If _DropDown Is Nothing Then
-            _DropDown = New ToolStripDropDown With {.AutoClose = AutoClose, .DropShadowEnabled = ShowShadow, .Padding = Padding.Empty}
+            _DropDown = New DropDown With {.AutoClose = AutoClose, .DropShadowEnabled = ShowShadow, .Padding = Padding.Empty}
             _DropDown.Items.Add(New ToolStripControlHost(UserControl) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty})
             AddHandler _DropDown.Closed, Sub(s, e) IsVisible = False
             ' Mono leaves the hosted control's window at its old Location unless it is moved first.
@@ -30,4 +30,20 @@ Public Class Popup
         If _DropDown IsNot Nothing Then _DropDown.Close()
         IsVisible = False
     End Sub
+
+    ''' <summary>
+    ''' Mono's ToolStripDropDown.Close, called while the hosted control handles a click, leaves that
+    ''' control holding the mouse (the rest of the click and its moves still reach it, hidden, and
+    ''' change its pick) and the drop-down holding the keyboard (keys typed into the form are
+    ''' dropped); Mono's ToolStrip.OnItemClicked ends that hold.
+    ''' </summary>
+    Private Class DropDown
+        Inherits ToolStripDropDown
+
+        Protected Overrides Sub OnClosed(e As ToolStripDropDownClosedEventArgs)
+            DirectCast(Items(0), ToolStripControlHost).Control.Capture = False
+            OnItemClicked(New ToolStripItemClickedEventArgs(Items(0)))
+            MyBase.OnClosed(e)
+        End Sub
+    End Class
 End Class
