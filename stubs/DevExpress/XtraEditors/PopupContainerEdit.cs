@@ -29,7 +29,7 @@ namespace DevExpress.XtraEditors
             {
                 p.Items.Clear();
                 control.Visible = true;
-                p.Items.Add(new ToolStripControlHost(control) { AutoSize = false, Margin = Padding.Empty, Padding = Padding.Empty });
+                p.Items.Add(new ToolStripControlHost(control) { AutoSize = false, ControlAlign = ContentAlignment.TopLeft, Margin = Padding.Empty, Padding = Padding.Empty });
             }
             Size size = Properties.PopupFormSize.IsEmpty ? control.Size : Properties.PopupFormSize;
             size = new Size(System.Math.Max(size.Width, Properties.PopupFormMinSize.Width), System.Math.Max(size.Height, Properties.PopupFormMinSize.Height));
