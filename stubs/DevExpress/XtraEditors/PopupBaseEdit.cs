@@ -32,8 +32,11 @@ namespace DevExpress.XtraEditors
         private ToolStripDropDown NewPopup()
         {
             ToolStripDropDown p = CreatePopup();
+            var focus = new ClickFocus(p);
+            p.Opened += (s, e) => Application.AddMessageFilter(focus);
             p.Closed += (s, e) =>
             {
+                Application.RemoveMessageFilter(focus);
                 userInput++;
                 try
                 {
@@ -43,6 +46,22 @@ namespace DevExpress.XtraEditors
                 finally { userInput--; }
             };
             return p;
+        }
+
+        /// <summary>While the drop-down is open, a mouse press in it focuses the control pressed, as on a form.</summary>
+        private sealed class ClickFocus : IMessageFilter
+        {
+            private readonly ToolStripDropDown popup;
+
+            public ClickFocus(ToolStripDropDown popup) => this.popup = popup;
+
+            public bool PreFilterMessage(ref Message m)
+            {
+                const int WM_LBUTTONDOWN = 0x201, WM_RBUTTONDOWN = 0x204;
+                Control c = m.Msg == WM_LBUTTONDOWN || m.Msg == WM_RBUTTONDOWN ? Control.FromHandle(m.HWnd) : null;
+                if (c != null && c != popup && popup.Contains(c) && c.CanSelect) c.Focus();
+                return false;
+            }
         }
 
         /// <summary>Makes the drop-down window; called once.</summary>
