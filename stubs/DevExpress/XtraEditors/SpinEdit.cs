@@ -139,6 +139,13 @@ namespace DevExpress.XtraEditors
             }
         }
 
+        protected override void UpdateEditText()
+        {
+            // Text typed and left (Mono's NumericUpDown takes it here on losing focus) is the user's edit.
+            if (UserEdit && !busy && properties != null) ValidateEditText();
+            else base.UpdateEditText();
+        }
+
         protected override void OnMouseWheel(MouseEventArgs e)
         {
             if (properties.AllowMouseWheel) base.OnMouseWheel(e);
