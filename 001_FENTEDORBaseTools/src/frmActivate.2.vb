@@ -7,7 +7,7 @@ Imports Utilities
 Partial Public Class frmActivate
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private _engine As TelvaLinSecurityEngine
+    Private _engine As TelvaLinSecurityEngine = Security.SecurityObject
     Private _activationCode As String
 
     Public SoftwareName As String
@@ -17,6 +17,7 @@ Partial Public Class frmActivate
     Private Sub btnCreateRequest_Click(e As Object, h As EventArgs) Handles btnCreateRequest.Click
 
         If IsEntriesValid() = False Then Return
+        _activationCode = txt_0_Serial.Text
 
         Dim sbBuyerInfo As New System.Text.StringBuilder
         Dim pstrInfoFileConctents As String = ""
@@ -139,7 +140,7 @@ Partial Public Class frmActivate
         Control.CheckForIllegalCrossThreadCalls = False
         lstOffers.Items.Clear()
         Dim sw As New Stopwatch
-        Dim pstrListContent As String = Await Communications.PHP_Async(LicenseCodes.Brand.GetOffersLink(), "InfoType=GETBASELIST", "")
+        Dim pstrListContent As String = Await Communications.PHP_Async(LicenseCodes.Brand.GetOffersLink(), "POST", "InfoType=GETBASELIST")
         If pstrListContent.ToLower.Contains("mailto") Then
             Me._offers.Parse(pstrListContent)
         ElseIf pstrListContent.Contains("Error 404") Then

@@ -210,6 +210,7 @@ Partial Public Class frmActivate
         ' This is called directly so the two activation buttons match the checkbox's initial
         ' state.
         AgreementCheckedChanged(Nothing, Nothing)
+        GetTheList()
     End Sub
 #End Region
 

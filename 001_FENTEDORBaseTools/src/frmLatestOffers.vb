@@ -71,7 +71,7 @@ Public Class frmLatestOffers
 
         Dim swTotal As New Stopwatch()
         Dim strContent As String
-        strContent = Await Communications.PHP_Async(LicenseCodes.Brand.GetOffersLink, "back=true", "")
+        strContent = Await Communications.PHP_Async(LicenseCodes.Brand.GetOffersLink, "POST", "back=true")
 
         ' A reply is used only if it contains a marker text; otherwise the built-in offers are
         ' parsed.

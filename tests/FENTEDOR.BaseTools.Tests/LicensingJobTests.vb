@@ -152,4 +152,44 @@ Public Class LicensingJobTests
         Assert.Equal({"49336", "49352"}, _texts)
     End Sub
 
+    <Fact>
+    Public Sub ActivateListsTheOffersOfTheServer()
+        Using frm As New frmActivate
+            frm.Show()
+            PumpUntil(Function() frm.lstOffers.Items.Count > 0)
+            Assert.Equal(2, frm.lstOffers.Items.Count)
+        End Using
+        Assert.Contains("POST /downloads/baseoffers.pdf InfoType=GETBASELIST", _server.Requests)
+    End Sub
+
+    <Fact>
+    Public Sub CreateRequestWritesTheRequestEncryptedWithTheSerial()
+        Dim request = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".bin")
+        Using frm As New frmActivate
+            frm.Show()
+            frm.rbOffline.Checked = True
+            frm.chkAgreement.Checked = True
+            frm.txt_0_Serial.Text = "ABCD-BAS-1234-5678"
+            frm.txt_1_title.Text = "Ms"
+            frm.txt_2_FirstName.Text = "Jane"
+            frm.txt_3_LastName.Text = "Doe"
+            frm.txt_4_Country.Text = "Germany"
+            frm.txt_5_Email.Text = "jane.doe@example-company.com"
+            Using driver = Drive(Function()
+                                     For Each dialog In Application.OpenForms.Cast(Of Form)().ToList()
+                                         Dim name = MessageBoxJobTests.AllControls(dialog).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text.EndsWith("_Request"))
+                                         If name Is Nothing Then Continue For
+                                         name.Text = request
+                                         dialog.BeginInvoke(New Action(AddressOf MessageBoxJobTests.AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text.Contains("Save")).PerformClick))
+                                         Return True
+                                     Next
+                                     Return False
+                                 End Function)
+                frm.btnCreateRequest.PerformClick()
+            End Using
+        End Using
+        Assert.DoesNotContain("Jane", File.ReadAllText(request))
+        Assert.Contains("FirstName: Jane", Security.Decrypt(File.ReadAllText(request), "ABCD-BAS-1234-5678"))
+    End Sub
+
 End Class
