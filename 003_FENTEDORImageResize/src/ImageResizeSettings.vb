@@ -23,7 +23,7 @@ Imports FENTEDOR.DataBase
     Public Property LvViewMode As DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle
     Public Property DarkMode As Boolean
     Public Property ResizeMode As Integer
-    Public Property IconSize As String
+    Public Property IconSize As String = "64 x 64"
     Public Property Filter As Integer
     Public Property FilterValue As Integer
     Public Property ShowOutputPreview As Boolean
@@ -32,8 +32,8 @@ Imports FENTEDOR.DataBase
     Public Property DefaultMoveTo As String
     Public Property OverwriteOriginal As Boolean
     Public Property ShellMenu As Boolean
-    Public Property NamingFormat As String
-    Public Property DefaultFormat As String
+    Public Property NamingFormat As String = "%n%"
+    Public Property DefaultFormat As String = "*get original format*"
     Public Property Outputs As New List(Of String)
     Public Property ExitWhenFinished As Boolean
     Public Property WatermarkTextOptions As New WatermarkText

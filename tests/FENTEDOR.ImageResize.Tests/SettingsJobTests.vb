@@ -72,6 +72,19 @@ Public Class SettingsJobTests
     End Sub
 
     <Fact>
+    Public Sub WithNothingSavedARunNamesTheFileAfterTheOriginalAndIconModeHasASize()
+        FENTEDOR.DataBase.Transactions.SaveOptions("ResizeOptions", "")
+        mduCodes.MySettings = New ImageResizeSettings()
+        InMainWindow(Sub(form)
+                         Dim run = Function(method As String, args As Object()) GetType(frmMainBasic).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)
+                         Dim name = run("BuildOutputFileName", {"/nowhere/photo.jpg", 1, New Size(400, 300)})
+                         Assert.Equal("/nowhere/photo.jpg", run("BuildOutputPath", {"/nowhere/photo.jpg", name, form.txtFormat.Text}))
+                         form.ucResizeOptions.ResizeMode = ResizeModes.IconSize
+                         Assert.Equal(New Size(64, 64), run("CalculateTargetSize", {form.ucResizeOptions.ResizeMode, New Size(400, 300)}))
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub OutputOptionsNameTheFileAndAreBackAfterARestart()
         InMainWindow(Sub(form)
                          WhenShown(Of frmOutputOptions)(Sub(dialog)
