@@ -322,6 +322,7 @@ Public Class frmConvertor
         ' Abort lets the caller tell this exit apart from Close (Cancel) and from a finished run
         ' with chkClose checked (OK).
         DialogResult = Windows.Forms.DialogResult.Abort
+        mduCodes.ImageFiles.AddRange(Items)
         Close()
     End Sub
 

@@ -142,10 +142,10 @@ Partial Public Class frmMainBasic
                 End If
             Next
 
-            ' Answering Yes clears the current list before the dropped files are added; answering
-            ' No keeps it.
+            ' Answering No clears the current list before the dropped files are added; answering
+            ' Yes keeps it.
             If _selectedFiles.Count > 0 Then
-                If MessageBoxMdu.ShowMessage(Me, "Keep the previous entries in list ?", "Image Resize", MessageBoxButtons.YesNo) = DialogResult.Yes Then
+                If MessageBoxMdu.ShowMessage(Me, "Keep the previous entries in list ?", "Image Resize", MessageBoxButtons.YesNo) = DialogResult.No Then
                     _selectedFiles.Clear()
                     lvItems.ClearItems()
                 Else

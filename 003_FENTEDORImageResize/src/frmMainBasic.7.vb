@@ -367,6 +367,8 @@ Partial Public Class frmMainBasic
                 chkLarge.Checked = True
             Case DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.ExtraLarge
                 chkExtraLarge.Checked = True
+            Case DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Tiles
+                chkTiles.Checked = True
         End Select
         ' The saved theme and Explorer menu choice are checked again (their handlers run).
         If MySettings.DarkMode Then chkDark.Checked = True Else chkLight.Checked = True

@@ -104,9 +104,17 @@ Public Class FileListJobTests
             timer.Start()
             Run(app, "MyApplication_Startup", app, New ApplicationServices.StartupEventArgs(New System.Collections.ObjectModel.ReadOnlyCollection(Of String)({list})))
         End Using
-        ' Back here means the main window comes next; the edition is the one lt.dat ships with.
+        ' Back here means the main window comes next, listing the converter's files; the edition is
+        ' the one lt.dat ships with.
         Assert.Equal(1, seen)
         Assert.Equal(LicenseCodes.SoftwareEdition.Personal, LicenseCodes.CurrentSoftwareEdition)
+        Using form As New frmMainBasic()
+            form.Show()
+            WaitFor(Function() Not form._IsLoading)
+            Assert.Equal({"a.png"}, form.lvItems.ListItems().Select(Function(i) i.ItemName()).ToArray())
+            form.Close()
+        End Using
+        mduCodes.ImageFiles.Clear()
         Directory.Delete(folder, True)
     End Sub
 
@@ -148,9 +156,11 @@ Public Class FileListJobTests
             form.Show()
             WaitFor(Function() Not form._IsLoading)
             Dim lv = form.lvItems
-            ' A drop of a file and a folder adds the images (the folder's top level).
-            Dim drop As New DataObject(DataFormats.FileDrop, New String() {a, b, Path.Combine(folder, "drop")})
-            Run(form, "OnDragDrop", lv, New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            ' A drop of files, then of a folder, adds the images (the folder's top level); asked whether
+            ' to keep the previous entries, Yes keeps them.
+            Dim drop = Sub(paths As String()) Run(form, "OnDragDrop", lv, New DragEventArgs(New DataObject(DataFormats.FileDrop, paths), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            drop({a, b})
+            Answering({DialogResult.Yes}, Sub() drop({Path.Combine(folder, "drop")}))
             Assert.Equal({"a.png", "b.bmp", "c.gif"}, lv.ListItems().Select(Function(i) i.ItemName()).ToArray())
 
             ' The selected image is shown in the preview.
@@ -175,17 +185,17 @@ Public Class FileListJobTests
             Run(form, "OnInvertCheckClick", Nothing, Nothing)
             Assert.False(lv.HasCheckedItems())
 
-            ' A view size is kept in the settings and back after a restart.
-            form.chkLarge.Checked = True
-            Assert.Equal(DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Large, lv.ViewMode)
+            ' The view is kept in the settings and back after a restart.
+            form.chkTiles.Checked = True
+            Assert.Equal(DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Tiles, lv.ViewMode)
             form.Close()
         End Using
         mduCodes.MySettings = New ImageResizeSettings()
         Using form As New frmMainBasic()
             form.Show()
             WaitFor(Function() Not form._IsLoading)
-            Assert.True(form.chkLarge.Checked)
-            Assert.Equal(DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Large, form.lvItems.ViewMode)
+            Assert.True(form.chkTiles.Checked)
+            Assert.Equal(DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Tiles, form.lvItems.ViewMode)
             form.Close()
         End Using
         Directory.Delete(folder, True)
