@@ -1,5 +1,6 @@
 // Stand-in for DevExpress.XtraLayout.BaseLayoutItem (DevExpress is not served): a cell of a LayoutControl's tree
-// (Location/Size inside its group); a Visibility change makes the LayoutControl show or hide the controls.
+// (Location/Size inside its group); a Visibility change makes the LayoutControl show or hide the controls and lay
+// them out again.
 using System.ComponentModel;
 using System.Drawing;
 using DevExpress.XtraLayout.Utils;

@@ -1,11 +1,15 @@
-// Stand-in for DevExpress.XtraLayout.LayoutControl (DevExpress is not served): a panel in which the controls keep
-// their designer Location and Size. It shows and hides them by their items' Visibility / ContentVisible (and their
-// groups' Visibility / Expanded, tabbed groups' selected page, HiddenItems) and draws the item captions, group
-// caption bars (click to expand or collapse) and tab rows (click to select) from the Root item tree.
+// Stand-in for DevExpress.XtraLayout.LayoutControl (DevExpress is not served): a panel that lays its controls out
+// from the Root item tree. A group's items fall into rows (or columns) by their designer Location and Size, scaled
+// with the form's font; hidden items and collapsed groups take no room; room left over goes to empty space or to the
+// items that grow, room missing is taken from empty space, then from the items that shrink (the rest is scrolled
+// when AutoScroll). It shows and hides the controls by their items' Visibility / ContentVisible (and their groups'
+// Visibility / Expanded, tabbed groups' selected page, HiddenItems) and draws the item captions, group caption bars
+// (click to expand or collapse) and tab rows (click to select).
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using System.Windows.Forms;
 using DevExpress.Utils;
 
@@ -16,14 +20,19 @@ namespace DevExpress.XtraLayout
         private const int HeaderHeight = 22;
         private readonly HashSet<Control> hiddenByLayout = new HashSet<Control>();
         private readonly List<KeyValuePair<Rectangle, Action>> hotSpots = new List<KeyValuePair<Rectangle, Action>>();
+        private readonly Dictionary<BaseLayoutItem, Rectangle> cells = new Dictionary<BaseLayoutItem, Rectangle>();
         private LayoutControlGroup root;
         private int initCount;
+        private bool arranging;
+        /// <summary>The form's font scaling, which the designer sizes of the items take as the controls do.</summary>
+        private SizeF scale = new SizeF(1, 1);
 
         public LayoutControl()
         {
             HiddenItems = new LayoutItemCollection(null);
             DoubleBuffered = true;
             ResizeRedraw = true;
+            AutoScroll = true;
         }
 
         public LayoutControlGroup Root
@@ -51,7 +60,7 @@ namespace DevExpress.XtraLayout
             UpdateItems();
         }
 
-        /// <summary>Shows or hides each item's control as the item tree says, and redraws the captions.</summary>
+        /// <summary>Shows or hides each item's control as the item tree says, lays the items out and redraws the captions.</summary>
         private bool applied;
 
         internal void UpdateItems()
@@ -60,17 +69,14 @@ namespace DevExpress.XtraLayout
             Apply(root, true);
             foreach (BaseLayoutItem item in HiddenItems) Apply(item, false);
             applied = true;
+            Arrange();
             Invalidate();
         }
 
         private void Apply(BaseLayoutItem item, bool shown)
         {
             shown &= item.IsShown;
-            if (item is LayoutControlItem li)
-            {
-                if (li.Control != null && li.Control.Parent == this && li.Control.Location == Point.Empty && li.Control.Dock == DockStyle.None) Place(li);
-                SetShown(li.Control, shown && li.ContentVisible);
-            }
+            if (item is LayoutControlItem li) SetShown(li.Control, shown && li.ContentVisible);
             else if (item is LayoutControlGroup g) foreach (BaseLayoutItem child in g.Items) Apply(child, shown && g.Expanded);
             else if (item is TabbedControlGroup t) foreach (BaseLayoutItem page in t.TabPages) Apply(page, shown && page == SelectedPage(t));
         }
@@ -88,38 +94,228 @@ namespace DevExpress.XtraLayout
             else if (hiddenByLayout.Remove(c) || !applied) c.Visible = true;
         }
 
-        /// <summary>Gives a control the designer left without a Location (e.g. one read from localized resources)
-        /// the bounds its item's cell leaves after the item's padding and caption.</summary>
-        private void Place(LayoutControlItem item)
+        /// <summary>Lays the Root tree out over the client area, or over the room its items need at the least
+        /// (scrolled when AutoScroll).</summary>
+        private void Arrange()
         {
-            Rectangle r = AbsoluteBounds(item);
-            r = Rectangle.FromLTRB(r.Left + item.Padding.Left, r.Top + item.Padding.Top, r.Right - item.Padding.Right, r.Bottom - item.Padding.Bottom);
-            if (item.TextVisible && !string.IsNullOrEmpty(item.Text))
+            if (initCount > 0 || root == null || arranging) return;
+            arranging = true;
+            // Twice: a scroll bar the first pass shows or hides changes the room (in the display rectangle under Mono).
+            for (int pass = 0; pass < 2; pass++)
             {
-                Size text = item.TextSize.IsEmpty ? TextRenderer.MeasureText(item.Text, Font) : item.TextSize;
-                if (item.TextLocation == Locations.Top) r = Rectangle.FromLTRB(r.Left, r.Top + text.Height + 2, r.Right, r.Bottom);
-                else if (item.TextLocation == Locations.Right) r.Width -= text.Width + item.TextToControlDistance;
-                else r = Rectangle.FromLTRB(r.Left + text.Width + item.TextToControlDistance, r.Top, r.Right, r.Bottom);
+                var room = new Size(Math.Min(ClientSize.Width, DisplayRectangle.Width), Math.Min(ClientSize.Height, DisplayRectangle.Height));
+                int floor = AutoScroll ? 2 : 3;
+                var r = new Rectangle(0, 0, Math.Max(room.Width, Measure(root, false).Sizes[floor]), Math.Max(room.Height, Measure(root, true).Sizes[floor]));
+                if (AutoScroll) AutoScrollMinSize = new Size(r.Width > room.Width ? r.Width : 0, r.Height > room.Height ? r.Height : 0);
+                cells.Clear();
+                ArrangeItem(root, r);
             }
-            if (r.Width > 0 && r.Height > 0) item.Control.Bounds = r;
+            arranging = false;
         }
 
-        /// <summary>Where an item lies in this control: its Location inside its parent's content area.</summary>
-        private Rectangle AbsoluteBounds(BaseLayoutItem item)
+        /// <summary>What a run of items asks along one axis: its sizes (designer size; when its empty space items
+        /// give room; when its items shrink to their constraints; when the hosted controls shrink to their
+        /// MinimumSize), and whether it (or an empty space item in it) takes more room.</summary>
+        private struct Extent
         {
-            Point o = item.ParentItem == null ? Point.Empty : ContentOrigin(item.ParentItem);
-            return new Rectangle(o.X + item.Location.X, o.Y + item.Location.Y, item.Size.Width, item.Size.Height);
+            public bool Shown, Grows, SpaceGrows;
+            public int[] Sizes;
         }
 
-        /// <summary>Where a group's (or tabbed group's selected page's) items start: inside its padding, border, caption or tabs.</summary>
+        /// <summary>Splits a group's items into rows (or, failing a full-width cut, columns) from their designer
+        /// Location/Size; null for one item.</summary>
+        private static List<List<BaseLayoutItem>> Split(IList<BaseLayoutItem> items, out bool rows)
+        {
+            rows = true;
+            if (items.Count < 2) return null;
+            foreach (bool r in new[] { true, false })
+            {
+                rows = r;
+                var parts = new List<List<BaseLayoutItem>>();
+                int end = int.MinValue;
+                foreach (BaseLayoutItem item in items.OrderBy(i => r ? i.Location.Y : i.Location.X))
+                {
+                    if ((r ? item.Location.Y : item.Location.X) >= end) parts.Add(new List<BaseLayoutItem>());
+                    parts[parts.Count - 1].Add(item);
+                    end = Math.Max(end, r ? item.Location.Y + item.Size.Height : item.Location.X + item.Size.Width);
+                }
+                if (parts.Count > 1) return parts;
+            }
+            return items.OrderBy(i => i.Location.Y).Select(i => new List<BaseLayoutItem> { i }).ToList();
+        }
+
+        /// <summary>A run's extent: parts laid along the axis add up, parts side by side take the largest and grow
+        /// only if all grow.</summary>
+        private Extent Measure(IList<BaseLayoutItem> items, bool vertical)
+        {
+            List<List<BaseLayoutItem>> parts = Split(items, out bool rows);
+            if (parts == null) return items.Count == 0 ? new Extent { Sizes = new int[4] } : Measure(items[0], vertical);
+            var e = new Extent { Sizes = new int[4] };
+            foreach (List<BaseLayoutItem> part in parts)
+            {
+                Extent p = Measure(part, vertical);
+                if (!p.Shown) continue;
+                if (rows == vertical)
+                {
+                    for (int i = 0; i < 4; i++) e.Sizes[i] += p.Sizes[i];
+                    e.Grows |= p.Grows;
+                    e.SpaceGrows |= p.SpaceGrows;
+                }
+                else
+                {
+                    for (int i = 0; i < 4; i++) e.Sizes[i] = Math.Max(e.Sizes[i], p.Sizes[i]);
+                    e.Grows = p.Grows && (e.Grows || !e.Shown);
+                    e.SpaceGrows = e.Grows && (e.SpaceGrows || p.SpaceGrows);
+                }
+                e.Shown = true;
+            }
+            return e;
+        }
+
+        /// <summary>A hidden item takes no room, a collapsed group its caption bar, a group its items and frame; a
+        /// cell its (scaled) designer size within its constraints or its control's limits, fixed for a one-line
+        /// editor and across a splitter.</summary>
+        private Extent Measure(BaseLayoutItem item, bool vertical)
+        {
+            if (!item.IsShown) return new Extent { Sizes = new int[4] };
+            Size chrome = Chrome(item, out IList<BaseLayoutItem> content);
+            if (content != null)
+            {
+                if (vertical && item is LayoutControlGroup g && !g.Expanded) return new Extent { Shown = true, Sizes = new[] { HeaderHeight, HeaderHeight, HeaderHeight, HeaderHeight } };
+                Extent e = Measure(content, vertical);
+                int c = vertical ? chrome.Height : chrome.Width;
+                return new Extent { Shown = true, Grows = e.Grows, SpaceGrows = e.SpaceGrows, Sizes = e.Sizes.Select(x => x + c).ToArray() };
+            }
+            int size = Scaled(item.Size, vertical);
+            Control control = (item as LayoutControlItem)?.Control;
+            int pad = vertical ? item.Padding.Top + item.Padding.Bottom : item.Padding.Left + item.Padding.Right;
+            int min = 0, max = 0, hosted = 0;
+            if (item.SizeConstraintsType == SizeConstraintsType.Custom)
+            {
+                min = Scaled(item.MinSize, vertical);
+                max = Scaled(item.MaxSize, vertical);
+            }
+            else if (control != null)
+            {
+                min = pad + (!vertical && control is Label ? TextRenderer.MeasureText(control.Text, control.Font).Width : 0);
+                hosted = pad + Along(control.MinimumSize, vertical);
+                max = Along(control.MaximumSize, vertical) > 0 ? pad + Along(control.MaximumSize, vertical) : 0;
+            }
+            if (max > 0) size = Math.Min(size, max);
+            if (item is SplitterItem && size < Scaled(item.Size, !vertical) || vertical && (control is CheckBox || control is Label || control is UpDownBase || control is XtraEditors.TextEdit t && !t.Multiline)) min = max = size;
+            hosted = Math.Min(hosted, size);
+            min = Math.Min(Math.Max(min, hosted), size);
+            bool grows = max == 0;
+            return new Extent { Shown = true, Grows = grows, SpaceGrows = grows && item is EmptySpaceItem, Sizes = new[] { size, item is EmptySpaceItem ? min : size, hosted > pad ? size : min, min } };
+        }
+
+        private int Scaled(Size size, bool vertical) => (int)Math.Round(vertical ? size.Height * scale.Height : size.Width * scale.Width);
+
+        private static int Along(Size size, bool vertical) => vertical ? size.Height : size.Width;
+
+        /// <summary>The room a group's (or tabbed group's) frame, caption or tabs take round its content
+        /// (null for a cell); the content starts at Chrome's left/top part, see ContentOrigin.</summary>
+        private Size Chrome(BaseLayoutItem item, out IList<BaseLayoutItem> content)
+        {
+            content = null;
+            if (item is TabbedControlGroup t)
+            {
+                LayoutControlGroup page = SelectedPage(t);
+                content = page == null ? new BaseLayoutItem[0] : new BaseLayoutItem[] { page };
+                return new Size(t.Padding.Left + t.Padding.Right + 6, t.Padding.Top + t.Padding.Bottom + HeaderHeight + 3);
+            }
+            if (!(item is LayoutControlGroup g)) return Size.Empty;
+            content = g.Items;
+            Point o = ContentOrigin(g);
+            bool framed = IsFramed(g);
+            return new Size(o.X + g.Padding.Right + (framed ? 3 : 0), o.Y + g.Padding.Bottom + (framed ? 3 : 0));
+        }
+
+        /// <summary>Where a group's (or tabbed group's) items start from its top left: inside its padding, border,
+        /// caption or tabs.</summary>
         private Point ContentOrigin(BaseLayoutItem container)
         {
-            Rectangle b = AbsoluteBounds(container);
-            if (container is TabbedControlGroup t) return new Point(b.X + t.Padding.Left + 3, b.Y + t.Padding.Top + HeaderHeight + 3);
+            if (container is TabbedControlGroup t) return new Point(t.Padding.Left + 3, t.Padding.Top + HeaderHeight + 3);
             var g = (LayoutControlGroup)container;
             bool framed = IsFramed(g);
-            return new Point(b.X + g.Padding.Left + (framed ? 3 : 0), b.Y + g.Padding.Top + (framed ? (g.TextVisible ? HeaderHeight + 2 : 3) : 0));
+            return new Point(g.Padding.Left + (framed ? 3 : 0), g.Padding.Top + (framed ? (g.TextVisible ? HeaderHeight + 2 : 3) : 0));
         }
+
+        /// <summary>Gives each shown part of a run its designer size, then the room left over to the parts that
+        /// grow, or the room missing first from empty space, then from the parts that can shrink.</summary>
+        private void Arrange(IList<BaseLayoutItem> items, Rectangle r)
+        {
+            List<List<BaseLayoutItem>> parts = Split(items, out bool rows);
+            if (parts == null)
+            {
+                if (items.Count == 1) ArrangeItem(items[0], r);
+                return;
+            }
+            Extent[] e = parts.Select(p => Measure(p, rows)).ToArray();
+            int[] sizes = e.Select(p => p.Sizes[0]).ToArray();
+            int extra = (rows ? r.Height : r.Width) - sizes.Sum();
+            bool space = e.Any(p => p.SpaceGrows);
+            if (extra > 0) Share(sizes, i => (space ? e[i].SpaceGrows : e[i].Grows) ? Math.Max(1, e[i].Sizes[0]) : 0, extra);
+            for (int step = 1; step < 4 && extra < 0; step++)
+            {
+                int give = Math.Min(-extra, e.Sum(p => p.Sizes[step - 1] - p.Sizes[step]));
+                Share(sizes, i => e[i].Sizes[step - 1] - e[i].Sizes[step], -give);
+                extra += give;
+            }
+            int pos = rows ? r.Y : r.X;
+            for (int i = 0; i < parts.Count; i++)
+            {
+                if (!e[i].Shown) continue;
+                Arrange(parts[i], rows ? new Rectangle(r.X, pos, r.Width, sizes[i]) : new Rectangle(pos, r.Y, sizes[i], r.Height));
+                pos += sizes[i];
+            }
+        }
+
+        /// <summary>Adds amount to sizes in proportion to the weights.</summary>
+        private static void Share(int[] sizes, Func<int, int> weight, int amount)
+        {
+            long total = 0, sum = 0;
+            for (int i = 0; i < sizes.Length; i++) total += weight(i);
+            for (int i = 0, done = 0; i < sizes.Length && total > 0; i++)
+            {
+                sum += weight(i);
+                int next = (int)(amount * sum / total);
+                sizes[i] += next - done;
+                done = next;
+            }
+        }
+
+        /// <summary>Records an item's cell, lays a group's items out inside its frame and puts a cell's control in
+        /// the room its padding and caption leave.</summary>
+        private void ArrangeItem(BaseLayoutItem item, Rectangle r)
+        {
+            cells[item] = r;
+            Size chrome = Chrome(item, out IList<BaseLayoutItem> content);
+            if (content != null)
+            {
+                if (item is LayoutControlGroup g && !g.Expanded) return;
+                Point o = ContentOrigin(item);
+                Arrange(content, new Rectangle(r.X + o.X, r.Y + o.Y, r.Width - chrome.Width, r.Height - chrome.Height));
+                return;
+            }
+            if (!(item is LayoutControlItem li) || li.Control == null || li.Control.Parent != this || li.Control.Dock != DockStyle.None) return;
+            r = Rectangle.FromLTRB(r.Left + li.Padding.Left, r.Top + li.Padding.Top, r.Right - li.Padding.Right, r.Bottom - li.Padding.Bottom);
+            if (li.TextVisible && !string.IsNullOrEmpty(li.Text))
+            {
+                int width = CaptionWidth(li) + li.TextToControlDistance;
+                if (li.TextLocation == Locations.Top) r = Rectangle.FromLTRB(r.Left, r.Top + TextRenderer.MeasureText(li.Text, Font).Height + 2, r.Right, r.Bottom);
+                else if (li.TextLocation == Locations.Right) r.Width -= width;
+                else r = Rectangle.FromLTRB(r.Left + width, r.Top, r.Right, r.Bottom);
+            }
+            r.Offset(AutoScrollPosition);
+            // A label that wraps to its width keeps the height it takes.
+            bool fits = (li.Control as XtraEditors.LabelControl)?.AutoSizeMode == XtraEditors.LabelAutoSizeMode.Vertical;
+            li.Control.SetBounds(r.X, r.Y, Math.Max(0, r.Width), Math.Max(0, r.Height), fits ? BoundsSpecified.Location | BoundsSpecified.Width : BoundsSpecified.All);
+        }
+
+        /// <summary>An item's caption width: the text's own when AutoSize, else its (scaled) TextSize if set.</summary>
+        private int CaptionWidth(LayoutControlItem item) =>
+            item.TextSize.Width > 0 && item.TextAlignMode != TextAlignModeItem.AutoSize ? Scaled(item.TextSize, false) : TextRenderer.MeasureText(item.Text, Font).Width;
 
         private bool IsFramed(LayoutControlGroup group) => group.GroupBordersVisible && group != root && !(group.ParentItem is TabbedControlGroup);
 
@@ -140,8 +336,8 @@ namespace DevExpress.XtraLayout
         /// <summary>Draws an item and its children.</summary>
         private void Paint(Graphics g, BaseLayoutItem item)
         {
-            if (!item.IsShown) return;
-            Rectangle bounds = AbsoluteBounds(item);
+            if (!item.IsShown || !cells.TryGetValue(item, out Rectangle bounds)) return;
+            bounds.Offset(AutoScrollPosition);
             if (item is LayoutControlItem li) PaintCaption(g, li);
             else if (item is LayoutControlGroup group)
             {
@@ -185,7 +381,7 @@ namespace DevExpress.XtraLayout
             Control c = item.Control;
             if (!item.TextVisible || string.IsNullOrEmpty(item.Text) || c == null || c.Parent != this) return;
             Size size = TextRenderer.MeasureText(item.Text, Font);
-            int width = item.TextSize.Width > 0 ? item.TextSize.Width : size.Width;
+            int width = CaptionWidth(item);
             Rectangle r;
             TextFormatFlags flags = TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis;
             switch (item.TextLocation)
@@ -219,6 +415,25 @@ namespace DevExpress.XtraLayout
             base.OnControlAdded(e);
             e.Control.LocationChanged += (s, a) => Invalidate();
             e.Control.VisibleChanged += (s, a) => Invalidate();
+        }
+
+        protected override void ScaleControl(SizeF factor, BoundsSpecified specified)
+        {
+            scale = new SizeF(scale.Width * factor.Width, scale.Height * factor.Height);
+            base.ScaleControl(factor, specified);
+            // Windows Forms scales a control's size limits with it, Mono leaves them: the items' limits follow the items.
+            if (Type.GetType("Mono.Runtime") == null) return;
+            foreach (Control c in Controls)
+            {
+                c.MinimumSize = new Size((int)Math.Round(c.MinimumSize.Width * factor.Width), (int)Math.Round(c.MinimumSize.Height * factor.Height));
+                c.MaximumSize = new Size((int)Math.Round(c.MaximumSize.Width * factor.Width), (int)Math.Round(c.MaximumSize.Height * factor.Height));
+            }
+        }
+
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            Arrange();
+            base.OnLayout(e);
         }
 
         protected override void OnHandleCreated(EventArgs e)
