@@ -15,6 +15,19 @@ Namespace Global.StringResources
             Return Aes.Create()
         End Function
 
+        ' LicenseChecker.vb calls the same lookups under these names.
+        Public Shared Function WoDsE2nMhH(id As Integer) As String
+            Return GetString(id)
+        End Function
+
+        Public Shared Function JUK3z0Xdgl() As SymmetricAlgorithm
+            Return CreateCipher()
+        End Function
+
+        Public Shared Function V5pspZ50M0(data As Byte()) As Byte()
+            Return FENTEDOR.BaseTools.Strings2.StringTable.TransformBytes(data)
+        End Function
+
     End Class
 
 End Namespace

@@ -79,6 +79,11 @@ Namespace Global.Licensing
             End If
         End Sub
 
+        ' LicenseChecker.vb saves under this name.
+        Friend Shared Sub pf3BTDV9RR(data As LicenseData, type As Type, overwrite As Boolean, ip As String)
+            SaveLicenseData(data, type, overwrite, ip)
+        End Sub
+
         ''' <summary>
         ''' This machine's address, the key its licence state is kept under.
         ''' </summary>

@@ -47,14 +47,14 @@ Partial Friend Class LicenseChecker
 
     Friend Shared Function ComposeContextPath(ByVal b As String) As String
         Dim baseDir As String = GetLicenseDirectory(LicenseManager.CurrentContext)
-        Return String.Format(StringTable.GetString(36856), baseDir, GetType(LicenseChecker).Assembly.GetName().Name & StringTable.GetString(3242) & b)
+        Return String.Format(StringTable.WoDsE2nMhH(36856), baseDir, GetType(LicenseChecker).Assembly.GetName().Name & StringTable.WoDsE2nMhH(3242) & b)
     End Function
     Friend Shared Function ComposeAlternatePath(ByVal b As String) As String
         Dim baseDir As String = GetLicenseDirectory(LicenseManager.CurrentContext)
-        Return String.Format(StringTable.GetString(36882), baseDir, GetType(LicenseChecker).Assembly.GetName().Name & StringTable.GetString(3242) & b)
+        Return String.Format(StringTable.WoDsE2nMhH(36882), baseDir, GetType(LicenseChecker).Assembly.GetName().Name & StringTable.WoDsE2nMhH(3242) & b)
     End Function
     Friend Shared Function ComposeTempPath(ByVal b As String) As String
-        Return String.Format(StringTable.GetString(36856), Path.GetTempPath(), GetType(LicenseChecker).Assembly.GetName().Name & StringTable.GetString(3242) & b)
+        Return String.Format(StringTable.WoDsE2nMhH(36856), Path.GetTempPath(), GetType(LicenseChecker).Assembly.GetName().Name & StringTable.WoDsE2nMhH(3242) & b)
     End Function
 
     ''' <summary>
@@ -64,10 +64,10 @@ Partial Friend Class LicenseChecker
     Friend Shared Function HashToHexString(ByVal b As String) As String
         If b Is Nothing OrElse b.Length = 0 Then Return String.Empty
         Dim data As Byte() = Encoding.Default.GetBytes(b)
-        Dim b0() As Byte = FENTEDOR.BaseTools.Strings2.StringTable.TransformBytes(data)
+        Dim b0() As Byte = StringTable.V5pspZ50M0(data)
         Dim hexText As String = BitConverter.ToString(b0)
         ' BitConverter.ToString puts hyphens between byte pairs.
-        Return hexText.Replace(StringTable.GetString(21308), "")
+        Return hexText.Replace(StringTable.WoDsE2nMhH(21308), "")
     End Function
 
 	''' <summary>
@@ -83,7 +83,7 @@ Partial Friend Class LicenseChecker
         If Not berelativeto Is Nothing Then Return berelativeto
 
         berelativeto = GetType(LicenseChecker).Assembly.CodeBase
-        If berelativeto.StartsWith(StringTable.GetString(36910)) Then berelativeto = berelativeto.Replace(StringTable.GetString(36910), "") Else berelativeto = GetType(LicenseChecker).Module.FullyQualifiedName
+        If berelativeto.StartsWith(StringTable.WoDsE2nMhH(36910)) Then berelativeto = berelativeto.Replace(StringTable.WoDsE2nMhH(36910), "") Else berelativeto = GetType(LicenseChecker).Module.FullyQualifiedName
         Return Path.GetDirectoryName(berelativeto)
     End Function
 
@@ -119,7 +119,7 @@ Partial Friend Class LicenseChecker
 		End If
 	End Function
     Friend Function NextScaledInt(ByVal b As Integer) As Integer
-        If (b < 0) Then Throw New Exception(StringTable.GetString(36930) & b.ToString() & StringTable.GetString(36956))
+        If (b < 0) Then Throw New Exception(StringTable.WoDsE2nMhH(36930) & b.ToString() & StringTable.WoDsE2nMhH(36956))
 
         Dim t As UInteger = _stateA Xor (_stateA << 11)
         _stateA = _stateB
@@ -140,7 +140,7 @@ Partial Friend Class LicenseChecker
     ''' Throws when b &gt; e. When b = e, range is 0 and the result is b.
     ''' </summary>
     Private Function NextRangeInternal(ByVal b As Integer, ByVal e As Integer) As Integer
-        If (b > e) Then Throw New Exception(StringTable.GetString(37008))
+        If (b > e) Then Throw New Exception(StringTable.WoDsE2nMhH(37008))
 
         Dim t As UInteger = _stateA Xor (_stateA << 11)
         _stateA = _stateB
@@ -365,7 +365,7 @@ Partial Friend Class LicenseChecker
             baaabName = Encoding.Unicode.GetBytes(qFoBSDbdAW(True, True, True, True, True, True, True))
 
             Dim coName As String = KeEBiKRYxu()
-            If Not coName Is Nothing AndAlso coName.Length > 0 AndAlso coName <> StringTable.GetString(37074) Then baaabName = Encoding.Unicode.GetBytes(coName)
+            If Not coName Is Nothing AndAlso coName.Length > 0 AndAlso coName <> StringTable.WoDsE2nMhH(37074) Then baaabName = Encoding.Unicode.GetBytes(coName)
             Dim baaabLen As Byte() = BitConverter.GetBytes(baaabEnc.Length)
 
             ' The request is laid out as byte 0 = 0, bytes 1-8 = nonce, byte 9 = name length,
@@ -385,7 +385,7 @@ Partial Friend Class LicenseChecker
 			Dim strEndPoint As String = objSVKeyInfo.ProductName
 			' The endpoints are tried in order, and the first non-empty reply wins. A refusal
 			' reply also counts as non-empty and stops the loop.
-			If objSVKeyInfo.ProductName.IndexOf(StringTable.GetString(37128)) > 0 Then
+			If objSVKeyInfo.ProductName.IndexOf(StringTable.WoDsE2nMhH(37128)) > 0 Then
 				Dim apattr() As String = objSVKeyInfo.ProductName.Split(New Char() {";"c})
 				Dim randomExc As Exception = Nothing
 				For Each r As String In apattr
@@ -427,7 +427,7 @@ Partial Friend Class LicenseChecker
             End If
 
             Dim originalBaaab As Byte() = New Byte(-1) {}
-            Dim tripleDES As SymmetricAlgorithm = StringTable.CreateCipher()
+            Dim tripleDES As SymmetricAlgorithm = StringTable.JUK3z0Xdgl()
             tripleDES.Mode = CipherMode.CBC
             Dim ct As ICryptoTransform = tripleDES.CreateDecryptor(baaabSVKE, baaabIV)
 
@@ -533,7 +533,7 @@ Partial Friend Class LicenseChecker
             baaabName = Encoding.Unicode.GetBytes(qFoBSDbdAW(True, True, True, True, True, True, True))
 
             Dim coName As String = KeEBiKRYxu()
-            If Not coName Is Nothing AndAlso coName.Length > 0 AndAlso coName <> StringTable.GetString(37074) Then baaabName = Encoding.Unicode.GetBytes(coName)
+            If Not coName Is Nothing AndAlso coName.Length > 0 AndAlso coName <> StringTable.WoDsE2nMhH(37074) Then baaabName = Encoding.Unicode.GetBytes(coName)
 
             Dim baaabComputerName As Byte() = Encoding.Unicode.GetBytes(Environment.MachineName)
 
@@ -698,10 +698,10 @@ Partial Friend Class LicenseChecker
                 End If
 
                 If explorer Is Nothing Then explorer = New LicenseData
-                explorer.Template = FirstKey & StringTable.GetString(37134) & SecondKey & StringTable.GetString(37134) & ThirdKey
+                explorer.Template = FirstKey & StringTable.WoDsE2nMhH(37134) & SecondKey & StringTable.WoDsE2nMhH(37134) & ThirdKey
                 explorer.Notes = Convert.ToBase64String(Encoding.Unicode.GetBytes(LicenseKeyText))
                 ' The rebuilt keys are written back so the next load can read them.
-                SaveLicenseData(explorer, Type.GetTypeFromHandle(Metadata.MetadataResolver.ResolveTypeHandle(33554547)), False, strCurIP)
+                pf3BTDV9RR(explorer, Type.GetTypeFromHandle(Metadata.MetadataResolver.ResolveTypeHandle(33554547)), False, strCurIP)
             End If
 
             SyncLock _syncLock
