@@ -46,7 +46,7 @@ Public Class NetworkJobTests
             Assert.Equal("OK", FENTEDOR.BaseTools.Web.Web.Upload(url & "upload.php", upload))
             Assert.Equal("OK", FENTEDOR.BaseTools.Web.Web.UploadAsync(url & "upload.php", upload).Result)
 
-            Dim progress As New List(Of Double)
+            Dim progress As New Collections.Concurrent.ConcurrentBag(Of Double)
             Dim done As New Threading.ManualResetEventSlim
             Dim downloader As New FileDownloader With {.URL = url & "setup.exe", .Path = Path.Combine(folder, "setup.exe")}
             AddHandler downloader.ProgressChanged, Sub(s, e) progress.Add(e.Progress)
@@ -54,7 +54,8 @@ Public Class NetworkJobTests
             downloader.StartDownload()
             Assert.True(done.Wait(10000))
             Assert.False(downloader.IsDownloading)
-            Assert.Equal(100, progress.Max())
+            ' WebClient raises its events on pool threads: the last progress may come after the finish.
+            Assert.True(Threading.SpinWait.SpinUntil(Function() progress.Contains(100), 5000))
             Assert.Equal(65536, New FileInfo(downloader.Path).Length)
         End Using
         Assert.StartsWith("Error: ", Communications.PHP_Async(url, "POST", "a=1").Result)
