@@ -85,12 +85,7 @@ Public Class LicensingJobTests
                                  Function()
                                      If _texts.Count < 1 Then Return False
                                      Dim frm = OpenForm(Of frmActivate)()
-                                     frm.txt_0_Serial.Text = "ABCD-BAS-1234-5678"
-                                     frm.txt_1_title.Text = "Ms"
-                                     frm.txt_2_FirstName.Text = "Jane"
-                                     frm.txt_3_LastName.Text = "Doe"
-                                     frm.txt_4_Country.Text = "Germany"
-                                     frm.txt_5_Email.Text = "jane.doe@example-company.com"
+                                     FillEntries(frm)
                                      frm.BeginInvoke(New Action(AddressOf frm.btnActivate.PerformClick))
                                      Return True
                                  End Function,
@@ -152,6 +147,16 @@ Public Class LicensingJobTests
         Assert.Equal({"49336", "49352"}, _texts)
     End Sub
 
+    ''' <summary>A well-formed serial and the customer's entries.</summary>
+    Private Shared Sub FillEntries(frm As frmActivate)
+            frm.txt_0_Serial.Text = "ABCD-BAS-1234-5678"
+            frm.txt_1_title.Text = "Ms"
+            frm.txt_2_FirstName.Text = "Jane"
+            frm.txt_3_LastName.Text = "Doe"
+            frm.txt_4_Country.Text = "Germany"
+            frm.txt_5_Email.Text = "jane.doe@example-company.com"
+    End Sub
+
     <Fact>
     Public Sub ActivateListsTheOffersOfTheServer()
         Using frm As New frmActivate
@@ -169,12 +174,7 @@ Public Class LicensingJobTests
             frm.Show()
             frm.rbOffline.Checked = True
             frm.chkAgreement.Checked = True
-            frm.txt_0_Serial.Text = "ABCD-BAS-1234-5678"
-            frm.txt_1_title.Text = "Ms"
-            frm.txt_2_FirstName.Text = "Jane"
-            frm.txt_3_LastName.Text = "Doe"
-            frm.txt_4_Country.Text = "Germany"
-            frm.txt_5_Email.Text = "jane.doe@example-company.com"
+            FillEntries(frm)
             Using driver = Drive(Function()
                                      For Each dialog In Application.OpenForms.Cast(Of Form)().ToList()
                                          Dim name = MessageBoxJobTests.AllControls(dialog).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text.EndsWith("_Request"))
