@@ -1,5 +1,7 @@
 // Stand-in for DevExpress.XtraEditors.ImageListBoxControl (DevExpress is not served): a ListBox whose
-// Items.Add takes a value and an image index; the values are listed as text.
+// Items.Add takes a value and an image index; an item is drawn as its image from ImageList (an
+// ImageCollection), or as its value's text when it has none.
+using System.Collections.Generic;
 using System.ComponentModel;
 using System.Windows.Forms;
 using DevExpress.XtraEditors.Controls;
@@ -11,6 +13,18 @@ namespace DevExpress.XtraEditors
         public ImageListBoxControl()
         {
             Items = new ImageListBoxItemCollection(this);
+            DrawMode = DrawMode.OwnerDrawFixed;
+        }
+
+        protected override void OnDrawItem(DrawItemEventArgs e)
+        {
+            e.DrawBackground();
+            if (e.Index < 0) return;
+            List<System.Drawing.Image> images = (ImageList as Utils.ImageCollection)?.Images;
+            int image = Items.ImageIndexes[e.Index];
+            if (images != null && image >= 0 && image < images.Count) e.Graphics.DrawImage(images[image], e.Bounds.Location);
+            else TextRenderer.DrawText(e.Graphics, GetItemText(Items[e.Index]), e.Font, e.Bounds, e.ForeColor, TextFormatFlags.Left);
+            e.DrawFocusRectangle();
         }
 
         public new ImageListBoxItemCollection Items { get; }
@@ -32,8 +46,19 @@ namespace DevExpress.XtraEditors
 
             public int Count => ((ListBox)owner).Items.Count;
             public object this[int index] => ((ListBox)owner).Items[index];
-            public int Add(object value, int imageIndex) => ((ListBox)owner).Items.Add(value);
-            public void Clear() => ((ListBox)owner).Items.Clear();
+            internal List<int> ImageIndexes { get; } = new List<int>();
+
+            public int Add(object value, int imageIndex)
+            {
+                ImageIndexes.Add(imageIndex);
+                return ((ListBox)owner).Items.Add(value);
+            }
+
+            public void Clear()
+            {
+                ImageIndexes.Clear();
+                ((ListBox)owner).Items.Clear();
+            }
         }
     }
 }
