@@ -33,7 +33,7 @@ namespace FENTEDOR.ImageResize
                 var imgResize = ToByteArray(bfResize);
                 File.WriteAllBytes(targetFile, imgResize);
 
-                Image img = new Bitmap(targetFile);
+                Image img = new Bitmap(new MemoryStream(imgResize));
 
                 foreach (var item in propertyItem)
                 {
