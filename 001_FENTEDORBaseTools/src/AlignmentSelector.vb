@@ -1,5 +1,4 @@
-' Stands in for the missing AlignmentSelector: the AlignmentEditor's popup, nine buttons that
-' pick a ContentAlignment.
+' The AlignmentEditor's popup: nine buttons that pick a ContentAlignment.
 Public Class AlignmentSelector
     Inherits DevExpress.XtraEditors.XtraUserControl
 

@@ -1,4 +1,4 @@
-' Stands in for the missing FileTools: a file's icon, its thumbnail and whether it is a program.
+' A file's icon, its thumbnail and whether it is a program.
 Public Class FileTools
     Private ReadOnly _Path As String
 

@@ -1,4 +1,4 @@
-' Stands in for the missing API.Formating: the shared TimeSpan format of the timers.
+' The shared TimeSpan format of the timers.
 Namespace API
 
     Public NotInheritable Class Formating

@@ -1,4 +1,4 @@
-' Stands in for the missing Hotkey: a key, its modifier keys and the id it is registered under.
+' A key, its modifier keys and the id it is registered under.
 Public Class Hotkey
     Public Property Key As Keys = Keys.None
     Public Property Modifiers As Keys = Keys.None

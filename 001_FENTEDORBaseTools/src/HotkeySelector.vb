@@ -1,5 +1,4 @@
-' Stands in for the missing HotkeySelector: the HotKeyEditor's popup, it records one key
-' combination and confirms or cancels it.
+' The HotKeyEditor's popup: it records one key combination and confirms or cancels it.
 Public Class HotkeySelector
     Inherits DevExpress.XtraEditors.XtraUserControl
 

@@ -1,4 +1,4 @@
-' Stands in for the missing KnownFolders: the user's known folders and their paths.
+' The user's known folders and their paths.
 Public NotInheritable Class KnownFolders
     Public Const Desktop As Integer = Environment.SpecialFolder.Desktop
     Public Const Documents As Integer = Environment.SpecialFolder.MyDocuments

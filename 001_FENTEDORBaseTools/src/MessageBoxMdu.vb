@@ -1,4 +1,4 @@
-' Stands in for the missing MessageBoxMdu: shows the project's own MessageBox and returns the answer.
+' Shows the project's own MessageBox and returns the answer.
 Public Module MessageBoxMdu
 
     Public Function ShowMessage(owner As IWin32Window, text As String, caption As String, buttons As MessageBoxButtons) As DialogResult

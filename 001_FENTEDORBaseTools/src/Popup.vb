@@ -1,4 +1,4 @@
-' Stands in for the missing Popup: shows a control in a drop-down under its Parent control.
+' Shows a control in a drop-down under its Parent control.
 Public Class Popup
     Inherits System.ComponentModel.Component
 

@@ -1,4 +1,4 @@
-' Stands in for the missing string table the code reads its hidden strings through.
+' The string table the code reads its hidden strings through.
 ' Nothing here recovers a hidden text: GetString gives the id's own digits, GetFlag False,
 ' TransformBytes a SHA-256 hash of its input and CreateCipher a plain AES instance.
 Imports System.Security.Cryptography

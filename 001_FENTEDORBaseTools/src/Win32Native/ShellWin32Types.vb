@@ -1,4 +1,5 @@
-' Stands in for the missing shell types of NativeMethods2 and LibraryHandle's constructor.
+' NativeMethods2's FormatMessage flags, known-folder kinds and flags and IShellItem, and
+' LibraryHandle's constructor.
 Imports System.Runtime.InteropServices
 
 Namespace Global.Win32Native
