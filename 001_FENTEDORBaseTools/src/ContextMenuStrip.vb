@@ -19,7 +19,7 @@ Public Class ContextMenuStrip
     ''' </summary>
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         MyBase.OnHandleCreated(e)
-        If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Me.Handle, Strings2.StringTable.GetString(6790), Nothing)
+        If Win32Native.NativeMethods.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Me.Handle, Strings2.StringTable.GetString(6790), Nothing)
     End Sub
 
     Public Class NativeMethods

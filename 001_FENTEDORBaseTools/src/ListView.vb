@@ -22,7 +22,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
     Public Event CurrentPathChanged(ByVal sender As Object, ByVal e As EventArgs)
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
         MyBase.OnHandleCreated(e)
-        If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Handle, "Explorer", Nothing)
+        If Win32Native.NativeMethods.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Handle, "Explorer", Nothing)
         StateImageList = mStateImageList
         mStateImageList.Images.Add(ImageResources.Resources2.Selected)
     End Sub

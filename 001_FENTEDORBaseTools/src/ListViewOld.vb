@@ -65,8 +65,8 @@ Public Class ListViewOld
     ''' </summary>
     Protected Overrides Sub OnHandleCreated(e As EventArgs)
         MyBase.OnHandleCreated(e)
-        If Not Win32Native.NativeMethods2.IsWindowsVistaOrLater Then Exit Sub
-        Win32Native.NativeMethods2.SetWindowTheme(Me.Handle, "explorer", Nothing)
+        If Not Win32Native.NativeMethods.IsWindowsVistaOrLater Then Exit Sub
+        Win32Native.NativeMethods.SetWindowTheme(Me.Handle, "explorer", Nothing)
     End Sub
 #End Region
 #Region "|Properties|"

@@ -22,8 +22,8 @@ Public Class TreeExplorer
 
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         MyBase.OnHandleCreated(e)
-        If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then
-            Win32Native.NativeMethods2.SetWindowTheme(Me.Handle, "explorer", Nothing)
+        If Win32Native.NativeMethods.IsWindowsVistaOrLater Then
+            Win32Native.NativeMethods.SetWindowTheme(Me.Handle, "explorer", Nothing)
         End If
     End Sub
 

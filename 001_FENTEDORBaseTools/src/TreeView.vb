@@ -20,8 +20,8 @@ Public Class TreeView
     Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
         MyBase.OnHandleCreated(e)
         ' The explorer theme is applied only where the version check reports Vista or later.
-        If Win32Native.NativeMethods2.IsWindowsVistaOrLater Then
-            Win32Native.NativeMethods2.SetWindowTheme(Me.Handle, "explorer", Nothing)
+        If Win32Native.NativeMethods.IsWindowsVistaOrLater Then
+            Win32Native.NativeMethods.SetWindowTheme(Me.Handle, "explorer", Nothing)
         End If
     End Sub
 

@@ -13,7 +13,7 @@ Imports NativeHandles
 
 Namespace Global.Win32Native
 
-    Partial Friend Class NativeMethods2
+    Partial Friend Class NativeMethods
 
 #Region "Const"
 
@@ -140,7 +140,7 @@ Namespace Global.Win32Native
 
 #End Region
 
-    End Class 'NativeMethods2
+    End Class 'NativeMethods
 
 End Namespace
 
@@ -157,7 +157,7 @@ Namespace Global.NativeHandles
         End Property
 
         Protected Overrides Function ReleaseHandle() As Boolean
-            Return NativeMethods2.FreeLibrary(handle)
+            Return NativeMethods.FreeLibrary(handle)
         End Function 'ReleaseHandle
     End Class 'LibraryHandle
 
@@ -171,7 +171,7 @@ Namespace Global.ErrorMessages
         Private Const BufferSize As Integer = 500
         Private mLibrary As LibraryHandle
         Public Sub New(ByVal arg As String)
-            mLibrary = NativeMethods2.LoadLibrary(arg)
+            mLibrary = NativeMethods.LoadLibrary(arg)
             If mLibrary.IsInvalid Then
                 Throw New Win32Exception(Marshal.GetLastWin32Error())
             End If
@@ -181,7 +181,7 @@ Namespace Global.ErrorMessages
             CheckDisposed()
 
             Dim sb As New StringBuilder(BufferSize)
-            If NativeMethods2.LoadString(mLibrary, arg, sb, sb.Capacity + 1) = 0 Then
+            If NativeMethods.LoadString(mLibrary, arg, sb, sb.Capacity + 1) = 0 Then
                 Throw New Win32Exception(Marshal.GetLastWin32Error())
             Else
                 Return sb.ToString()
@@ -193,11 +193,11 @@ Namespace Global.ErrorMessages
 
             Dim buffer As IntPtr = IntPtr.Zero
             Dim template As String = LoadMessage(arg)
-            Dim flags As NativeMethods2.FormatMessageFlags = NativeMethods2.FormatMessageFlags.AllocateBuffer Or NativeMethods2.FormatMessageFlags.FromString Or NativeMethods2.FormatMessageFlags.ArgumentArray
+            Dim flags As NativeMethods.FormatMessageFlags = NativeMethods.FormatMessageFlags.AllocateBuffer Or NativeMethods.FormatMessageFlags.FromString Or NativeMethods.FormatMessageFlags.ArgumentArray
             Dim templatePtr As IntPtr = Marshal.StringToHGlobalAuto(template)
 
             Try
-                If NativeMethods2.FormatMessage(flags, templatePtr, arg, 0, buffer, 0, args) = 0 Then
+                If NativeMethods.FormatMessage(flags, templatePtr, arg, 0, buffer, 0, args) = 0 Then
                     Throw New Win32Exception(Marshal.GetLastWin32Error())
                 End If
             Finally

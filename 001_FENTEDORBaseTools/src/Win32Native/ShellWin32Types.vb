@@ -1,10 +1,10 @@
-' NativeMethods2's FormatMessage flags, known-folder kinds and flags and IShellItem, and
+' The FormatMessage flags, known-folder kinds and flags and IShellItem of NativeMethods, and
 ' LibraryHandle's constructor.
 Imports System.Runtime.InteropServices
 
 Namespace Global.Win32Native
 
-    Partial Friend Class NativeMethods2
+    Partial Friend Class NativeMethods
 
         <Flags()>
         Public Enum FormatMessageFlags As UInteger
