@@ -18,19 +18,19 @@ Namespace Global.Win32Native
 #Region "Const"
 
         Public Const WmGetTextLength As Integer = 14
-        Public Const ShellCommandMessage As Integer = 5641
-        Public Const ShellNotifyMessage As Integer = 5644
-        Public Const TreeViewFirstMessage As Integer = 4352
-        Public Const TreeViewSetColorMessage As Integer = 4396
-        Public Const TreeViewAltMessage As Integer = 4397
-        Public Const TreeViewAutoScrollMessage As Integer = 4411
-        Public Const FlagHighBit As Integer = 32768
-        Public Const FlagValue32 As Integer = 32
-        Public Const FlagValue64 As Integer = 64
-        Public Const ErrorCodeMinus16 As Integer = -16
-        Public Const ErrorInvalidArgument As Integer = -2147023673
+        Public Const BcmSetNote As Integer = 5641
+        Public Const BcmSetShield As Integer = 5644
+        Public Const TvFirst As Integer = 4352
+        Public Const TvmSetExtendedStyle As Integer = 4396
+        Public Const TvmGetExtendedStyle As Integer = 4397
+        Public Const TvmSetAutoScrollInfo As Integer = 4411
+        Public Const TvsNoHScroll As Integer = 32768
+        Public Const TvsExAutoHScroll As Integer = 32
+        Public Const TvsExFadeInOutExpandos As Integer = 64
+        Public Const GwlStyle As Integer = -16
+        Public Const ErrorCancelled As Integer = -2147023673
         Friend Const MessageFlag1024 As Integer = 1024
-        Friend Const MessageCode289 As Integer = 289
+        Friend Const WmEnterIdle As Integer = 289
         Friend Const FlagPage4096 As Integer = 4096
 
 #End Region
