@@ -107,7 +107,7 @@ Public Class ColorPicker
 
     Public Sub New()
         DoubleBuffered = True
-        dropperImage = ImageResources.Resources2.color_dropper_16px
+        dropperImage = ImageResources.Resources.color_dropper_16px
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As EventArgs)

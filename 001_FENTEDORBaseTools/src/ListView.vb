@@ -24,7 +24,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
         MyBase.OnHandleCreated(e)
         If Win32Native.NativeMethods.IsWindowsVistaOrLater Then NativeMethods.SetWindowTheme(Handle, "Explorer", Nothing)
         StateImageList = mStateImageList
-        mStateImageList.Images.Add(ImageResources.Resources2.Selected)
+        mStateImageList.Images.Add(ImageResources.Resources.Selected)
     End Sub
     <ComponentModel.Category("View Options")>
     Public Property ViewMode As Enums.ViewModes
@@ -172,7 +172,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
             View = Enums.ViewModeToListViewMode(ViewMode)
         End If
         ' Keeps the selection marker available when this runs before the handle exists.
-        If mStateImageList.Images.Count = 0 Then mStateImageList.Images.Add(ImageResources.Resources2.Selected)
+        If mStateImageList.Images.Count = 0 Then mStateImageList.Images.Add(ImageResources.Resources.Selected)
 
     End Sub
 
@@ -360,33 +360,33 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 bmpImage = ImageTools.Resize.ResizeImage(bmpImage, thumbSize, True)
                 Return ImageTools.Resize.AlignImageForIcon(bmpImage, Enums.ViewModeToIconSize(ViewMode))
             Else
-                Return ImageResources.Resources2.file_delete_256px
+                Return ImageResources.Resources.file_delete_256px
             End If
 
         Catch ex As Exception
             Select Case ViewMode
                 Case Enums.ViewModes.Details
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Large
-                    Return ImageResources.Resources2.file_delete_48px
+                    Return ImageResources.Resources.file_delete_48px
                 Case Enums.ViewModes.List
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Medium
-                    Return ImageResources.Resources2.file_delete_24px
+                    Return ImageResources.Resources.file_delete_24px
                 Case Enums.ViewModes.Normal
-                    Return ImageResources.Resources2.file_delete_32px
+                    Return ImageResources.Resources.file_delete_32px
                 Case Enums.ViewModes.Small
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Tile
-                    Return ImageResources.Resources2.file_delete_48px
+                    Return ImageResources.Resources.file_delete_48px
                 Case Enums.ViewModes.XLarge
-                    Return ImageResources.Resources2.file_delete_64px
+                    Return ImageResources.Resources.file_delete_64px
                 Case Enums.ViewModes.XXLarge
-                    Return ImageResources.Resources2.file_delete_128px
+                    Return ImageResources.Resources.file_delete_128px
                 Case Enums.ViewModes.XXXLarge
-                    Return ImageResources.Resources2.file_delete_256px
+                    Return ImageResources.Resources.file_delete_256px
                 Case Else
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
             End Select
         End Try
     End Function
@@ -417,33 +417,33 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 bmpImage = ImageTools.Resize.ResizeImage(bmpImage, thumbSize, True)
                 Return ImageTools.Resize.AlignImageForIcon(bmpImage, msize)
             Else
-                Return ImageResources.Resources2.file_delete_256px
+                Return ImageResources.Resources.file_delete_256px
             End If
 
         Catch ex As Exception
             Select Case ViewMode
                 Case Enums.ViewModes.Details
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Large
-                    Return ImageResources.Resources2.file_delete_48px
+                    Return ImageResources.Resources.file_delete_48px
                 Case Enums.ViewModes.List
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Medium
-                    Return ImageResources.Resources2.file_delete_24px
+                    Return ImageResources.Resources.file_delete_24px
                 Case Enums.ViewModes.Normal
-                    Return ImageResources.Resources2.file_delete_32px
+                    Return ImageResources.Resources.file_delete_32px
                 Case Enums.ViewModes.Small
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
                 Case Enums.ViewModes.Tile
-                    Return ImageResources.Resources2.file_delete_48px
+                    Return ImageResources.Resources.file_delete_48px
                 Case Enums.ViewModes.XLarge
-                    Return ImageResources.Resources2.file_delete_64px
+                    Return ImageResources.Resources.file_delete_64px
                 Case Enums.ViewModes.XXLarge
-                    Return ImageResources.Resources2.file_delete_128px
+                    Return ImageResources.Resources.file_delete_128px
                 Case Enums.ViewModes.XXXLarge
-                    Return ImageResources.Resources2.file_delete_256px
+                    Return ImageResources.Resources.file_delete_256px
                 Case Else
-                    Return ImageResources.Resources2.file_delete_16px
+                    Return ImageResources.Resources.file_delete_16px
             End Select
         End Try
     End Function
@@ -1122,27 +1122,27 @@ Public Class ListView : Inherits Windows.Forms.ListView
             Else
                 Select Case ViewMode
                     Case Enums.ViewModes.Details
-                        imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case Enums.ViewModes.Large
-                        imList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case Enums.ViewModes.List
-                        imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case Enums.ViewModes.Medium
-                        imList.Images.Add(ImageResources.Resources2.file_delete_24px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_24px)
                     Case Enums.ViewModes.Normal
-                        imList.Images.Add(ImageResources.Resources2.file_delete_32px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_32px)
                     Case Enums.ViewModes.Small
-                        imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case Enums.ViewModes.Tile
-                        imList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case Enums.ViewModes.XLarge
-                        imList.Images.Add(ImageResources.Resources2.file_delete_64px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_64px)
                     Case Enums.ViewModes.XXLarge
-                        imList.Images.Add(ImageResources.Resources2.file_delete_128px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_128px)
                     Case Enums.ViewModes.XXXLarge
-                        imList.Images.Add(ImageResources.Resources2.file_delete_256px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_256px)
                     Case Else
-                        imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        imList.Images.Add(ImageResources.Resources.file_delete_16px)
                 End Select
 
             End If
@@ -1209,27 +1209,27 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 Else
                     Select Case ViewMode
                         Case Enums.ViewModes.Details
-                            imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_16px)
                         Case Enums.ViewModes.Large
-                            imList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_48px)
                         Case Enums.ViewModes.List
-                            imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_16px)
                         Case Enums.ViewModes.Medium
-                            imList.Images.Add(ImageResources.Resources2.file_delete_24px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_24px)
                         Case Enums.ViewModes.Normal
-                            imList.Images.Add(ImageResources.Resources2.file_delete_32px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_32px)
                         Case Enums.ViewModes.Small
-                            imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_16px)
                         Case Enums.ViewModes.Tile
-                            imList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_48px)
                         Case Enums.ViewModes.XLarge
-                            imList.Images.Add(ImageResources.Resources2.file_delete_64px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_64px)
                         Case Enums.ViewModes.XXLarge
-                            imList.Images.Add(ImageResources.Resources2.file_delete_128px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_128px)
                         Case Enums.ViewModes.XXXLarge
-                            imList.Images.Add(ImageResources.Resources2.file_delete_256px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_256px)
                         Case Else
-                            imList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                            imList.Images.Add(ImageResources.Resources.file_delete_16px)
                     End Select
 
                 End If

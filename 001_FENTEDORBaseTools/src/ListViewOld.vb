@@ -468,35 +468,35 @@ Public Class ListViewOld
                 ' ResetImageList sets for it.
                 Select Case IconSize
                     Case ViewModes.Details
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Large
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.List
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Medium
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_24px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_24px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Normal
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_32px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_32px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Small
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Tile
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.XLarge
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.XXLarge
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_128px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_128px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.XXXLarge
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_256px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_256px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                 End Select
 
             End Try
@@ -546,8 +546,8 @@ Public Class ListViewOld
                     Me.SmallImageList.ImageSize = New System.Drawing.Size(16, 16)
                 Case ViewModes.Small
                     Me.View = System.Windows.Forms.View.SmallIcon
-                    Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                    Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                    Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                    Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                 Case ViewModes.Tile
                     Me.View = System.Windows.Forms.View.Tile
                     Me.LargeImageList.ImageSize = New System.Drawing.Size(64, 64)
@@ -683,44 +683,44 @@ Public Class ListViewOld
                 Select Case IconSize
                     Case ViewModes.Details
                         Me.View = System.Windows.Forms.View.Details
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Large
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.List
                         Me.View = System.Windows.Forms.View.List
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Medium
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_24px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_24px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Normal
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_32px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_32px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Small
                         Me.View = System.Windows.Forms.View.SmallIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Tile
                         Me.View = System.Windows.Forms.View.Tile
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case ViewModes.XLarge
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.XXLarge
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_128px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_128px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.XXXLarge
                         Me.View = System.Windows.Forms.View.LargeIcon
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_256px)
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_256px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                 End Select
 
             End Try
@@ -767,35 +767,35 @@ Public Class ListViewOld
                 End If
                 Select Case IconSize
                     Case ViewModes.Details
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case ViewModes.Large
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case ViewModes.List
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
                     Case ViewModes.Medium
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_24px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_24px)
                     Case ViewModes.Normal
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_32px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_32px)
                     Case ViewModes.Small
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
                     Case ViewModes.Tile
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
                     Case ViewModes.XLarge
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
                     Case ViewModes.XXLarge
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_128px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_128px)
                     Case ViewModes.XXXLarge
-                        Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                        Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_256px)
+                        Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                        Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_256px)
                 End Select
                 item.ImageIndex = Me.LargeImageList.Images.Count - 1
             End If
@@ -832,35 +832,35 @@ Public Class ListViewOld
         ' small list; the list's ImageSize decides the size that is drawn.
         Select Case IconSize
             Case ViewModes.Details
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
             Case ViewModes.Large
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.List
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_48px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_48px)
             Case ViewModes.Medium
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_24px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_24px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.Normal
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_32px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_32px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.Small
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_16px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.Tile
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.XLarge
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_64px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_64px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.XXLarge
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_128px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_128px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
             Case ViewModes.XXXLarge
-                Me.LargeImageList.Images.Add(ImageResources.Resources2.file_delete_256px)
-                Me.SmallImageList.Images.Add(ImageResources.Resources2.file_delete_16px)
+                Me.LargeImageList.Images.Add(ImageResources.Resources.file_delete_256px)
+                Me.SmallImageList.Images.Add(ImageResources.Resources.file_delete_16px)
         End Select
 
         lstItem.ImageIndex = Me.LargeImageList.Images.Count - 1
