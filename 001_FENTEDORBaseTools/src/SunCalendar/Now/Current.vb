@@ -1,10 +1,8 @@
 Imports System.ComponentModel
 Imports System.Globalization
-Imports DateFormat2 = FENTEDOR.BaseTools.SunCalendar.SunCalendar.DateFormat
 Imports DatePart = FENTEDOR.BaseTools.SunCalendar.SunCalendar.ShSplit
 Imports TimePart = FENTEDOR.BaseTools.SunCalendar.SunCalendar.ShSplitTime
 Imports WeekDayName = FENTEDOR.BaseTools.SunCalendar.SunCalendar.DayName
-Imports MonthName2 = FENTEDOR.BaseTools.SunCalendar.SunCalendar.MonthName
 Namespace SunCalendar.Now
 <LicenseProvider(GetType(Global.Licensing.ActivationLicenseProvider))>
 Partial Public Module Current
@@ -44,12 +42,12 @@ Partial Public Module Current
     ''' </summary>
     Public ReadOnly Property ShortDate As String
         Get
-            Return ReturnDate(DateFormat2.ShortDate)
+            Return ReturnDate(DateFormat.ShortDate)
         End Get
     End Property
     Public ReadOnly Property LongDate As String
         Get
-            Return ReturnDate(DateFormat2.LongDate)
+            Return ReturnDate(DateFormat.LongDate)
         End Get
     End Property
     Public ReadOnly Property MonthFirstDayName As String
@@ -394,17 +392,17 @@ Partial Public Module Current
     End Function
 
     Private Function CurrentYearF() As String
-        Dim n As String = ReturnDate(DateFormat2.ShortDate)
+        Dim n As String = ReturnDate(DateFormat.ShortDate)
         Return Mid(n, 1, 4)
     End Function
 
     Private Function CurrentMothF() As String
-        Dim n As String = ReturnDate(DateFormat2.ShortDate)
+        Dim n As String = ReturnDate(DateFormat.ShortDate)
         Return Mid(n, 6, 2)
     End Function
 
     Private Function CurrentDayF() As String
-        Dim n As String = ReturnDate(DateFormat2.ShortDate)
+        Dim n As String = ReturnDate(DateFormat.ShortDate)
         Return Mid(n, 9, 2)
     End Function
 
@@ -445,7 +443,7 @@ Partial Public Module Current
     End Function
 
     Private Function MonthNameSF() As String
-        Dim co As String = Mid(ReturnDate(DateFormat2.ShortDate), 6, 2)
+        Dim co As String = Mid(ReturnDate(DateFormat.ShortDate), 6, 2)
         Select Case Val(co)
             Case 1
                 co = "فروردین"
@@ -1004,7 +1002,7 @@ Partial Public Module Current
         End If
     End Function
 
-    Private Function ReturnDate(ByVal mode As DateFormat2) As Object
+    Private Function ReturnDate(ByVal mode As DateFormat) As Object
         Dim result As Object
         Dim As1 As String = ""
         Dim As2 As String = ""
@@ -1083,12 +1081,12 @@ Partial Public Module Current
         If Val(As2) <= 9 Then As2 = "0" & As2
         result = yy & "/" & As1 & "/" & As2
         Select Case mode
-            Case DateFormat2.LongDate
+            Case DateFormat.LongDate
                 ' FormatDate also overwrites _year, _month and _day, so every read of ShortDate or
                 ' LongDate refreshes the state that DayOfYear and DayOfWeek use.
-                result = FormatDate(result, DateFormat2.LongDate)
-            Case DateFormat2.ShortDate
-                result = FormatDate(result, DateFormat2.ShortDate)
+                result = FormatDate(result, DateFormat.LongDate)
+            Case DateFormat.ShortDate
+                result = FormatDate(result, DateFormat.ShortDate)
         End Select
         Return result
     End Function
@@ -1164,7 +1162,7 @@ Partial Public Module Current
         End If
     End Function
 
-    Private Function FormatDate(ByVal strDate As String, ByVal mode As DateFormat2) As String
+    Private Function FormatDate(ByVal strDate As String, ByVal mode As DateFormat) As String
         Dim result As String = Nothing
         ' These fields are module-wide and hold the last date formatted. They must be set before
         ' DayOfWeek is read below, because DayOfWeek and DayOfYear compute from them.
@@ -1172,13 +1170,13 @@ Partial Public Module Current
         _month = CInt(Val(DateDiveHir(strDate, DatePart.month)))
         _day = CInt(Val(DateDiveHir(strDate, DatePart.day)))
         Select Case mode
-            Case DateFormat2.LongDate
+            Case DateFormat.LongDate
                 ' The weekday number 1..7 is cast to WeekDayName, and the enum member name is used
                 ' as the text.
                 Dim wd As WeekDayName = CType(DayOfWeek, WeekDayName)
-                Dim mn As MonthName2 = CType(_month, MonthName2)
+                Dim mn As MonthName = CType(_month, MonthName)
                 result = wd.ToString() & "" & _day & "" & mn.ToString() & "" & _year
-            Case DateFormat2.ShortDate
+            Case DateFormat.ShortDate
                 Dim sm As String
                 If _month < 10 Then
                     sm = "0" & _month.ToString()
