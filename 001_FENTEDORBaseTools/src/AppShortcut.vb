@@ -378,7 +378,7 @@ Partial Public Class AppShortcut
             End If
             Dim hk1 As Short
             ' Inverse of the getter: Keys.Control Or Keys.A (&H20041) gives &H200 Or &H41 = &H241.
-            hk1 = CType(CType((CType(HK, Int32) And &HFFFF0000) \ &H100, Short) Or CType(CType(HK, Int32) And &HFFFF, Short), Short)
+            hk1 = CType((CType(HK, Int32) And &HFFFF0000) \ &H100, Short) Or CType(CType(HK, Int32) And &HFFFF, Short)
             m_shellLinkOBJ.SetHotkey(hk1)
         End Set
     End Property

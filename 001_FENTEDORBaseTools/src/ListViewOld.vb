@@ -319,7 +319,7 @@ Public Class ListViewOld
                 ' Tag and Path both hold the full path. SelectedPath and the indexer read Tag, so
                 ' Tag must stay the full path.
                 lstItem.Tag = _Path
-                DirectCast(lstItem, ListViewItemOld).Path = _Path
+                lstItem.Path = _Path
 
                 If UsePathSizeDescription Then
                     ' Columns are created only while the control has none, which means on the
@@ -446,7 +446,7 @@ Public Class ListViewOld
                 ' backslash.
                 lstItem.Text = _Path.Split("\"c).Last.Trim
                 lstItem.Tag = _Path
-                DirectCast(lstItem, ListViewItemOld).Path = _Path
+                lstItem.Path = _Path
 
                 If UsePathSizeDescription Then
                     If Me.Columns.Count = 0 Then
@@ -572,7 +572,7 @@ Public Class ListViewOld
             Try
                 lstItem.Text = Microsoft.VisualBasic.FileIO.FileSystem.GetName(_Path)
                 lstItem.Tag = _Path
-                DirectCast(lstItem, ListViewItemOld).Path = _Path
+                lstItem.Path = _Path
 
                 If UsePathSizeDescription Then
                     If Me.Columns.Count = 0 Then
@@ -663,7 +663,7 @@ Public Class ListViewOld
             Catch ex As Exception
                 lstItem.Text = _Path.Split("\"c).Last.Trim
                 lstItem.Tag = _Path
-                DirectCast(lstItem, ListViewItemOld).Path = _Path
+                lstItem.Path = _Path
 
                 If UsePathSizeDescription Then
                     If Me.Columns.Count = 0 Then

@@ -713,12 +713,12 @@ Public Module SunCalendar
                 shMonth = CStr(12)
                 If IsKabiseh(kabise) Then
                     shMonth = CStr(12)
-                    year = CDbl(Val(year)) - 1
+                    year = Val(year) - 1
                     shDay = CStr(30)
                 Else
                     shDay = CStr(29)
                     shMonth = CStr(12)
-                    year = CDbl(Val(year)) - 1
+                    year = Val(year) - 1
                 End If
             End If
             If Val(shMonth) = 12 And Val(shDay) = 31 Then
