@@ -448,7 +448,7 @@ Public Class Storage
         Dim MB As Long = KB * KB
         Dim GB As Long = MB * KB
         Dim TB As Long = GB * KB
-        Dim TB2 As Long = TB * KB
+        Dim PB As Long = TB * KB
         Dim vrez As String
 
         ' When the flag is set, the function returns Nothing rather than a string.
@@ -468,7 +468,7 @@ Public Class Storage
         ElseIf Size >= GB And Size < TB Then
             vrez = Math.Round(Size / GB, 2) & " GB"
 
-        ElseIf Size >= TB And Size < TB2 Then
+        ElseIf Size >= TB And Size < PB Then
             vrez = Math.Round(Size / TB, 2) & " TB"
         Else
             ' Sizes of 1024 TB and above return "".
@@ -566,7 +566,7 @@ Public Class Partition
         Dim MB As Long = KB * KB
         Dim GB As Long = MB * KB
         Dim TB As Long = GB * KB
-        Dim TB2 As Long = TB * KB
+        Dim PB As Long = TB * KB
         Dim vrez As String
 
         If Strings2.StringTable.GetFlag(716) Then Exit Function
@@ -584,7 +584,7 @@ Public Class Partition
         ElseIf Size >= GB And Size < TB Then
             vrez = Math.Round(Size / GB, 2) & " GB"
 
-        ElseIf Size >= TB And Size < TB2 Then
+        ElseIf Size >= TB And Size < PB Then
             vrez = Math.Round(Size / TB, 2) & " TB"
         Else
             vrez = ""
