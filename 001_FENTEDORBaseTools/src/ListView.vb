@@ -1028,7 +1028,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
 
             If himl IsNot Nothing Then
                 Dim hico As IntPtr = System.IntPtr.Zero
-                himl.GetIcon(shfi.iIcon, FILE_ATTRIBUTE_ARCHIVE, hico)
+                himl.GetIcon(shfi.iIcon, ILD_IMAGE, hico)
                 returnIndex = shfi.iIcon
                 DestroyIcon(hico)
             End If
@@ -1057,7 +1057,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
 
                 If himl IsNot Nothing Then
                     Dim hico As IntPtr = System.IntPtr.Zero
-                    himl.GetIcon(shfi.iIcon, FILE_ATTRIBUTE_ARCHIVE, hico)
+                    himl.GetIcon(shfi.iIcon, ILD_IMAGE, hico)
                     iconAsBitmap = System.Drawing.Icon.FromHandle(hico).Clone
                     DestroyIcon(hico)
                     If iconAsBitmap.ToBitmap.PixelFormat <> System.Drawing.Imaging.PixelFormat.Format32bppArgb Then
