@@ -75,8 +75,7 @@ Public Class ColorPicker
 
         Dim obtainableColors As Integer = GetDeviceCaps(hWnd, DeviceCap.VERTRES)
         Dim obtainedColors As Integer = GetDeviceCaps(hWnd, DeviceCap.DESKTOPVERTRES)
-        Dim res As Single = CSng(obtainedColors) / CSng(obtainableColors)
-        Return res
+        Return CSng(obtainedColors) / CSng(obtainableColors)
     End Function
     Public Function GetSceenSize() As Size
 
@@ -217,8 +216,7 @@ Public Class ColorPicker
     End Sub
 
     Public Shared Function CalcPoint(ByVal pf As PointF) As Point
-        Dim res As Point = New Point(CInt(pf.X), CInt(pf.Y))
-        Return res
+        Return New Point(CInt(pf.X), CInt(pf.Y))
     End Function
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)

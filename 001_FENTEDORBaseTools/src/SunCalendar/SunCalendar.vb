@@ -394,24 +394,21 @@ Public Module SunCalendar
         ' Positions 1 to 4 assume the short form "yyyy/mm/dd". Each call recomputes today's date
         ' and overwrites mYear, mMonth and mDay.
         Dim a = CStr(GetCurrentShamsiDate(DateFormat.ShortDate))
-        Dim res As String = Mid(a, 1, 4)
-        Return res
+        Return Mid(a, 1, 4)
 
     End Function
 
     Public Function ShamsiCurrentMonth() As String
 
         Dim a = CStr(GetCurrentShamsiDate(DateFormat.ShortDate))
-        Dim res As String = Mid(a, 6, 2)
-        Return res
+        Return Mid(a, 6, 2)
 
     End Function
 
     Public Function ShamsiCurrentDay() As String
 
         Dim a = CStr(GetCurrentShamsiDate(DateFormat.ShortDate))
-        Dim res As String = Mid(a, 9, 2)
-        Return res
+        Return Mid(a, 9, 2)
 
     End Function
 
