@@ -1,7 +1,7 @@
 Imports FENTEDOR.BaseTools
 Imports FENTEDOR.BaseTools.SunCalendar
 
-' Job 7: the calendars convert known dates, across a Persian leap year's end and a year turn.
+' The calendars convert known dates, across a Persian leap year's end and a year turn.
 Public Class CalendarJobTests
 
     <Fact>

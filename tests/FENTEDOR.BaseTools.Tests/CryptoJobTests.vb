@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Job 6: TripleDES and the Rijndael engine give the text back with the right password and fail as
+' TripleDES and the Rijndael engine give the text back with the right password and fail as
 ' coded with a wrong one.
 Public Class CryptoJobTests
 

@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Jobs 2 and 3: the popup editors hand the value edited in their popup to the caller, and the colour
+' The popup editors hand the value edited in their popup to the caller, and the colour
 ' picker takes the colour under the cursor.
 <Collection("BaseTools windows")>
 Public Class EditorJobTests

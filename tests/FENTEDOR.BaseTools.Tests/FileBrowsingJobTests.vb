@@ -1,7 +1,7 @@
 Imports System.Threading.Tasks
 Imports FENTEDOR.BaseTools
 
-' Job 4: the file browsing controls list a folder, make thumbnails and keep them in their database.
+' The file browsing controls list a folder, make thumbnails and keep them in their database.
 <Collection("BaseTools windows")>
 Public Class FileBrowsingJobTests
 

@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Job 10 (the part that runs here): Invoker shows a dialog on an STA thread of its own and returns
+' Invoker shows a dialog on an STA thread of its own and returns
 ' the dialog's answer.
 Public Class InvokerJobTests
 

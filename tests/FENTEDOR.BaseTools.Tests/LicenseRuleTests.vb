@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 Imports Kind = FENTEDOR.BaseTools.NotificationAction.NotificationKind
 Imports Mode = FENTEDOR.BaseTools.Licenser.LicenseModes
 
-' Issue 9: the rules the licence status rests on: the status of each approve code, the trial's
+' The rules the licence status rests on: the status of each approve code, the trial's
 ' days and end, and the licence provider's answers.
 <Collection("BaseTools windows")>
 Public Class LicenseRuleTests

@@ -4,7 +4,7 @@ Imports System.Security.Cryptography
 Imports FENTEDOR.BaseTools
 Imports FENTEDOR.Stubs
 
-' Issue 9: the licence component's jobs from mgir's About page, against the stand-in server
+' The licence component's actions from mgir's About page, against the stand-in server
 ' (stubs/LicenseServer) on a free loopback port, with the trial record in a temp file.
 <Collection("BaseTools windows")>
 Public Class LicensingJobTests

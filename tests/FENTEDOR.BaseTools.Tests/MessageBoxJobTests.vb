@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Job 1: the library's message boxes show the buttons asked for and return the one chosen.
+' The library's message boxes show the buttons asked for and return the one chosen.
 <Collection("BaseTools windows")>
 Public Class MessageBoxJobTests
 

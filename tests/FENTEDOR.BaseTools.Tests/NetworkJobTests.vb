@@ -1,7 +1,7 @@
 Imports System.Net
 Imports FENTEDOR.BaseTools
 
-' Job 9: the network helpers post, upload and download against a server on loopback (a small
+' The network helpers post, upload and download against a server on loopback (a small
 ' HttpListener here), and the error recorder writes its log.
 Public Class NetworkJobTests
 

@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Job 5: a shortcut is read back with its target, arguments, folder and description, and running one
+' A shortcut is read back with its target, arguments, folder and description, and running one
 ' whose target is missing tells the user instead of starting anything.
 <Collection("BaseTools windows")>
 Public Class ShortcutJobTests

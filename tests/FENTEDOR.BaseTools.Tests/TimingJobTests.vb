@@ -1,6 +1,6 @@
 Imports FENTEDOR.BaseTools
 
-' Job 8: the countdown timer counts down and up in seconds, a change record knows what its path is,
+' The countdown timer counts down and up in seconds, a change record knows what its path is,
 ' view modes map to list views and icon sizes, and CMYK keeps its parts in range.
 <Collection("BaseTools windows")>
 Public Class TimingJobTests
