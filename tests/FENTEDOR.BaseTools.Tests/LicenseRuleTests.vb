@@ -9,7 +9,7 @@ Imports Mode = FENTEDOR.BaseTools.Licenser.LicenseModes
 Public Class LicenseRuleTests
 
     Public Sub New()
-        LicensingJobTests.UseTempTrialFile()
+        LicensingTests.UseTempTrialFile()
     End Sub
 
     <Theory>
@@ -70,13 +70,13 @@ Public Class LicenseRuleTests
 
     <Fact>
     Public Sub TheTrialEndsAfterItsDaysOrWhenTheClockIsSetBack()
-        LicensingJobTests.WriteTrial(Date.UtcNow.AddDays(-28), Date.UtcNow.AddDays(-1))
+        LicensingTests.WriteTrial(Date.UtcNow.AddDays(-28), Date.UtcNow.AddDays(-1))
         Assert.Null(GetLicense())
         Assert.Throws(Of LicenseException)(Sub() Call New Global.Licensing.ActivationLicenseProvider().GetLicense(LicenseManager.CurrentContext, GetType(Offers), Nothing, True))
         ClientShell.FileInstaller.LoadFile(Path.Combine(Path.GetTempPath(), "none.lic"))
         Assert.Equal(Kind.Expired, ClientShell.FileInstaller.GetSettings().ApproveCode)
 
-        LicensingJobTests.WriteTrial(Date.UtcNow.AddDays(-2), Date.UtcNow.AddDays(1))
+        LicensingTests.WriteTrial(Date.UtcNow.AddDays(-2), Date.UtcNow.AddDays(1))
         Assert.Null(GetLicense())
         ClientShell.FileInstaller.LoadFile(Path.Combine(Path.GetTempPath(), "none.lic"))
         Assert.Equal(Kind.Expired, ClientShell.FileInstaller.GetSettings().ApproveCode)
@@ -84,7 +84,7 @@ Public Class LicenseRuleTests
 
     <Fact>
     Public Sub ALicenceFileThatDoesNotCheckOutIsRefusedEvenInTheTrial()
-        LicensingJobTests.WriteTrial(Date.UtcNow.AddDays(-1), Date.UtcNow.AddDays(-1))
+        LicensingTests.WriteTrial(Date.UtcNow.AddDays(-1), Date.UtcNow.AddDays(-1))
         Dim data = BitConverter.GetBytes(4).Concat({1, 2, 3, 4, 5, 6, 7, 8}.Select(Function(b) CByte(b))).ToArray()
         File.WriteAllBytes(Global.Licensing.ActivationLicenseProvider.LicenseFile, data)
         Assert.Null(GetLicense())

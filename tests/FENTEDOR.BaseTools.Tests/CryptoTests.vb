@@ -2,7 +2,7 @@ Imports FENTEDOR.BaseTools
 
 ' TripleDES and the Rijndael engine give the text back with the right password and fail as
 ' coded with a wrong one.
-Public Class CryptoJobTests
+Public Class CryptoTests
 
     <Fact>
     Public Sub TripleDesAndEngineDecryptWithTheRightPasswordOnly()

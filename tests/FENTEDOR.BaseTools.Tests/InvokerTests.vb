@@ -2,7 +2,7 @@ Imports FENTEDOR.BaseTools
 
 ' Invoker shows a dialog on an STA thread of its own and returns
 ' the dialog's answer.
-Public Class InvokerJobTests
+Public Class InvokerTests
 
     Private Class RecordingDialog
         Inherits CommonDialog

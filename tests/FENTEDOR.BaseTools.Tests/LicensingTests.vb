@@ -7,7 +7,7 @@ Imports FENTEDOR.Stubs
 ' The licence component's actions from mgir's About page, against the stand-in server
 ' (stubs/LicenseServer) on a free loopback port, with the trial record in a temp file.
 <Collection("BaseTools windows")>
-Public Class LicensingJobTests
+Public Class LicensingTests
     Implements IDisposable
 
     Private ReadOnly _server As New LicenseServer()
@@ -55,7 +55,7 @@ Public Class LicensingJobTests
                                     Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
                                     If box IsNot Nothing Then
                                         _texts.Add(box.Text)
-                                        MessageBoxJobTests.AllControls(box).OfType(Of Button)().First(Function(b) b.Visible).PerformClick()
+                                        MessageBoxTests.AllControls(box).OfType(Of Button)().First(Function(b) b.Visible).PerformClick()
                                     ElseIf queue.Count > 0 AndAlso queue.Peek()() Then
                                         queue.Dequeue()
                                     End If
@@ -177,10 +177,10 @@ Public Class LicensingJobTests
             FillEntries(frm)
             Using driver = Drive(Function()
                                      For Each dialog In Application.OpenForms.Cast(Of Form)().ToList()
-                                         Dim name = MessageBoxJobTests.AllControls(dialog).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text.EndsWith("_Request"))
+                                         Dim name = MessageBoxTests.AllControls(dialog).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text.EndsWith("_Request"))
                                          If name Is Nothing Then Continue For
                                          name.Text = request
-                                         dialog.BeginInvoke(New Action(AddressOf MessageBoxJobTests.AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text.Contains("Save")).PerformClick))
+                                         dialog.BeginInvoke(New Action(AddressOf MessageBoxTests.AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text.Contains("Save")).PerformClick))
                                          Return True
                                      Next
                                      Return False

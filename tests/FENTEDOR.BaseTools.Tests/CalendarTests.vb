@@ -2,7 +2,7 @@ Imports FENTEDOR.BaseTools
 Imports FENTEDOR.BaseTools.SunCalendar
 
 ' The calendars convert known dates, across a Persian leap year's end and a year turn.
-Public Class CalendarJobTests
+Public Class CalendarTests
 
     <Fact>
     Public Sub CalendarConvertsGregorianToJalali()

@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 
 ' The file browsing controls list a folder, make thumbnails and keep them in their database.
 <Collection("BaseTools windows")>
-Public Class FileBrowsingJobTests
+Public Class FileBrowsingTests
 
     Friend Shared Function NewFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "basetools-" & Guid.NewGuid().ToString("N"))

@@ -2,7 +2,7 @@ Imports FENTEDOR.BaseTools
 
 ' The library's message boxes show the buttons asked for and return the one chosen.
 <Collection("BaseTools windows")>
-Public Class MessageBoxJobTests
+Public Class MessageBoxTests
 
     ''' <summary>Clicks the named button of the first other open window once it shows.</summary>
     Friend Shared Function Answer(buttonText As String, Optional check As Action(Of Form) = Nothing) As Timer

@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 
 ' The network helpers post, upload and download against a server on loopback (a small
 ' HttpListener here), and the error recorder writes its log.
-Public Class NetworkJobTests
+Public Class NetworkTests
 
     ''' <summary>Answers a POST with "got:" and its body, an upload with "OK", a GET with 64 KiB.</summary>
     Private Shared Function StartServer(ByRef url As String) As HttpListener
@@ -38,7 +38,7 @@ Public Class NetworkJobTests
     <Fact>
     Public Sub HelpersPostUploadAndDownloadOnLoopback()
         Dim url As String = Nothing
-        Dim folder = FileBrowsingJobTests.NewFolder()
+        Dim folder = FileBrowsingTests.NewFolder()
         Dim upload = Path.Combine(folder, "list.txt")
         File.WriteAllText(upload, "pictures list")
         Using server = StartServer(url)

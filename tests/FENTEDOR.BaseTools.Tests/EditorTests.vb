@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 ' The popup editors hand the value edited in their popup to the caller, and the colour
 ' picker takes the colour under the cursor.
 <Collection("BaseTools windows")>
-Public Class EditorJobTests
+Public Class EditorTests
 
     <Fact>
     Public Sub PopupEditorsRaiseTheValueEditedInTheirPopup()
@@ -27,7 +27,7 @@ Public Class EditorJobTests
 
             alignment.ShowPopup()
             Dim selector = CType(alignment.Properties.PopupControl.Controls(0), AlignmentSelector)
-            MessageBoxJobTests.AllControls(selector).OfType(Of Button)().First(Function(b) CType(b.Tag, ContentAlignment) = ContentAlignment.BottomRight).PerformClick()
+            MessageBoxTests.AllControls(selector).OfType(Of Button)().First(Function(b) CType(b.Tag, ContentAlignment) = ContentAlignment.BottomRight).PerformClick()
             Application.DoEvents()
             Assert.Equal(ContentAlignment.BottomRight, alignment.Alignment)
             Assert.Equal("BottomRight", alignment.Text)

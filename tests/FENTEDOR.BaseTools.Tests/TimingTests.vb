@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 ' The countdown timer counts down and up in seconds, a change record knows what its path is,
 ' view modes map to list views and icon sizes, and CMYK keeps its parts in range.
 <Collection("BaseTools windows")>
-Public Class TimingJobTests
+Public Class TimingTests
 
     <Fact>
     Public Sub CountdownTimerCountsDownToZeroThenFinishes()
@@ -35,7 +35,7 @@ Public Class TimingJobTests
 
     <Fact>
     Public Sub RecordsViewModesAndCmykFollowTheirRules()
-        Dim folder = FileBrowsingJobTests.NewFolder()
+        Dim folder = FileBrowsingTests.NewFolder()
         Assert.Equal(Enumerations.PathType.Directory, New SingleFile(folder, Enumerations.ChangeTypes.Created).Type)
         Assert.Equal(Enumerations.PathType.File, New SingleFile(Path.Combine(folder, "a.jpg"), Enumerations.ChangeTypes.Modified).Type)
         Assert.Equal(Enumerations.PathType.NoteFound, New SingleFile(Path.Combine(folder, "gone.jpg"), Enumerations.ChangeTypes.Deleted).Type)

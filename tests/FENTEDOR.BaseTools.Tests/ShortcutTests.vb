@@ -3,7 +3,7 @@ Imports FENTEDOR.BaseTools
 ' A shortcut is read back with its target, arguments, folder and description, and running one
 ' whose target is missing tells the user instead of starting anything.
 <Collection("BaseTools windows")>
-Public Class ShortcutJobTests
+Public Class ShortcutTests
 
     ''' <summary>Writes a .lnk (MS-SHLLINK) holding a relative target, a description, a folder and arguments.</summary>
     Private Shared Sub WriteLink(path As String, description As String, target As String, folder As String, args As String)
@@ -21,7 +21,7 @@ Public Class ShortcutJobTests
 
     <Fact>
     Public Sub ShortcutLinkReadsALinkAndReportsAMissingTarget()
-        Dim folder = FileBrowsingJobTests.NewFolder()
+        Dim folder = FileBrowsingTests.NewFolder()
         Dim lnk = Path.Combine(folder, "Resize.lnk")
         WriteLink(lnk, "Resize pictures", "a.jpg", folder, "--size 800x600")
 
@@ -30,7 +30,7 @@ Public Class ShortcutJobTests
 
         WriteLink(lnk, "Gone", "missing.exe", folder, "")
         Dim caption As String = Nothing
-        Using closer = MessageBoxJobTests.Answer("OK", Sub(f) caption = f.Text)
+        Using closer = MessageBoxTests.Answer("OK", Sub(f) caption = f.Text)
             Call New ShortcutLink(lnk).Execute()
         End Using
         Assert.Equal("Datei benötigt", caption)
