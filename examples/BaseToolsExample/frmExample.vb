@@ -18,14 +18,14 @@ Public Class frmExample
         Controls.Add(Tabs)
         Controls.Add(txtLog)
 
-        ' 1. Message boxes: the answer chosen is printed.
+        ' Message boxes: the answer chosen is printed.
         AddButtons("Message boxes", {"MessageBox (Yes/No)", "Message (frmMessage, Yes/No/Cancel)", "Message (Abort/Retry/Ignore)", "MessageBoxMdu.ShowMessage"},
             Sub() Print("MessageBox: " & New BT.MessageBox With {.Title = "MessageBox", .Message = "Resize now?", .Buttons = MessageBoxButtons.YesNo}.ShowDialog(Me).ToString()),
             Sub() Print("Message: " & New BT.Message With {.Title = "Message", .Text = "Keep the originals?", .Buttons = MessageBoxButtons.YesNoCancel}.Show(Me).ToString()),
             Sub() Print("Message: " & New BT.Message With {.Title = "Message", .Text = "The file is locked.", .Buttons = MessageBoxButtons.AbortRetryIgnore}.Show(Me).ToString()),
             Sub() Print("ShowMessage: " & BT.MessageBoxMdu.ShowMessage(Me, "Saved.", "MessageBoxMdu", MessageBoxButtons.OKCancel).ToString()))
 
-        ' 2 and 3. Popup editors and the colour picker: their events print the new value.
+        ' Popup editors and the colour picker: their events print the new value.
         Dim padding As New BT.PaddingEditor With {.Width = 200}
         Dim fontStyle As New BT.FontStyleEditor With {.Width = 200}
         Dim alignment As New BT.AlignmentEditor With {.Width = 200}
@@ -38,7 +38,7 @@ Public Class frmExample
         AddHandler picker.SelectedColorChanged, Sub() Print("ColorPicker: " & picker.SelectedColor.ToString())
         AddControls("Editors", {"Padding", padding}, {"Font style", fontStyle}, {"Alignment", alignment}, {"Hot key", hotKey}, {"Colour picker (press, drag, release)", picker})
 
-        ' 4. File browsing: a folder tree and a file list with its tool strip and context menu.
+        ' File browsing: a folder tree and a file list with its tool strip and context menu.
         Dim tree As New BT.TreeExplorer With {.Dock = DockStyle.Left, .Width = 260, .DrawMode = TreeViewDrawMode.OwnerDrawAll, .ItemHeight = 24}
         tree.LoadPath(folder)
         AddHandler tree.SelectedItemChanged, Sub(s, e) If Directory.Exists(e.SelectedPath) Then lvFiles.LoadPath(e.SelectedPath)
@@ -70,7 +70,7 @@ Public Class frmExample
         Next
         AddPage("Old list, tree view").Controls.AddRange(New Control() {oldList, plainTree})
 
-        ' 5 to 10. Calls: each prints what came back, or the exception where the call needs Windows.
+        ' Calls: each prints what came back, or the exception where the call needs Windows.
         AddButtons("Calls", {"Shortcuts", "Crypto", "Calendars", "Countdown timer (3 s)", "SingleFile, Enums, CMYK", "Network (needs a server on the URL below)", "Windows-only helpers", "Invoker (dialog on an STA thread)"},
             AddressOf Shortcuts, AddressOf Crypto, AddressOf Calendars,
             Sub()
