@@ -10,11 +10,11 @@ Public Class Calendar
         Jalali
     End Enum
 
-    Private Const iiiMinYear As Integer = 1700
-    Private Const iiiMaxYear As Integer = 2300
+    Private Const MinYear As Integer = 1700
+    Private Const MaxYear As Integer = 2300
 
 
-    Private MyCulture() As String
+    Private InputFormats() As String
 
     Private hijriC As CultureInfo
     Private GregorianC As CultureInfo
@@ -49,7 +49,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact(mDate, MyCulture,
+            fc = DateTime.ParseExact(mDate, InputFormats,
                                      HijriC.DateTimeFormat,
                                      DateTimeStyles.AllowWhiteSpaces)
         Catch ex As Exception
@@ -59,8 +59,8 @@ Public Class Calendar
 
         ' DateTime.Year is always the Gregorian year, even when the text was read as Hijri or
         ' Jalali, so the 1700 to 2300 range applies to the converted date.
-        If (fc.Year < iiiMinYear) Then Return False
-        If (fc.Year > iiiMaxYear) Then Return False
+        If (fc.Year < MinYear) Then Return False
+        If (fc.Year > MaxYear) Then Return False
         Return True
     End Function
 
@@ -70,15 +70,15 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact(mDate, MyCulture,
+            fc = DateTime.ParseExact(mDate, InputFormats,
                                          JalaliC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
         Catch ex As Exception
             Return False
         End Try
 
-        If (fc.Year < iiiMinYear) Then Return False
-        If (fc.Year > iiiMaxYear) Then Return False
+        If (fc.Year < MinYear) Then Return False
+        If (fc.Year > MaxYear) Then Return False
 
         Return True
     End Function
@@ -89,15 +89,15 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact(mDate, MyCulture,
+            fc = DateTime.ParseExact(mDate, InputFormats,
                                          GregorianC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
         Catch
             Return False
         End Try
 
-        If (fc.Year < iiiMinYear) Then Return False
-        If (fc.Year > iiiMaxYear) Then Return False
+        If (fc.Year < MinYear) Then Return False
+        If (fc.Year > MaxYear) Then Return False
 
         Return True
     End Function
@@ -108,7 +108,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([date], MyCulture,
+            fc = DateTime.ParseExact([date], InputFormats,
                                          HijriC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
             Return fc.ToString(format, HijriC.DateTimeFormat)
@@ -123,7 +123,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([date], MyCulture,
+            fc = DateTime.ParseExact([date], InputFormats,
                                          GregorianC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
             Return fc.ToString(format, GregorianC.DateTimeFormat)
@@ -138,7 +138,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([date], MyCulture,
+            fc = DateTime.ParseExact([date], InputFormats,
                                         JalaliC.DateTimeFormat,
                                         DateTimeStyles.AllowWhiteSpaces)
             Return fc.ToString(format, JalaliC.DateTimeFormat)
@@ -154,7 +154,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          GregorianC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
             ' The offset is added toward Hijri and subtracted in HijriToGregorian, so with the
@@ -172,7 +172,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          GregorianC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
@@ -192,7 +192,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          HijriC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
             fc = fc.AddDays(i_HijriDiff * -1)
@@ -208,7 +208,7 @@ Public Class Calendar
         Dim fc As DateTime
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          HijriC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
@@ -229,7 +229,7 @@ Public Class Calendar
         Dim dblDaysDiff As Double
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          JalaliC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
@@ -249,7 +249,7 @@ Public Class Calendar
         Dim dblDaysDiff As Double
 
         Try
-            fc = DateTime.ParseExact([Date], MyCulture,
+            fc = DateTime.ParseExact([Date], InputFormats,
                                          JalaliC.DateTimeFormat,
                                          DateTimeStyles.AllowWhiteSpaces)
 
@@ -279,7 +279,7 @@ Public Class Calendar
     Sub New()
         ' ParseExact tries each layout in order. AllowWhiteSpaces lets leading and trailing spaces
         ' through.
-        MyCulture = New String() {"yyyyMMdd", "yyyy-MM-dd", "yyyy/MM/dd"}
+        InputFormats = New String() {"yyyyMMdd", "yyyy-MM-dd", "yyyy/MM/dd"}
 
         HijriC = CultureInfo.CreateSpecificCulture("ar-SA")
         GregorianC = CultureInfo.CreateSpecificCulture("en-US")
