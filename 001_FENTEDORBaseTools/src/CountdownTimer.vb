@@ -171,7 +171,7 @@ Imports System.Windows.Forms
         tmrTimer.Stop()
         ' Limit is read as seconds here, at 10,000,000 ticks per second. For example, 90 gives
         ' 1:30. CLng comes first because Integer times Integer overflows above 214 seconds.
-        _SpanCountDown = New TimeSpan(CLng(_TimerLimit) * 10000000)
+        _SpanCountDown = New TimeSpan(CLng(_TimerLimit) * TimeSpan.TicksPerSecond)
         ' This raises a tick so that displays show the restored value without waiting for the
         ' timer.
         RaiseEvent TimerTicked(Me, New TimerEventArgs(_SpanCountDown))
