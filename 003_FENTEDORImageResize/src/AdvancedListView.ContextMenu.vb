@@ -43,7 +43,7 @@ Partial Public Class AdvancedListView
                                     ' The box is square, and with IgnoreAspectRatio False the
                                     ' image fits inside it and keeps its shape. For example, a
                                     ' 4000x3000 photo at width 256 becomes 256x192.
-                                    Dim geometry = New MagickGeometry(GetIconSize2().Width, GetIconSize2().Width)
+                                    Dim geometry = New MagickGeometry(GetIconSize().Width, GetIconSize().Width)
                                     geometry.IgnoreAspectRatio = False
                                     magickImg.Thumbnail(geometry)
                                     Dim stream = New MemoryStream()
@@ -57,7 +57,7 @@ Partial Public Class AdvancedListView
                                 End If
                                 ' This runs for both cached and newly made thumbnails, so every
                                 ' raster thumbnail gets the sized alignment before it is returned.
-                                img = ResizeClass.AlignImageForIcon(img, GetIconSize2())
+                                img = ResizeClass.AlignImageForIcon(img, GetIconSize())
                             Else
                                 img = GetImage(Path)
                             End If
@@ -71,11 +71,11 @@ Partial Public Class AdvancedListView
                                 If img Is Nothing Then
                                     Dim shell As ShellFile = ShellFile.FromFilePath(Path)
                                     img = shell.Thumbnail.ExtraLargeBitmap
-                                    img = ResizeClass.ResizeImage(img, GetIconSize2(), True)
+                                    img = ResizeClass.ResizeImage(img, GetIconSize(), True)
                                     shell.Dispose()
                                     SaveThumbnail(Path, img)
                                 End If
-                                img = ResizeClass.AlignImageForIcon(img, GetIconSize2())
+                                img = ResizeClass.AlignImageForIcon(img, GetIconSize())
                             Else
                                 img = GetImage(Path)
                             End If
@@ -91,7 +91,7 @@ Partial Public Class AdvancedListView
                                 ' cached thumbnail here is returned exactly as it was stored.
                                 If img Is Nothing Then
                                     'Nacit nahled
-                                    img = Convertor.ImagreFromSvgFile(Path, GetIconSize2().Width)
+                                    img = Convertor.ImagreFromSvgFile(Path, GetIconSize().Width)
                                     SaveThumbnail(Path, img)
                                 End If
                             Else
@@ -108,7 +108,7 @@ Partial Public Class AdvancedListView
                                 If img Is Nothing Then
                                     'Nacit nahled
                                     img = FENTEDOR.ImageTools.Codes.LoadImage(Path)
-                                    img = FENTEDOR.ImageTools.Resize.AlignImageForIcon(FENTEDOR.ImageTools.Resize.ResizeImage(img, GetIconSize2(), True))
+                                    img = FENTEDOR.ImageTools.Resize.AlignImageForIcon(FENTEDOR.ImageTools.Resize.ResizeImage(img, GetIconSize(), True))
                                     SaveThumbnail(Path, img)
                                 End If
                             Else
@@ -143,7 +143,7 @@ Partial Public Class AdvancedListView
                     ' happens for an unresolved shortcut. Either way this blank square is used and
                     ' also saved, so later loads from the cache return the blank square.
                     If img Is Nothing Then
-                        Dim tmpThumb As New Bitmap(GetIconSize2().Width, GetIconSize2().Width)
+                        Dim tmpThumb As New Bitmap(GetIconSize().Width, GetIconSize().Width)
                         Using graphic As Graphics = Graphics.FromImage(tmpThumb)
                             graphic.FillRectangle(New System.Drawing.SolidBrush(Color.WhiteSmoke), New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
                         End Using
@@ -170,9 +170,9 @@ Partial Public Class AdvancedListView
             End If
             Return img
         Catch ex As Exception
-            ' Any failure gives a WhiteSmoke square of GetIconSize2().Width on each side. Unlike
+            ' Any failure gives a WhiteSmoke square of GetIconSize().Width on each side. Unlike
             ' the Nothing case above, this square is not saved to the cache.
-            Dim tmpThumb As New Bitmap(GetIconSize2().Width, GetIconSize2().Width)
+            Dim tmpThumb As New Bitmap(GetIconSize().Width, GetIconSize().Width)
             Using graphic As Graphics = Graphics.FromImage(tmpThumb)
                 graphic.FillRectangle(New System.Drawing.SolidBrush(Color.WhiteSmoke), New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
             End Using
@@ -439,7 +439,7 @@ Partial Public Class AdvancedListView
         End If
     End Sub
 
-    Private Sub AddItem2(sender As Object, e As ItemClickEventArgs) Handles bbiAddItem.ItemClick
+    Private Sub AddItemCommand(sender As Object, e As ItemClickEventArgs) Handles bbiAddItem.ItemClick
         RaiseEvent ContextMenuCommand(Me, New ContextMenuEventArgs(Nothing, ExplorerCommand.AddItem))
     End Sub
 
@@ -584,7 +584,7 @@ Partial Public Class AdvancedListView
         End If
     End Sub
 
-    Private Sub SelectAll2(sender As Object, e As ItemClickEventArgs) Handles bbiSelectAll.ItemClick
+    Private Sub SelectAllCommand(sender As Object, e As ItemClickEventArgs) Handles bbiSelectAll.ItemClick
         SelectAllItems()
     End Sub
 

@@ -59,7 +59,7 @@ Partial Public Class AdvancedListView
     ''' </summary>
     Public Sub SetView(style As WinExplorerViewStyle, notify As Boolean)
         ExplorerView.OptionsView.Style = style
-        ApplyIconSize(GetIconSize2())
+        ApplyIconSize(GetIconSize())
         RefreshThumb()
         If notify Then RaiseEvent ViewStyleChanges(Me, New EventArgs())
     End Sub
@@ -91,7 +91,7 @@ Partial Public Class AdvancedListView
             If _databaseConnection Is Nothing Then _databaseConnection = New SQLiteConnection($"DataSource={ThumbnailDbPath}")
             If _databaseConnection.State <> ConnectionState.Open Then _databaseConnection.Open()
             Dim command As New SQLiteCommand("CREATE TABLE IF NOT EXISTS thumbnails (FileId INTEGER, Path TEXT, Thumb BLOB); INSERT INTO thumbnails VALUES (@size, @path, @thumb)", _databaseConnection)
-            command.Parameters.AddWithValue("@size", GetIconSize2().Width)
+            command.Parameters.AddWithValue("@size", GetIconSize().Width)
             command.Parameters.AddWithValue("@path", path)
             command.Parameters.AddWithValue("@thumb", Convertor.ByteFromImage(thumb))
             command.ExecuteNonQuery()

@@ -346,7 +346,7 @@ Partial Public Class AdvancedListView
     Protected Function GetImage(fullName As String) As Image
 
         Dim iconSizeType As DevExpress.Utils.Helpers.IconSizeType = GetIconSizeType()
-        Dim s As Size = GetIconSize2()
+        Dim s As Size = GetIconSize()
 
         Dim _img As Image = Nothing
         Select Case ExplorerView.OptionsView.Style
@@ -406,7 +406,7 @@ Partial Public Class AdvancedListView
         End Select
     End Function
 
-    Private Function GetIconSize2() As Size
+    Private Function GetIconSize() As Size
         Select Case GetIconSizeType()
             Case DevExpress.Utils.Helpers.IconSizeType.Medium
                 Return New Size(32, 32)
@@ -461,7 +461,7 @@ Partial Public Class AdvancedListView
         Catch ex As Exception
             ' Any failure gives a plain WhiteSmoke square of the current icon size, so one bad
             ' file leaves a blank tile instead of breaking the view.
-            Dim placeholder As New Bitmap(GetIconSize2().Width, GetIconSize2().Width)
+            Dim placeholder As New Bitmap(GetIconSize().Width, GetIconSize().Width)
 
             Using g As Graphics = Graphics.FromImage(placeholder)
                 g.FillRectangle(New SolidBrush(Color.WhiteSmoke), New Rectangle(0, 0, placeholder.Width, placeholder.Height))

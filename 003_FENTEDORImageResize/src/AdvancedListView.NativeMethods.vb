@@ -337,7 +337,7 @@ Partial Public Class AdvancedListView
             ' Thumbnails are keyed by the current icon width as well as the path, so each view
             ' size keeps its own cached images. The path is bound as a parameter, and only the
             ' width is formatted into the SQL.
-            Dim command As New SQLiteCommand($"SELECT a.* FROM thumbnails a WHERE a.FileId={GetIconSize2().Width} AND a.Path=@path", _databaseConnection)
+            Dim command As New SQLiteCommand($"SELECT a.* FROM thumbnails a WHERE a.FileId={GetIconSize().Width} AND a.Path=@path", _databaseConnection)
             command.Parameters.AddWithValue("@path", path)
             Dim Ret As Image = Nothing
             Try
@@ -402,7 +402,7 @@ Partial Public Class AdvancedListView
         ' Only Ctrl+A with no other modifier selects all, because Modifiers must equal Control
         ' exactly.
         If e.KeyCode = Keys.A AndAlso e.Modifiers = Keys.Control Then
-            SelectAll2(Nothing, Nothing)
+            SelectAllCommand(Nothing, Nothing)
         End If
     End Sub
     Public Sub ClearMoveToItems()

@@ -392,7 +392,7 @@ Partial Public Class frmMainBasic
             Dim isBitmapFrame As System.Windows.Media.Imaging.BitmapFrame = ReadBitmapFrame(stream)
             Dim x As Integer = width
             Dim y As Integer = height
-            Dim resized = ResizeHelper2(isBitmapFrame, x, y, System.Windows.Media.BitmapScalingMode.HighQuality)
+            Dim resized = ResizeHelperWithoutWatermark(isBitmapFrame, x, y, System.Windows.Media.BitmapScalingMode.HighQuality)
             Dim NB = EncodeJpeg(resized)
             File.WriteAllBytes(targetFile, NB)
         End Using
@@ -461,7 +461,7 @@ Partial Public Class frmMainBasic
     ''' <summary>
     ''' Same drawing as ResizeHelper but without the watermark layer.
     ''' </summary>
-    Public Function ResizeHelper2(photo As System.Windows.Media.Imaging.BitmapFrame, width As Integer, height As Integer, scalingMode As System.Windows.Media.BitmapScalingMode) As System.Windows.Media.Imaging.BitmapFrame
+    Public Function ResizeHelperWithoutWatermark(photo As System.Windows.Media.Imaging.BitmapFrame, width As Integer, height As Integer, scalingMode As System.Windows.Media.BitmapScalingMode) As System.Windows.Media.Imaging.BitmapFrame
         Dim group As System.Windows.Media.DrawingGroup
         Dim bmpSize As System.Windows.Media.DrawingVisual
         Dim bmpContext As System.Windows.Media.DrawingContext
