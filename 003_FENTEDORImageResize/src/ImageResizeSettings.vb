@@ -120,11 +120,11 @@ End Class
     Public Property Enabled As Boolean = False
     Public Property Text As String = ""
     Public Property Font As String = FONTNAME_WATERMARK
-    Public Property FontStyle As Integer = 0
+    Public Property FontStyle As Integer = WatermarkTextFontStyle.Regular
     Public Property FontSize As Integer = 16
     Public Property FontColor As String = MakeDirectory.DEFAULT_COLOR
     Public Property FontOpacity As Integer = 100
-    Public Property Alignment As Integer = 4
+    Public Property Alignment As Integer = Watermark_Alignment.Center
     Public Property TextBackColorEnabled As Boolean = False
     Public Property TextBackColor As String = MakeDirectory.DEFAULT_COLOR
     Public Property TextBackColorOpacity As Integer = 50
@@ -156,7 +156,7 @@ End Class
 <Serializable()> Public Class WatermarkImage
     Public Property Enabled As Boolean = False
     Public Property ImagePath As String = ""
-    Public Property Alignment As Integer = 4
+    Public Property Alignment As Integer = Watermark_Alignment.Center
     Public Property Opacity As Integer = 75
     Public Property Width As Integer = 250
     Public Property Height As Integer = 250

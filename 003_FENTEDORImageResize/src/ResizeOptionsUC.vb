@@ -94,7 +94,7 @@ Public Class ResizeOptionsUC
         txtHeight.Enabled = True
         LayoutControlItem4.ContentVisible = False
         Select Case CType(txtResizeMode.EditValue, mduCodes.ResizeModes)
-            Case 5
+            Case mduCodes.ResizeModes.CustomSize
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -107,7 +107,7 @@ Public Class ResizeOptionsUC
                 LayoutControlItem2.ContentVisible = True
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 chkRatio_CheckedChanged(Nothing, Nothing)
-            Case 8
+            Case mduCodes.ResizeModes.FixedHeight
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -115,7 +115,7 @@ Public Class ResizeOptionsUC
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
                 txtHeight.Text = MySettings.FixedHeight
-            Case 7
+            Case mduCodes.ResizeModes.FixedWidth
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -123,14 +123,14 @@ Public Class ResizeOptionsUC
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
                 txtWidth.Text = MySettings.FixedWidth
-            Case 6
+            Case mduCodes.ResizeModes.IconSize
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmIcon.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = True
-            Case 10
+            Case mduCodes.ResizeModes.InstaFit
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -138,7 +138,7 @@ Public Class ResizeOptionsUC
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
                 txtBack.Enabled = True
-            Case 4
+            Case mduCodes.ResizeModes.Large
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -151,14 +151,14 @@ Public Class ResizeOptionsUC
                 txtWidth.Enabled = False
                 txtHeight.Enabled = False
                 LayoutControlItem2.ContentVisible = True
-            Case 9
+            Case mduCodes.ResizeModes.LimitToLargestSide
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmIcon.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
-            Case 3
+            Case mduCodes.ResizeModes.Medium
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
@@ -169,21 +169,21 @@ Public Class ResizeOptionsUC
                 txtHeight.Value = 768
                 txtWidth.Enabled = False
                 txtHeight.Enabled = False
-            Case 0
+            Case mduCodes.ResizeModes.None
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmIcon.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
-            Case 1
+            Case mduCodes.ResizeModes.Percentage
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmIcon.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem3.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never
                 LayoutControlItem2.ContentVisible = False
-            Case 2
+            Case mduCodes.ResizeModes.Small
                 itmHeight.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmWidth.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Always
                 itmPercentage.Visibility = DevExpress.XtraLayout.Utils.LayoutVisibility.Never

@@ -154,17 +154,17 @@ Partial Public Class frmMainBasic
             ' If building the styled font fails, the Regular font created above stays in use.
             Try
                 Select Case TextOptions.FontStyle
-                    Case 0
+                    Case WatermarkText.WatermarkTextFontStyle.Regular
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Regular)
-                    Case 1
+                    Case WatermarkText.WatermarkTextFontStyle.Bold
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Bold)
-                    Case 2
+                    Case WatermarkText.WatermarkTextFontStyle.Italic
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Italic)
-                    Case 3
+                    Case WatermarkText.WatermarkTextFontStyle.Underline
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Underline)
-                    Case 4
+                    Case WatermarkText.WatermarkTextFontStyle.BoldItalic
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Bold Or FontStyle.Italic)
-                    Case 5
+                    Case WatermarkText.WatermarkTextFontStyle.BoldUnderline
                         usedFont = New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Bold Or FontStyle.Italic)
                 End Select
             Catch ex As Exception
@@ -179,42 +179,42 @@ Partial Public Class frmMainBasic
             ' Alignment codes form a 3x3 grid read row by row: row is code \ 3 and column is code
             ' Mod 3. Any other value leaves the box at the top-left.
             Select Case MySettings.WatermarkTextOptions.Alignment
-                Case 7
+                Case WatermarkText.Watermark_Alignment.BottomCenter
                     'Bottom Center
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     ' CInt rounds half to even: a 1000 px wide image and a 301 px box give 349.5,
                     ' which becomes 350.
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 6
+                Case WatermarkText.Watermark_Alignment.BottomLeft
                     'Bottom Left
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     DrawArea.X = 0
-                Case 8
+                Case WatermarkText.Watermark_Alignment.BottomRight
                     'Bottom Right
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
-                Case 4
+                Case WatermarkText.Watermark_Alignment.Center
                     'Middle Center
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 3
+                Case WatermarkText.Watermark_Alignment.CenterLeft
                     'Middle Left
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = 0
-                Case 5
+                Case WatermarkText.Watermark_Alignment.CenterRight
                     'Middle Right
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
 
-                Case 1
+                Case WatermarkText.Watermark_Alignment.TopCenter
                     'Top Center
                     DrawArea.Y = 0
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 0
+                Case WatermarkText.Watermark_Alignment.TopLeft
                     'Top Left
                     DrawArea.Y = 0
                     DrawArea.X = 0
-                Case 2
+                Case WatermarkText.Watermark_Alignment.TopRight
                     'Top Right
                     DrawArea.Y = 0
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
@@ -263,40 +263,40 @@ Partial Public Class frmMainBasic
 
 
             Select Case MySettings.WatermarkImageOptions.Alignment
-                Case 7
+                Case ImageResize.WatermarkImage.Watermark_Alignment.BottomCenter
                     'Bottom Center
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 6
+                Case ImageResize.WatermarkImage.Watermark_Alignment.BottomLeft
                     'Bottom Left
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     DrawArea.X = 0
-                Case 8
+                Case ImageResize.WatermarkImage.Watermark_Alignment.BottomRight
                     'Bottom Right
                     DrawArea.Y = _newImage.Height - CInt(DrawArea.Height)
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
-                Case 4
+                Case ImageResize.WatermarkImage.Watermark_Alignment.Center
                     'Middle Center
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 3
+                Case ImageResize.WatermarkImage.Watermark_Alignment.CenterLeft
                     'Middle Left
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = 0
-                Case 5
+                Case ImageResize.WatermarkImage.Watermark_Alignment.CenterRight
                     'Middle Right
                     DrawArea.Y = CInt((_newImage.Height - DrawArea.Height) / 2)
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
 
-                Case 1
+                Case ImageResize.WatermarkImage.Watermark_Alignment.TopCenter
                     'Top Center
                     DrawArea.Y = 0
                     DrawArea.X = CInt((_newImage.Width - DrawArea.Width) / 2)
-                Case 0
+                Case ImageResize.WatermarkImage.Watermark_Alignment.TopLeft
                     'Top Left
                     DrawArea.Y = 0
                     DrawArea.X = 0
-                Case 2
+                Case ImageResize.WatermarkImage.Watermark_Alignment.TopRight
                     'Top Right
                     DrawArea.Y = 0
                     DrawArea.X = CInt(_newImage.Width - DrawArea.Width)
