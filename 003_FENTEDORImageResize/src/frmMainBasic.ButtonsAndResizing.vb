@@ -56,7 +56,7 @@ Partial Public Class frmMainBasic
                 Else
 
                     Try
-                        Dim fold As String = CType(Me.txtMoveOriginalTo, DevExpress.XtraEditors.TextEdit).Text.Split(New Char() {"\"c})(0).Trim
+                        Dim fold As String = Me.txtMoveOriginalTo.Text.Split(New Char() {"\"c})(0).Trim
                         Process.Start(fold)
 
 
@@ -85,14 +85,14 @@ Partial Public Class frmMainBasic
                     ' The combo text can hold placeholder tokens. <PathOfSelectedFile> starts at
                     ' the folder of the first listed image, not the selected one, and falls back
                     ' to no initial folder if that folder no longer exists.
-                    If Me.lvItems.ItemCount > 0 AndAlso CType(Me.txtMoveOriginalTo, DevExpress.XtraEditors.TextEdit).Text.Contains("<PathOfSelectedFile>") Then
+                    If Me.lvItems.ItemCount > 0 AndAlso Me.txtMoveOriginalTo.Text.Contains("<PathOfSelectedFile>") Then
                         .InitialFolder = FileIO.FileSystem.GetParentPath(Me.lvItems.ListItems(0).Path)
                         If FileIO.FileSystem.DirectoryExists(.InitialFolder) = False Then
                             .InitialFolder = ""
                         End If
-                    ElseIf CType(Me.txtMoveOriginalTo, DevExpress.XtraEditors.TextEdit).Text.Contains("<MyDocuments>") Then
+                    ElseIf Me.txtMoveOriginalTo.Text.Contains("<MyDocuments>") Then
                         .InitialFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments
-                    ElseIf CType(Me.txtMoveOriginalTo, DevExpress.XtraEditors.TextEdit).Text.Contains("<MyPictures>") Then
+                    ElseIf Me.txtMoveOriginalTo.Text.Contains("<MyPictures>") Then
                         .InitialFolder = My.Computer.FileSystem.SpecialDirectories.MyPictures
                     End If
 
@@ -139,7 +139,7 @@ Partial Public Class frmMainBasic
                 Else
 
                     Try
-                        Dim fold As String = CType(Me.txtSaveTo, DevExpress.XtraEditors.TextEdit).Text
+                        Dim fold As String = Me.txtSaveTo.Text
                         Process.Start(fold)
 
                     Catch ex As Exception
