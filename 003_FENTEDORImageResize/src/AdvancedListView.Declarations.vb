@@ -1,4 +1,4 @@
-' The AdvancedListView members its other parts use and no part declares, written from those callers.
+' The AdvancedListView types and members its other parts share.
 Imports System.Data.SQLite
 Imports System.Runtime.InteropServices
 Imports DevExpress.XtraGrid.Columns

@@ -1,5 +1,5 @@
 ' The base of the folder tree entries (RootItem, ThisPCItem, DirectoryItem, DriveItem) and of
-' CustomFileInfo, written from those classes.
+' CustomFileInfo.
 Imports System.IO
 
 Public Enum FileType

@@ -1,5 +1,5 @@
 ' The texts and path tokens the output and move-original options are written with, and the
-' defaults of new settings; written from their callers (frmMainBasic, ImageResizeSettings).
+' defaults of new settings, used by frmMainBasic and ImageResizeSettings.
 Public Module mduResources
     ' Output folder entries: the image's own folder, My Documents, My Pictures, the Desktop.
     Public Const Str_Text_SameFolder As String = "{FOLDER}"
