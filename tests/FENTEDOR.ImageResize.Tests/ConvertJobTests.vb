@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports FENTEDOR.ImageResize
 
-' Issue 6, job 3: frmConvertor's Convert run. WebP is written through Magick; the other formats end
+' frmConvertor's Convert run. WebP is written through Magick; the other formats end
 ' in a WPF encoder (SaveImage), which does not run under Mono, so their names and choices are
 ' checked where the run builds them.
 <Collection("mgir settings")>

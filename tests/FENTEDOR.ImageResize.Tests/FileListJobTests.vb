@@ -3,9 +3,9 @@ Imports FENTEDOR.BaseTools
 Imports FENTEDOR.DataBase
 Imports FENTEDOR.ImageResize
 
-' Issue 5: mgir starts with the shell menu's list file and its file list works (add, folder,
-' remove, checks, views, drop, preview); the settings come back after a restart. Issue 6, job 5:
-' the file list's own context menu.
+' mgir starts with the shell menu's list file and its file list works (add, folder, remove,
+' checks, views, drop, preview); the settings come back after a restart; the file list's own
+' context menu.
 <Collection("mgir settings")>
 Public Class FileListJobTests
 

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports FENTEDOR.BaseTools
 Imports FENTEDOR.ImageResize
 
-' Issue 6, job 2: the filter list and the text, image and grid watermark panels of the main window
+' The filter list and the text, image and grid watermark panels of the main window
 ' (edition PROI), seen in its preview.
 <Collection("mgir settings")>
 Public Class FiltersWatermarksJobTests

@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports FENTEDOR.ImageResize
 
-' Issue 6, job 1: the main window's Resize run (OnStartClick -> ProcessImages). Its last step, the
+' The main window's Resize run (OnStartClick -> ProcessImages). Its last step, the
 ' WPF JPEG encoder, does not run under Mono, so the image is checked in the preview, which takes
 ' the same steps (RenderPreview), and the names and paths where ProcessImages builds them.
 <Collection("mgir settings")>

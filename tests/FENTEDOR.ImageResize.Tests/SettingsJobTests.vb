@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports FENTEDOR.ImageResize
 
-' Issue 6, job 4: the Settings page (theme, Explorer menu, Output Options, Options), each choice
+' The Settings page (theme, Explorer menu, Output Options, Options), each choice
 ' saved when the main window closes and back when it opens again.
 <Collection("mgir settings")>
 Public Class SettingsJobTests
