@@ -5,7 +5,7 @@ Imports FENTEDOR.ImageResize
 ' The filter list and the text, image and grid watermark panels of the main window
 ' (edition PROI), seen in its preview.
 <Collection("mgir settings")>
-Public Class FiltersWatermarksJobTests
+Public Class FiltersWatermarksTests
 
     Private Shared Function Run(form As frmMainBasic, name As String, ParamArray args() As Object) As Object
         Return GetType(frmMainBasic).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)
@@ -17,7 +17,7 @@ Public Class FiltersWatermarksJobTests
     End Sub
 
     Private Shared Function NewImage(name As String, width As Integer, height As Integer, color As Color) As String
-        Return ResizeJobTests.NewImage(Path.GetTempPath(), "mgir-filters-" & Guid.NewGuid().ToString("N") & "-" & name, width, height, color)
+        Return ResizeTests.NewImage(Path.GetTempPath(), "mgir-filters-" & Guid.NewGuid().ToString("N") & "-" & name, width, height, color)
     End Function
 
     <Fact>

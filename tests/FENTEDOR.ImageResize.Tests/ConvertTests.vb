@@ -5,7 +5,7 @@ Imports FENTEDOR.ImageResize
 ' in a WPF encoder (SaveImage), which does not run under Mono, so their names and choices are
 ' checked where the run builds them.
 <Collection("mgir settings")>
-Public Class ConvertJobTests
+Public Class ConvertTests
 
     Private Shared Function NewFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "mgir-convert-" & Guid.NewGuid().ToString("N"))

@@ -4,7 +4,7 @@ Imports FENTEDOR.ImageResize
 ' The Settings page (theme, Explorer menu, Output Options, Options), each choice
 ' saved when the main window closes and back when it opens again.
 <Collection("mgir settings")>
-Public Class SettingsJobTests
+Public Class SettingsTests
 
     ' Opens the main window, runs the user's steps in it, and closes it (which saves the settings).
     Private Shared Sub InMainWindow(steps As Action(Of frmMainBasic))

@@ -5,7 +5,7 @@ Imports FENTEDOR.ImageResize
 ' WPF JPEG encoder, does not run under Mono, so the image is checked in the preview, which takes
 ' the same steps (RenderPreview), and the names and paths where ProcessImages builds them.
 <Collection("mgir settings")>
-Public Class ResizeJobTests
+Public Class ResizeTests
 
     Private Shared Function Run(form As frmMainBasic, name As String, ParamArray args() As Object) As Object
         Return GetType(frmMainBasic).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, args)

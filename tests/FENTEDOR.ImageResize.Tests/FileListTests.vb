@@ -7,7 +7,7 @@ Imports FENTEDOR.ImageResize
 ' checks, views, drop, preview); the settings come back after a restart; the file list's own
 ' context menu.
 <Collection("mgir settings")>
-Public Class FileListJobTests
+Public Class FileListTests
 
     Private Shared Function Run(form As Object, name As String, ParamArray args() As Object) As Object
         Return form.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(form, args)
