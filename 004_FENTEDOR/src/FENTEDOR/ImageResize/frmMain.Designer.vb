@@ -118,7 +118,7 @@ Partial Class frmMain
     Me.btnMode.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer))
     Me.btnMode.FlatStyle = System.Windows.Forms.FlatStyle.Flat
     Me.btnMode.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.btnMode.Image = Global.AppResources.AppResources2.angle_down_small_small_1x
+    Me.btnMode.Image = Global.My.Resources.Resources.angle_down_small_small_1x
     Me.btnMode.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
     Me.btnMode.Location = New System.Drawing.Point(113, 8)
     Me.btnMode.Name = "btnMode"
@@ -239,7 +239,7 @@ Partial Class frmMain
     Me.mstLicenser.LicenseExtension = ".fenravel"
     Me.mstLicenser.MainForm = Nothing
     Me.mstLicenser.ShowActivate = False
-    Me.mstLicenser.SoftwareLogo = Global.AppResources.AppResources2.logo
+    Me.mstLicenser.SoftwareLogo = Global.My.Resources.Resources.logo
     Me.mstLicenser.WhatsNew = resources.GetString("mstLicenser.WhatsNew")
     '
     'cmsConvert
@@ -779,7 +779,7 @@ Partial Class frmMain
     Me.btnExt.FlatAppearance.MouseOverBackColor = System.Drawing.Color.FromArgb(CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer), CType(CType(60, Byte), Integer))
     Me.btnExt.FlatStyle = System.Windows.Forms.FlatStyle.Flat
     Me.btnExt.Font = New System.Drawing.Font("Segoe UI", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-    Me.btnExt.Image = Global.AppResources.AppResources2.angle_down_small_small_1x
+    Me.btnExt.Image = Global.My.Resources.Resources.angle_down_small_small_1x
     Me.btnExt.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
     Me.btnExt.Location = New System.Drawing.Point(108, 8)
     Me.btnExt.Name = "btnExt"
@@ -850,7 +850,7 @@ Partial Class frmMain
     'pbLogo
     '
     Me.pbLogo.Dock = System.Windows.Forms.DockStyle.Fill
-    Me.pbLogo.Image = Global.AppResources.AppResources2.logo
+    Me.pbLogo.Image = Global.My.Resources.Resources.logo
     Me.pbLogo.Location = New System.Drawing.Point(3, 3)
     Me.pbLogo.Name = "pbLogo"
     Me.pbLogo.Size = New System.Drawing.Size(24, 24)
@@ -863,7 +863,7 @@ Partial Class frmMain
     Me.btnClose.Dock = System.Windows.Forms.DockStyle.Fill
     Me.btnClose.FlatAppearance.BorderSize = 0
     Me.btnClose.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-    Me.btnClose.Image = Global.AppResources.AppResources2.delete
+    Me.btnClose.Image = Global.My.Resources.Resources.delete
     Me.btnClose.Location = New System.Drawing.Point(469, 3)
     Me.btnClose.Name = "btnClose"
     Me.btnClose.Size = New System.Drawing.Size(24, 24)

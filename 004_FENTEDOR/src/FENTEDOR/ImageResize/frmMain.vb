@@ -444,7 +444,7 @@ Partial Public Class frmMain
       ' disposing it later leaves the shared resource intact.
       If pbPreview.Image IsNot Nothing Then pbPreview.Image.Dispose()
 
-      pbPreview.Image = DirectCast(AppResources.AppResources2.PleaseWait.Clone, Image)
+      pbPreview.Image = DirectCast(Global.My.Resources.Resources.PleaseWait.Clone, Image)
 
       Global.My.Application.DoEvents()
 

@@ -95,7 +95,7 @@ Partial Class ucResize
         Me.btnMode.Dock = System.Windows.Forms.DockStyle.Fill
         Me.btnMode.FlatAppearance.BorderColor = System.Drawing.Color.FromArgb(CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer), CType(CType(200, Byte), Integer))
         Me.btnMode.FlatStyle = System.Windows.Forms.FlatStyle.Flat
-        Me.btnMode.Image = Global.AppResources.AppResources2.angle_down_small_small_1x
+        Me.btnMode.Image = Global.My.Resources.Resources.angle_down_small_small_1x
         Me.btnMode.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
         Me.btnMode.Location = New System.Drawing.Point(83, 3)
         Me.btnMode.Name = "btnMode"
@@ -115,7 +115,7 @@ Partial Class ucResize
         Me.mstLicenser.LicenseExtension = ".lckfle"
         Me.mstLicenser.MainForm = Nothing
         Me.mstLicenser.ShowActivate = False
-        Me.mstLicenser.SoftwareLogo = Global.AppResources.AppResources2.logo
+        Me.mstLicenser.SoftwareLogo = Global.My.Resources.Resources.logo
         Me.mstLicenser.WhatsNew = resources.GetString("mstLicenser.WhatsNew")
         '
         'ucResize

@@ -1,7 +1,7 @@
 Option Strict On
 Option Explicit On
 
-Namespace AppResources
+Namespace My.Resources
 
     '''<summary>
     '''  A strongly-typed resource class, for looking up localized strings, etc.
@@ -10,7 +10,7 @@ Namespace AppResources
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-    Friend Module AppResources2
+    Friend Module Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
 
@@ -23,7 +23,7 @@ Namespace AppResources
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
-                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("mgirb.Resources", GetType(AppResources2).Assembly)
+                    Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("mgirb.Resources", GetType(Resources).Assembly)
                     resourceMan = temp
                 End If
                 Return resourceMan
