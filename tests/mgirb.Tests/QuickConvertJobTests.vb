@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports FENTEDOR.ImageResize
 
-' Issue 7, job 2: Quick Convert (list line 1 "3"). .ico goes through Magick (its stand-in writes
+' Quick Convert (list line 1 "3"). .ico goes through Magick (its stand-in writes
 ' the icon here); .jpg .png .bmp .tiff end in WPF encoders, which do not run under Mono.
 <Collection("mgirb settings")>
 Public Class QuickConvertJobTests

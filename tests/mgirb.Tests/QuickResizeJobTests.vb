@@ -1,7 +1,7 @@
 Imports FENTEDOR.ImageResize
 Imports Modes = FENTEDOR.ImageResize.frmMain.ResizeModes
 
-' Issue 7, job 1: Quick Resize (list line 1 "2"). Its last step, ResizeImage2's WPF JPEG encoder,
+' Quick Resize (list line 1 "2"). Its last step, ResizeImage2's WPF JPEG encoder,
 ' does not run under Mono; the sizes, the preview and the names are what ProcessImages builds.
 <Collection("mgirb settings")>
 Public Class QuickResizeJobTests

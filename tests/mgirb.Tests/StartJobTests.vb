@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 Imports FENTEDOR.ImageResize
 
-' Issue 7, job 3 and the start: mgirb.exe with no argument ends; with the shell menu's list file,
+' Starting mgirb.exe: with no argument it ends; with the shell menu's list file,
 ' line 1 picks the panel and the other lines give the files, folders expanded to their images.
 <Collection("mgirb settings")>
 Public Class StartJobTests
