@@ -150,9 +150,9 @@ public class MgImageResizeShellMenu : SharpContextMenu
                 ".bmp", ".jpeg", ".jpg", ".png", ".gif", ".tif", ".tiff"
             ];
 
-        int num1 = SelectedItemPaths.Count();
+        int selectedCount = SelectedItemPaths.Count();
 
-        for (int i = 0; i <= checked(num1 - 1); i = checked(i + 1))
+        for (int i = 0; i <= checked(selectedCount - 1); i = checked(i + 1))
         {
             // Folders are kept whatever their name. GetAttributes throws if the path no longer
             // exists.
@@ -179,17 +179,17 @@ public class MgImageResizeShellMenu : SharpContextMenu
         // prevent trailing newlines
         FileSystem.WriteAllText(txtFile, filenames.Trim(), false);
         var p = new Process();
-        ProcessStartInfo _with1 = p.StartInfo;
+        ProcessStartInfo startInfo = p.StartInfo;
         // Tags 2 and 3 (the Quick items) start mgirb.exe, and Tags 0 and 1 start mgir.exe. The
         // Quick items exist only when no folder is selected.
         if (NewLateBinding.LateGet(sender, null, "Tag", Array.Empty<object>(), null, null, null) is > 1)
-            _with1.FileName = Path.Combine(My.MyProject.Application.Info.DirectoryPath, "mgirb.exe");
+            startInfo.FileName = Path.Combine(My.MyProject.Application.Info.DirectoryPath, "mgirb.exe");
         else
-            _with1.FileName = Path.Combine(My.MyProject.Application.Info.DirectoryPath, "mgir.exe");
+            startInfo.FileName = Path.Combine(My.MyProject.Application.Info.DirectoryPath, "mgir.exe");
 
-        _with1.WorkingDirectory = My.MyProject.Application.Info.DirectoryPath;
+        startInfo.WorkingDirectory = My.MyProject.Application.Info.DirectoryPath;
         // The path is quoted so that a Temp folder with spaces stays one argument.
-        _with1.Arguments = "\"" + txtFile + "\"";
+        startInfo.Arguments = "\"" + txtFile + "\"";
         p.Start();
     }
 }
