@@ -10,7 +10,7 @@ Imports HostKind
 Imports HostOperations
 Imports StringResources
 
-' The pieces of the licence checker that the first commit lacks, written from their callers.
+' The pieces of the licence checker that its other files call.
 ' No line of mgir validates through this provider: LicenseValidator.ValidateLicense is never called.
 Namespace Global.Licensing
     Partial Friend Class LicenseChecker

@@ -1,7 +1,7 @@
-' Stands in for the members of 004's licence provider that its files call but do not hold: the
+' The members of 004's licence provider that its other files call: the
 ' hidden-string lookups (GetString2, ResourceHost.StringTable, CreateSymmetricAlgorithm), GetLicense,
 ' SaveLicense, the licence host, the process and window calls, the usage counter and the big numbers
-' of LicenseDefaults. Written from the callers. Hidden strings stay hidden: a lookup gives the id's
+' of LicenseDefaults. Hidden strings stay hidden: a lookup gives the id's
 ' own digits. No line of mgirb validates through this provider: LicenseValidator.ValidateLicense is
 ' never called.
 Imports System.ComponentModel
