@@ -4,7 +4,7 @@ Imports Modes = FENTEDOR.ImageResize.frmMain.ResizeModes
 ' Quick Resize (list line 1 "2"). Its last step, ResizeImage2's WPF JPEG encoder,
 ' does not run under Mono; the sizes, the preview and the names are what ProcessImages builds.
 <Collection("mgirb settings")>
-Public Class QuickResizeJobTests
+Public Class QuickResizeTests
 
     <Fact>
     Public Sub EachModeGivesItsSizeForALandscapeAndAPortraitSource()

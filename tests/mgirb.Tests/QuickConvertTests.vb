@@ -4,7 +4,7 @@ Imports FENTEDOR.ImageResize
 ' Quick Convert (list line 1 "3"). .ico goes through Magick (its stand-in writes
 ' the icon here); .jpg .png .bmp .tiff end in WPF encoders, which do not run under Mono.
 <Collection("mgirb settings")>
-Public Class QuickConvertJobTests
+Public Class QuickConvertTests
 
     <Fact>
     Public Sub IcoConvertWritesAnIconBesideTheFirstFileAndKeepsFailedFiles()

@@ -4,7 +4,7 @@ Imports FENTEDOR.ImageResize
 ' Starting mgirb.exe: with no argument it ends; with the shell menu's list file,
 ' line 1 picks the panel and the other lines give the files, folders expanded to their images.
 <Collection("mgirb settings")>
-Public Class StartJobTests
+Public Class StartTests
 
     <Fact>
     Public Sub WithNoArgumentTheProgramEnds()
