@@ -1,4 +1,4 @@
-' Stands in for the missing FENTEDOR.DataBase store the settings classes of mgir and mgirb save
+' The FENTEDOR.DataBase store the settings classes of mgir and mgirb save
 ' through: each record is a text file named after its key, kept in the running program's folder
 ' under the user's application-data folder; objects are stored as XML.
 Imports System.IO

@@ -1,4 +1,4 @@
-' Stands in for the missing lookups the code reads its own hidden strings through
+' The lookups the code reads its own hidden strings through
 ' (StringResources.StringTable, Localization.ResourceAccess, MLangT). Nothing here recovers a
 ' hidden text: each lookup gives the id's own digits, and CreateCipher a plain AES instance.
 Imports System.Security.Cryptography

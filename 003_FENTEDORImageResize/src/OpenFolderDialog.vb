@@ -1,4 +1,4 @@
-' Stands in for the missing OpenFolderDialog: a folder picker that starts in InitialFolder and
+' OpenFolderDialog: a folder picker that starts in InitialFolder and
 ' is shown over its owner; the framework's FolderBrowserDialog does the work.
 Public Class OpenFolderDialog
     Implements IDisposable

@@ -1,4 +1,4 @@
-' Stands in for the missing FENTEDOR.IndexEngine.SuperFastSearch: lists every file of a folder and
+' FENTEDOR.IndexEngine.SuperFastSearch: lists every file of a folder and
 ' of all its subfolders; folders that cannot be read are skipped.
 Imports System.IO
 

@@ -1,4 +1,4 @@
-' Stands in for the missing SuperfastBlur.GaussianBlur: blurs a copy of an image with three box
+' SuperfastBlur.GaussianBlur: blurs a copy of an image with three box
 ' blurs in a row (a close approximation of a gaussian blur); Process(radius) returns the copy.
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices

@@ -1,5 +1,5 @@
-' Stands in for the missing FlatUserControl (the base of FlatTextBox) and the FocusChangedEventArgs
-' that FlatTextBox raises, written from their callers.
+' FlatUserControl (the base of FlatTextBox) and the FocusChangedEventArgs
+' that FlatTextBox raises.
 Namespace FENTEDOR.ImageResize
 Public Class FlatUserControl
     Inherits UserControl

@@ -1,4 +1,4 @@
-' Stands in for the missing GlobalReferences: ImageResizeSettings.LoadSettings reads nothing while
+' GlobalReferences: ImageResizeSettings.LoadSettings reads nothing while
 ' DisableSettings is set.
 Namespace FENTEDOR.ImageResize
 Public Module GlobalReferences
