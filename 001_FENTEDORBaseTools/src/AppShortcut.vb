@@ -51,7 +51,8 @@ Partial Public Class AppShortcut
         If DestinationShortcut = InternetShortcut.Target(InternetShortcut.PathTo.Quick_Launch) Then
             ' Built by plain concatenation, so the empty subfolder leaves two separators, e.g.
             ' "QL" & "\" & "" & "\" & "App.lnk" gives "QL\\App.lnk".
-            With New AppShortcut(DestinationShortcut & "\" & StartMenuSubFolder & "\" & ShortcutName & ".lnk")
+            Using sc As New AppShortcut(DestinationShortcut & "\" & StartMenuSubFolder & "\" & ShortcutName & ".lnk")
+            With sc
                 .Path = AppTarget
                 .WorkingDirectory = StartIn
                 .Arguments = Argument
@@ -65,10 +66,12 @@ Partial Public Class AppShortcut
                 .ShowCommand = Run
                 .Save()
             End With
+            End Using
         Else
             ' Path.Combine skips the empty segment: Combine("C:\D", "", "App.lnk") gives
             ' "C:\D\App.lnk".
-            With New AppShortcut(System.IO.Path.Combine(DestinationShortcut, StartMenuSubFolder, ShortcutName & ".lnk"))
+            Using sc As New AppShortcut(System.IO.Path.Combine(DestinationShortcut, StartMenuSubFolder, ShortcutName & ".lnk"))
+            With sc
                 .Path = AppTarget
                 .WorkingDirectory = StartIn
                 .Arguments = Argument
@@ -78,6 +81,7 @@ Partial Public Class AppShortcut
                 .ShowCommand = Run
                 .Save()
             End With
+            End Using
         End If
 
         Return ""
