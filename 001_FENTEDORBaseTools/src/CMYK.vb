@@ -22,7 +22,7 @@ Private _c As Double=0.00
 Public Property Cyan() As Double
 Get
 ' Stores the clamped fraction but reports a rounded percentage, e.g. 0.456 gives 46.
-Return Math.Round(_c,2)*100
+Return Math.Round(_c*100)
 End Get
 Set
 _c=Value
@@ -33,7 +33,7 @@ End Property
 Private _m As Double=0.00
 Public Property Magenta() As Double
 Get
-Return Math.Round(_m,2)*100
+Return Math.Round(_m*100)
 End Get
 Set
 _m=Value
@@ -44,7 +44,7 @@ End Property
 Private _y As Double=0.00
 Public Property Yellow() As Double
 Get
-Return Math.Round(_y,2)*100
+Return Math.Round(_y*100)
 End Get
 Set
 _y=Value
@@ -55,7 +55,7 @@ End Property
 Private _k As Double=0.00
 Public Property Black() As Double
 Get
-Return Math.Round(_k,2)*100
+Return Math.Round(_k*100)
 End Get
 Set
 _k=Value
