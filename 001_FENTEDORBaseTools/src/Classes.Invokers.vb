@@ -28,7 +28,7 @@ Public Class Invoker
         If Me.InvokeDialog IsNot Nothing Then
             Me._imgResult = Me.InvokeDialog.ShowDialog()
         ElseIf Me.InvokeForm IsNot Nothing Then
-            Me.InvokeForm.Show()
+            Me._imgResult = Me.InvokeForm.ShowDialog()
         End If
     End Sub
 End Class
