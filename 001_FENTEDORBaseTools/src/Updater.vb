@@ -84,22 +84,26 @@ Public Class UpdateControl
       ' Byte count, not character count: "é" is one character but two bytes.
       httpreq.ContentLength = postBytes.Length
       Dim stream As Stream = Await httpreq.GetRequestStreamAsync()
+      Using stream
+        stream.Write(postBytes, 0, postBytes.Length)
 
-      stream.Write(postBytes, 0, postBytes.Length)
-
-      stream.Close()
+        stream.Close()
+      End Using
       httpreq.Proxy.Credentials = CredentialCache.DefaultCredentials
       httpreq.UserAgent = "Code Sample Web Client"
       Dim wresp As WebResponse = Await httpreq.GetResponseAsync()
-      stream = wresp.GetResponseStream()
-      Dim sr As StreamReader = New StreamReader(stream)
-      Dim result As String = Await sr.ReadToEndAsync()
+      Using wresp
+        stream = wresp.GetResponseStream()
+        Using sr As StreamReader = New StreamReader(stream)
+          Dim result As String = Await sr.ReadToEndAsync()
 
-      sr.Close()
+          sr.Close()
 
-      stream.Close()
-      wresp.Close()
-      Return result
+          stream.Close()
+          wresp.Close()
+          Return result
+        End Using
+      End Using
     Catch ex As Exception
       Dim ErrorMessage As String = ErrorToString()
 
