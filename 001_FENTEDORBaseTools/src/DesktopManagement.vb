@@ -64,20 +64,25 @@ Public Class DesktopManagement
     End Function
 
     ''' <summary>
-    ''' The first probed handle with a SysListView32 child wins. Every method here that takes no
-    ''' handle goes through this scan.
+    ''' The SysListView32 under the desktop's SHELLDLL_DefView (in Progman or a WorkerW) is returned,
+    ''' or IntPtr.Zero if there is none. Every method here that takes no handle goes through this scan.
     ''' </summary>
     Public Function GetSysListView32() As IntPtr
         Dim tempHandle As IntPtr = IntPtr.Zero
-        Dim syslistviewhndl As IntPtr = IntPtr.Zero
+        Dim defViewHndl As IntPtr = IntPtr.Zero
+        Dim progmanHndl As IntPtr = GetProgmanHandle()
 
-        Do Until syslistviewhndl <> IntPtr.Zero
-            tempHandle = New IntPtr(tempHandle.ToInt32 + 1)
-            syslistviewhndl = FindWindowEx(tempHandle, IntPtr.Zero, "SysListView32", Nothing)
-            Application.DoEvents()
+        If progmanHndl <> IntPtr.Zero Then
+            defViewHndl = FindWindowEx(progmanHndl, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
+        End If
+
+        Do Until defViewHndl <> IntPtr.Zero
+            tempHandle = FindWindowEx(IntPtr.Zero, tempHandle, "WorkerW", Nothing)
+            If tempHandle = IntPtr.Zero Then Return IntPtr.Zero
+            defViewHndl = FindWindowEx(tempHandle, IntPtr.Zero, "SHELLDLL_DefView", Nothing)
         Loop
 
-        Return syslistviewhndl
+        Return FindWindowEx(defViewHndl, IntPtr.Zero, "SysListView32", Nothing)
     End Function
 
     ''' <summary>
