@@ -61,9 +61,13 @@ Public Class ErrorRecorder
             For Each file In files
                 ' A file is deleted only when the trimmed reply is exactly "OK". Any other
                 ' reply leaves it for the next call.
-                If (UploadFile("http://" & "www.vendor-a.example" & "/uploaderr.php", file)).Trim = "OK" Then
-                    FileIO.FileSystem.DeleteFile(file, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
-                End If
+                Try
+                    If (UploadFile("http://" & "www.vendor-a.example" & "/uploaderr.php", file)).Trim = "OK" Then
+                        FileIO.FileSystem.DeleteFile(file, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                    End If
+                Catch ex As Net.WebException
+                    ' A failed send leaves the file for the next call.
+                End Try
             Next
         End If
     End Sub
