@@ -33,22 +33,24 @@ Public Class FileDownloader
 
 
     Public Sub StartDownload()
+        Dim target As New Uri(Me.mURL)
         Me._isDownloading = True
         ' Each call creates its own WebClient, so repeated calls run independent downloads that
         ' share one IsDownloading flag.
         Dim wc As New WebClient
         AddHandler wc.DownloadProgressChanged, AddressOf DownloadProgredd
         AddHandler wc.DownloadFileCompleted, AddressOf DownloadCompleted
-        ' Raised before the Uri is built, so an invalid URL throws after listeners already saw the
-        ' start, and IsDownloading stays True.
+        ' The Uri is built before the flag is set and the start is raised, so an invalid URL throws
+        ' before listeners see the start.
         RaiseEvent DownloadStarted(Me, New EventArgs())
-        wc.DownloadFileAsync(New Uri(Me.mURL), Me.mPath)
+        wc.DownloadFileAsync(target, Me.mPath)
 
     End Sub
     Private Sub DownloadProgredd(ByVal e As Object, ByVal ex As System.Net.DownloadProgressChangedEventArgs)
         Me._isDownloading = True
         Dim bytesIn As Double = Double.Parse(ex.BytesReceived.ToString())
         Dim totalBytes As Double = Double.Parse(ex.TotalBytesToReceive.ToString())
+        If totalBytes <= 0 Then Return
         ' Example: 512 of 2048 bytes gives 25.
         Dim percentage As Double = bytesIn / totalBytes * 100
 
@@ -58,11 +60,12 @@ Public Class FileDownloader
     End Sub
 
     ''' <summary>
-    ''' Raised on success, failure or cancellation alike, and the outcome in ex is not passed on.
+    ''' Raised on success, failure or cancellation alike; the completion arguments in ex are passed on
+    ''' so listeners can check Error and Cancelled.
     ''' </summary>
     Private Sub DownloadCompleted(ByVal e As Object, ByVal ex As ComponentModel.AsyncCompletedEventArgs)
         Me._isDownloading = False
-        RaiseEvent DownloadFinished(Me, New EventArgs())
+        RaiseEvent DownloadFinished(Me, ex)
     End Sub
 
     ''' <summary>

@@ -64,7 +64,12 @@ Public Class frmUpdate
         btnDownload.Enabled = False
     End Sub
 
-    Private Sub btnDownload_DownloadFinished() Handles fdlDownloader.DownloadFinished
+    Private Sub btnDownload_DownloadFinished(sender As Object, e As EventArgs) Handles fdlDownloader.DownloadFinished
+        Dim result = TryCast(e, ComponentModel.AsyncCompletedEventArgs)
+        If result IsNot Nothing AndAlso (result.Error IsNot Nothing OrElse result.Cancelled) Then
+            btnDownload.Enabled = True
+            Exit Sub
+        End If
         Process.Start(fdlDownloader.Path)
     End Sub
 
