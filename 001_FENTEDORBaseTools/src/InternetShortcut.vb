@@ -114,10 +114,10 @@ Public Shared Function Target(SpecialPath As PathTo) As String
     ' Cuts at the first null; without one, the padded 260-character buffer is returned.
     ret = InStr(aPath, Chr(0)) 'Remove Null 
     If ret > 0 Then
-        Return Left(aPath, ret - 1)
-    Else
-        Return aPath
+        aPath = Left(aPath, ret - 1)
     End If
+    If SpecialPath = PathTo.Quick_Launch Then aPath &= "\Microsoft\Internet Explorer\Quick Launch"
+    Return aPath
 
 End Function
 
