@@ -92,33 +92,33 @@ Public Module LicenseCodes
 
 #Region "Functions"
 	''' <summary>
-	''' Builds the display name. For every named edition except Pro_Plus, the edition word is
-	''' removed again after formatting, so the result is just SoftwareName trimmed.
+	''' Builds the display name. For every named edition except Pro_Plus, the edition word is cut
+	''' from the edition text before formatting, so the result is just SoftwareName trimmed.
 	''' </summary>
 	Public Function GetTheSoftwareName() As String
 		Select Case CurrentSoftwareEdition
 			Case SoftwareEdition.None
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("None", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("None", "")).Trim
 			Case SoftwareEdition.Basic
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Basic", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Basic", "")).Trim
 			Case SoftwareEdition.Business
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Business", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Business", "")).Trim
 			Case SoftwareEdition.Default
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Default", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Default", "")).Trim
 			Case SoftwareEdition.Enterprise
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Enterprise", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Enterprise", "")).Trim
 			Case SoftwareEdition.Home
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Home", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Home", "")).Trim
 			Case SoftwareEdition.Lite
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Lite", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Lite", "")).Trim
 			Case SoftwareEdition.Pro
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Pro", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Pro", "")).Trim
 			Case SoftwareEdition.Pro_Plus
 				' The underscore becomes a space before formatting, so "Plus" can be cut on its
 				' own and "Pro" stays. For example, "Editor" becomes "Editor Pro".
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Pro_", "Pro ")).Replace("Plus", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Pro_", "Pro ").Replace("Plus", "")).Trim
 			Case SoftwareEdition.Base
-				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString).Replace("Base", "").Trim
+				Return String.Format("{0} {1}", SoftwareName, CurrentSoftwareEdition.ToString.Replace("Base", "")).Trim
 			' Reached for numeric values with no named member, such as CType(10, SoftwareEdition).
 			' The name is then returned untrimmed.
 			Case Else
