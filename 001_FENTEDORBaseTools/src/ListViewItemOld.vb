@@ -85,7 +85,7 @@ Imports Licensing
             If File.GetAttributes(m_Path).HasFlag(FileAttributes.Directory) Then Return ""
             Return System.IO.Path.GetExtension(m_Path)
         Catch ex As Exception
-            Return CStr(False)
+            Return ""
         End Try
 
     End Function
