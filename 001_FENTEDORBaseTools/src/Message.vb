@@ -107,7 +107,7 @@ Public Class Message
 
     Overloads Function Show() As DialogResult
 
-        Dim msgForm As New frmMessage
+        Using msgForm As New frmMessage
 
         With msgForm
             .Icon = LicenseCodes.SoftwareIcon
@@ -130,12 +130,13 @@ Public Class Message
         ' Unlike the overload below, this one keeps the dialog TopMost and always uses the product
         ' icon, even when ParentForm is set.
         Return msgForm.ShowDialog(_parentForm)
+        End Using
 
     End Function
 
     Overloads Function Show(ByVal owner As System.Windows.Forms.IWin32Window) As System.Windows.Forms.DialogResult
 
-        Dim msgForm As New frmMessage
+        Using msgForm As New frmMessage
 
         With msgForm
 
@@ -163,6 +164,7 @@ Public Class Message
         ' The dialog is modal to the owner argument, while the icon and Owner above come from
         ' ParentForm, so the two can be different windows.
         Return msgForm.ShowDialog(owner)
+        End Using
 
     End Function
 
