@@ -67,6 +67,7 @@ Public Class MessageBox
     Public Function ShowDialog(owner As IWin32Window) As DialogResult
         ' Blocks until the user closes the dialog and returns the choice made among the
         ' configured Buttons.
+        If TopMost Then Return ShowTopMost()
         Return XtraMessageBox.Show(owner, Me.Message, Title, Buttons)
     End Function
 
@@ -75,6 +76,18 @@ Public Class MessageBox
     ''' </summary>
     ''' <returns>The result chosen by the user.</returns>
     Public Function ShowDialog() As DialogResult
+        If TopMost Then Return ShowTopMost()
         Return XtraMessageBox.Show(Me.Message, Title, Buttons)
+    End Function
+
+    Private Function ShowTopMost() As DialogResult
+        Using host As New Form()
+            host.TopMost = True
+            host.ShowInTaskbar = False
+            host.Opacity = 0
+            host.StartPosition = FormStartPosition.CenterScreen
+            host.Show()
+            Return XtraMessageBox.Show(host, Me.Message, Title, Buttons)
+        End Using
     End Function
 End Class
