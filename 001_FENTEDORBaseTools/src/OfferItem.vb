@@ -121,7 +121,7 @@ Public Class OfferItem
             .InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
-            .FillRectangle(New SolidBrush(Color.FromArgb(225, 225, 225)), rectF1)
+            FillRect(g, Color.FromArgb(225, 225, 225), rectF1)
 
             Dim StColor As Color = Color.FromArgb(69, 69, 69)
             Dim ExpColor As Color = Color.FromArgb(239, 64, 66)
@@ -156,10 +156,10 @@ Public Class OfferItem
             Dim NoDiscountTextBound As New Rectangle(bmp.Width - 75, 12, 65, 45)
             Dim UpdateTextBound As New Rectangle(bmp.Width - 75, 50, 65, 22)
             Dim LeftBound As New Rectangle(2, 2, 15, height - 6)
-            .FillRectangle(New SolidBrush(bandColor), LeftBound)
+            FillRect(g, bandColor, LeftBound)
 
             DrawString(g, Software & " " & Version, STFont, STTitleBounds, StColor, StringAlignment.Near)
-            .FillRectangle(New SolidBrush(Color.FromArgb(157, 203, 231)), STTitleExtra)
+            FillRect(g, Color.FromArgb(157, 203, 231), STTitleExtra)
             Select Case OfferType
                 Case OfferTypes.FreeUpgradeToNextVersion
                     DrawString(g, "Free Upgrade", ExtFont, STTitle, Color.FromArgb(38, 54, 87), StringAlignment.Near)
@@ -169,24 +169,31 @@ Public Class OfferItem
                     DrawString(g, "Lifetime Upgrade", ExtFont, STTitle, Color.FromArgb(38, 54, 87), StringAlignment.Near)
             End Select
 
-            .FillRectangle(New SolidBrush(UpColor), STTitleBanner)
+            FillRect(g, UpColor, STTitleBanner)
             DrawString(g, IIf(NumberOfPCs > 1, NumberOfPCs & " compute", "1 compute"), ExtFont, STTitleBanner, Color.White, StringAlignment.Center)
             DrawString(g, ExtraDetails, ExtFont, STExtra, StColor, StringAlignment.Near)
             DrawString(g, ExpiryDate, ExtFont, STExpiry, ExpColor, StringAlignment.Near)
             If Discount > 0 Then
-                .FillRectangle(New SolidBrush(Color.FromArgb(204, 75, 53)), ParcentageBound)
-                .FillRectangle(New SolidBrush(Color.FromArgb(237, 183, 95)), NormalPriceBound)
-                .FillRectangle(New SolidBrush(Color.FromArgb(109, 161, 208)), OfferPriceBound)
+                FillRect(g, Color.FromArgb(204, 75, 53), ParcentageBound)
+                FillRect(g, Color.FromArgb(237, 183, 95), NormalPriceBound)
+                FillRect(g, Color.FromArgb(109, 161, 208), OfferPriceBound)
                 DrawString(g, "Discount", VerFont, ParcentageValueBound, Color.White, StringAlignment.Far)
                 DrawString(g, Discount & "%", ParFont, ParcentageTextBound, Color.White, StringAlignment.Center)
                 DrawString(g, NormalPrice, NorFont, NormalPriceTextBound, Color.White, StringAlignment.Center)
-                .DrawLine(New Pen(ExpColor, 1.5F), bmp.Width - 70, 60, bmp.Width - 16, 47)
+                Using LinePen As New Pen(ExpColor, 1.5F)
+                    .DrawLine(LinePen, bmp.Width - 70, 60, bmp.Width - 16, 47)
+                End Using
                 DrawString(g, OfferPrice, OffFont, OfferPriceTextBound, Color.White, StringAlignment.Center)
             Else
-                .FillRectangle(New SolidBrush(Color.FromArgb(109, 161, 208)), RightBound)
+                FillRect(g, Color.FromArgb(109, 161, 208), RightBound)
                 DrawString(g, "Update Price " & NormalPrice, UpdFont, RightBound, Color.White, StringAlignment.Center)
             End If
+            For Each fnt As Font In New Font() {STFont, ExtFont, VerFont, ParFont, UpFont, NorFont, OffFont, UpdFont}
+                fnt.Dispose()
+            Next
         End With
+        LayoutFormat.Dispose()
+        g.Dispose()
         Return bmp
     End Function
 #End Region
@@ -200,8 +207,17 @@ Public Class OfferItem
             .InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             .TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
-            .DrawString(s, f, New SolidBrush(c), r, LayoutFormat)
+            Using TextBrush As New SolidBrush(c)
+                .DrawString(s, f, TextBrush, r, LayoutFormat)
+            End Using
+            LayoutFormat.Dispose()
         End With
+    End Sub
+
+    Private Sub FillRect(ByVal e As Graphics, ByVal c As Color, ByVal r As Rectangle)
+        Using FillBrush As New SolidBrush(c)
+            e.FillRectangle(FillBrush, r)
+        End Using
     End Sub
 
 #End Region
