@@ -110,7 +110,7 @@ Public Class ShortcutLink
                 Dim dirPath As String = IO.Path.GetDirectoryName(_mpath)
                 Dim fileName As String = IO.Path.GetFileName(_mpath)
 
-                If Not fileName.EndsWith(".lnk") Then
+                If Not fileName.ToLower.EndsWith(".lnk") Then
                     fileName += ".lnk"
                 End If
 
@@ -126,8 +126,8 @@ Public Class ShortcutLink
                 Description = lnk.Description
                 Name = IO.Path.GetFileNameWithoutExtension(_mpath)
                 If Not FileIO.FileSystem.FileExists(lnk.Path) AndAlso lnk.Path.Contains(".exe.exe") Then
-                    If FileIO.FileSystem.FileExists(lnk.Path.Replace(".exe", "")) Then
-                        Path = lnk.Path.Replace(".exe", "")
+                    If FileIO.FileSystem.FileExists(lnk.Path.Replace(".exe.exe", ".exe")) Then
+                        Path = lnk.Path.Replace(".exe.exe", ".exe")
                     Else
                         Path = lnk.Path
                     End If
@@ -183,7 +183,7 @@ Public Class ShortcutLink
                     Process.Start(Path)
                 Else
                     'File not exists
-                    MessageBoxMdu.ShowMessage(Owner, "Es ist folgende Datei auf dem Ziellaufwerk nicht vorhanden:", "Datei benötigt", MessageBoxButtons.OK)
+                    MessageBoxMdu.ShowMessage(Owner, "Es ist folgende Datei auf dem Ziellaufwerk nicht vorhanden:" & vbCrLf & Path, "Datei benötigt", MessageBoxButtons.OK)
                 End If
             Else
                 'no path set yet
