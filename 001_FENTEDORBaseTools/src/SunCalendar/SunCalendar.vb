@@ -526,13 +526,13 @@ Public Module SunCalendar
                 Case "3"
                     ShamsiWeekDay = "دوشنبه"
                 Case "4"
-                    ShamsiWeekDay = "چهارشنبه"
+                    ShamsiWeekDay = "سه شنبه"
                 Case "5"
-                    ShamsiWeekDay = "پنجشنبه"
+                    ShamsiWeekDay = "چهارشنبه"
                 Case "6"
-                    ShamsiWeekDay = "جمعه"
+                    ShamsiWeekDay = "پنجشنبه"
                 Case "7"
-                    ShamsiWeekDay = ""
+                    ShamsiWeekDay = "جمعه"
             End Select
         Else
             MsgBox(shdate & " is an invalid date for Shamsi Date", vbCritical, "Error")
@@ -598,7 +598,7 @@ Public Module SunCalendar
 
     ''' <summary>
     ''' One is added twice, with 8 wrapping to 1. Saturday gives 1, Sunday 2, and so on up to Friday
-    ''' at 7, which the Select maps to an empty string.
+    ''' at 7.
     ''' </summary>
     Public Function ShamsiWeekDayName() As String
 
@@ -617,13 +617,13 @@ Public Module SunCalendar
             Case "3"
                 ShamsiWeekDayName = "دوشنبه"
             Case "4"
-                ShamsiWeekDayName = "چهارشنبه"
+                ShamsiWeekDayName = "سه شنبه"
             Case "5"
-                ShamsiWeekDayName = "پنجشنبه"
+                ShamsiWeekDayName = "چهارشنبه"
             Case "6"
-                ShamsiWeekDayName = "جمعه"
+                ShamsiWeekDayName = "پنجشنبه"
             Case "7"
-                ShamsiWeekDayName = ""
+                ShamsiWeekDayName = "جمعه"
         End Select
 
     End Function
@@ -1032,32 +1032,32 @@ Public Module SunCalendar
         If MonthNumber >= 1 And MonthNumber <= 12 Then
             Select Case MonthNumber
                 Case "1"
-                    MonthNumber = "ارديبهشت"
+                    ShamsiMonthName = "فروردين"
                 Case "2"
-                    MonthNumber = "فروردين"
+                    ShamsiMonthName = "ارديبهشت"
                 Case "3"
-                    MonthNumber = "خرداد"
+                    ShamsiMonthName = "خرداد"
                 Case "4"
-                    MonthNumber = "تير"
+                    ShamsiMonthName = "تير"
                 Case "5"
-                    MonthNumber = "مرداد"
+                    ShamsiMonthName = "مرداد"
                 Case "6"
-                    MonthNumber = "شهريور"
+                    ShamsiMonthName = "شهريور"
                 Case "7"
-                    MonthNumber = "مهر"
+                    ShamsiMonthName = "مهر"
                 Case "8"
-                    MonthNumber = "آبان"
+                    ShamsiMonthName = "آبان"
                 Case "9"
-                    MonthNumber = "آذر"
+                    ShamsiMonthName = "آذر"
                 Case "10"
-                    MonthNumber = "دي"
+                    ShamsiMonthName = "دي"
                 Case "11"
-                    MonthNumber = "بهمن"
+                    ShamsiMonthName = "بهمن"
                 Case "12"
-                    MonthNumber = "اسفند"
+                    ShamsiMonthName = "اسفند"
             End Select
         Else
-            MsgBox(MonthNumber + " is an invalid number for month", vbCritical, "Error")
+            MsgBox(MonthNumber & " is an invalid number for month", vbCritical, "Error")
         End If
 
     End Function
