@@ -45,7 +45,6 @@ Public Class ToolStripCheckBox
             ' No event is raised when the state is unchanged.
             If _Object.Checked = mChecked Then Exit Property
             _Object.Checked = mChecked
-            RaiseEvent CheckChanged(_Object, New EventArgs)
         End Set
     End Property
 
@@ -111,7 +110,6 @@ Public Class ToolStripNumberEdit
             ' throws.
             If _Object.Value <> mValue Then
                 _Object.Value = mValue
-                RaiseEvent ValueChanged(_Object, New EventArgs)
             End If
         End Set
     End Property
@@ -189,7 +187,6 @@ Public Class ToolStripTrackBar
             If _Object Is Nothing Then Exit Property
             If _Object.Value = mValue Then Exit Property
             _Object.Value = mValue
-            RaiseEvent ValueChanged(_Object, New EventArgs)
         End Set
     End Property
 
