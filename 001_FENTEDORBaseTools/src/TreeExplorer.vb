@@ -97,6 +97,7 @@ Public Class TreeExplorer
 
             brush = New SolidBrush(Color.FromArgb(200, SystemColors.Highlight))
             If e.Node.IsSelected Then
+                brush.Dispose()
                 brush = New SolidBrush(Color.FromArgb(200, SystemColors.Highlight))
                 Dim pen As Pen = New Pen(SystemColors.Highlight)
                 pen.Alignment = Drawing2D.PenAlignment.Inset
@@ -105,22 +106,26 @@ Public Class TreeExplorer
                 rc.Y += 1
                 e.Graphics.FillRectangle(brush, rc)
                 e.Graphics.DrawRectangle(pen, rc)
+                brush.Dispose()
+                pen.Dispose()
                 If e.Node.Text = "Drives" Then
-                    e.Graphics.DrawString(e.Node.Text, Me.Font, New SolidBrush(Color.White), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(e.Node.Text, Me.Font, Brushes.White, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 ElseIf e.Node.Text.Length = 3 Then
-                    e.Graphics.DrawString(e.Node.Text & "", Me.Font, New SolidBrush(Color.White), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(e.Node.Text & "", Me.Font, Brushes.White, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 Else
-                    e.Graphics.DrawString(FileIO.FileSystem.GetName(e.Node.Text), Me.Font, New SolidBrush(Color.White), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(FileIO.FileSystem.GetName(e.Node.Text), Me.Font, Brushes.White, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 End If
             Else
+                brush.Dispose()
                 brush = New SolidBrush(BackColor)
                 e.Graphics.FillRectangle(brush, e.Bounds)
+                brush.Dispose()
                 If e.Node.Text = "Drives" Then
-                    e.Graphics.DrawString(e.Node.Text, Me.Font, New SolidBrush(Color.Black), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(e.Node.Text, Me.Font, Brushes.Black, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 ElseIf e.Node.Text.Length = 3 Then
-                    e.Graphics.DrawString(e.Node.Text & "", Me.Font, New SolidBrush(Color.Black), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(e.Node.Text & "", Me.Font, Brushes.Black, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 Else
-                    e.Graphics.DrawString(FileIO.FileSystem.GetName(e.Node.Text), Me.Font, New SolidBrush(Color.Black), NodeLeft + intFirstLeft, e.Bounds.Top + 5)
+                    e.Graphics.DrawString(FileIO.FileSystem.GetName(e.Node.Text), Me.Font, Brushes.Black, NodeLeft + intFirstLeft, e.Bounds.Top + 5)
                 End If
             End If
             Dim Folders As ReadOnlyCollection(Of String) = Nothing
