@@ -30,8 +30,7 @@ Public Class TripleDES
     ''' </summary>
     Public ReadOnly Property PasswordHash() As String
         Get
-            Dim x As New System.Text.UTF8Encoding
-            Return x.GetString(_Key)
+            Return Convert.ToBase64String(_Key)
         End Get
     End Property
 
