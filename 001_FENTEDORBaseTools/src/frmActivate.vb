@@ -120,6 +120,8 @@ Partial Public Class frmActivate
                 lstOffers.Items.Add(iRecord, iRecord)
                 offer = Nothing
             Catch ex As Exception
+                If ImageCollection1.Images.Count <= iRecord Then ImageCollection1.Images.Add(New Bitmap(340, 90))
+                If lstOffers.Items.Count <= iRecord Then lstOffers.Items.Add(iRecord, iRecord)
             End Try
         Next
     End Sub

@@ -54,7 +54,9 @@ Public Class frmLatestOffers
                 oCurrent = Nothing
 
             Catch ex As Exception
-
+                ' Keep image, list row and offer indices aligned when one banner cannot be drawn.
+                If ImageCollection1.Images.Count <= i Then ImageCollection1.Images.Add(New Bitmap(340, 90))
+                If Me.lstOffers.Items.Count <= i Then Me.lstOffers.Items.Add("", i)
             End Try
         Next
     End Sub
