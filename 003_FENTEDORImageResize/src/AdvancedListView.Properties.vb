@@ -157,9 +157,10 @@ Partial Public Class AdvancedListView
             If ExplorerView.SelectedRowsCount = 0 Then
                 Return Nothing
             ElseIf ExplorerView.SelectedRowsCount = 1 Then
-                ' With exactly one selected row, the focused row stands for that selection. Column
-                ' index 1 gives the item's text, and the focused row handle goes with it.
-                Dim itm As New AdvancedListViewItem(ExplorerView.GetFocusedDataRow().Item(1).ToString, ExplorerView.FocusedRowHandle)
+                ' With exactly one selected row, that selected row is used whatever row has focus.
+                ' Column index 1 gives the item's text, and the selected row handle goes with it.
+                Dim selectedHandle As Integer = ExplorerView.GetSelectedRows()(0)
+                Dim itm As New AdvancedListViewItem(ExplorerView.GetDataRow(selectedHandle).Item(1).ToString, selectedHandle)
                 Return itm
             Else
                 Return Nothing
