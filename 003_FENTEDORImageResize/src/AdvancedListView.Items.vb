@@ -415,8 +415,8 @@ Partial Public Class AdvancedListView
             Case DevExpress.Utils.Helpers.IconSizeType.ExtraLarge
                 Return New Size(256, 256)
             Case DevExpress.Utils.Helpers.IconSizeType.Large
-                ' The Large icon type is shared by the Medium and Large styles, so the style picks
-                ' 64x64 or 96x96.
+                ' The Large icon type is shared by the Medium, Large and Default styles, so the style
+                ' picks 64x64 or 96x96; Default is the same as Medium.
                 If ExplorerView.OptionsView.Style = DevExpress.XtraGrid.Views.WinExplorer.WinExplorerViewStyle.Medium Then
 
                     Return New Size(64, 64)
@@ -425,6 +425,7 @@ Partial Public Class AdvancedListView
 
                     Return New Size(96, 96)
                 End If
+                Return New Size(64, 64)
             Case Else
                 Return New Size(96, 96)
         End Select
