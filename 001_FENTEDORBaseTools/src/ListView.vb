@@ -303,6 +303,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                         thumbImage.Thumbnail(resizeSettings)
                         Dim s As System.IO.Stream = New System.IO.MemoryStream
                         thumbImage.Write(s, CType(181, MagickFormat))
+                        s.Position = 0
                         thumbImage.Dispose()
                         img = ImageTools.Resize.AlignImageForIcon(Image.FromStream(s))
                         imList.Images.Add(img)

@@ -48,11 +48,16 @@ Partial Public Class AdvancedListView
                                     magickImg.Thumbnail(geometry)
                                     Dim stream = New MemoryStream()
                                     magickImg.Write(stream, CType(181, ImageMagick.MagickFormat))
+                                    stream.Position = 0
                                     magickImg.Dispose()
                                     ' The stream stays open because an Image made by FromStream
                                     ' needs its stream for as long as the image lives.
                                     Dim tmp As Image = Image.FromStream(stream)
                                     img = ResizeClass.AlignImageForIcon(tmp)
+                                    If img IsNot tmp Then
+                                        tmp.Dispose()
+                                        stream.Dispose()
+                                    End If
                                     SaveThumbnail(Path, img)
                                 End If
                                 ' This runs for both cached and newly made thumbnails, so every
@@ -121,7 +126,7 @@ Partial Public Class AdvancedListView
                                 ' GetShortcutTarget returns an empty string on failure, so
                                 ' FileExists is False and img stays Nothing.
                                 Dim target As String = GetShortcutTarget(Path)
-                                If FileIO.FileSystem.FileExists(target) Then
+                                If FileIO.FileSystem.FileExists(target) OrElse FileIO.FileSystem.DirectoryExists(target) Then
                                     If File.GetAttributes(target).HasFlag(FileAttributes.Directory) Then
                                         img = GetImage(target)
                                     Else
@@ -144,8 +149,8 @@ Partial Public Class AdvancedListView
                     ' also saved, so later loads from the cache return the blank square.
                     If img Is Nothing Then
                         Dim tmpThumb As New Bitmap(GetIconSize().Width, GetIconSize().Width)
-                        Using graphic As Graphics = Graphics.FromImage(tmpThumb)
-                            graphic.FillRectangle(New System.Drawing.SolidBrush(Color.WhiteSmoke), New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
+                        Using graphic As Graphics = Graphics.FromImage(tmpThumb), brush As New System.Drawing.SolidBrush(Color.WhiteSmoke)
+                            graphic.FillRectangle(brush, New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
                         End Using
                         SaveThumbnail(Path, tmpThumb)
                         img = tmpThumb
@@ -173,8 +178,8 @@ Partial Public Class AdvancedListView
             ' Any failure gives a WhiteSmoke square of GetIconSize().Width on each side. Unlike
             ' the Nothing case above, this square is not saved to the cache.
             Dim tmpThumb As New Bitmap(GetIconSize().Width, GetIconSize().Width)
-            Using graphic As Graphics = Graphics.FromImage(tmpThumb)
-                graphic.FillRectangle(New System.Drawing.SolidBrush(Color.WhiteSmoke), New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
+            Using graphic As Graphics = Graphics.FromImage(tmpThumb), brush As New System.Drawing.SolidBrush(Color.WhiteSmoke)
+                graphic.FillRectangle(brush, New System.Drawing.Rectangle(0, 0, tmpThumb.Width, tmpThumb.Height))
             End Using
 
             Return tmpThumb
@@ -213,7 +218,10 @@ Partial Public Class AdvancedListView
         ' ExportToImage leaves the position at the end of the stream, and the Bitmap reads from
         ' the current position, so the stream must be rewound first.
         imageStream.Position = 0
-        Dim nimg As New Bitmap(imageStream)
+        Dim nimg As Bitmap
+        Using streamImg As New Bitmap(imageStream)
+            nimg = New Bitmap(streamImg)
+        End Using
         imageStream.Close()
 
         Return nimg
@@ -405,7 +413,7 @@ Partial Public Class AdvancedListView
     Private Sub RunSelectedFileExternally(sender As Object, e As ItemClickEventArgs) Handles bbiOpenWith.ItemClick
         If NumberOfSelection = 1 Then
             Try
-                ' Folders are ignored without a message, and exceptions are swallowed. The error
+                ' Folders are ignored without a message, and exceptions are shown as an error. The error
                 ' below only covers a selection count other than 1, including 0.
                 If Not SelectedItem.IsFolder Then
                     Dim HTA As New Diagnostics.Process
@@ -433,6 +441,7 @@ Partial Public Class AdvancedListView
                     HTA = Nothing
                 End If
             Catch ex As Exception
+                ShowError("Open With", ex.Message)
             End Try
         Else
             ShowError("Open With", "Supported just for single item and not for folders")

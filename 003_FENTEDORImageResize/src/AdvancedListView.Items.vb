@@ -464,8 +464,8 @@ Partial Public Class AdvancedListView
             ' file leaves a blank tile instead of breaking the view.
             Dim placeholder As New Bitmap(GetIconSize().Width, GetIconSize().Width)
 
-            Using g As Graphics = Graphics.FromImage(placeholder)
-                g.FillRectangle(New SolidBrush(Color.WhiteSmoke), New Rectangle(0, 0, placeholder.Width, placeholder.Height))
+            Using g As Graphics = Graphics.FromImage(placeholder), brush As New SolidBrush(Color.WhiteSmoke)
+                g.FillRectangle(brush, New Rectangle(0, 0, placeholder.Width, placeholder.Height))
             End Using
 
             e.ThumbnailImage = placeholder
