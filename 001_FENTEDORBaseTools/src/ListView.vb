@@ -588,6 +588,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 SQLiteConnection.CreateFile(ThumbnailDbPath)
             End If
             Try
+                If thumbConnection IsNot Nothing Then thumbConnection.Dispose()
                 thumbConnection = New SQLiteConnection(String.Format("Data Source={0};", ThumbnailDbPath))
             Catch ex As Exception
 

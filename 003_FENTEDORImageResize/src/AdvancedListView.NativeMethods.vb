@@ -304,7 +304,11 @@ Partial Public Class AdvancedListView
 
                     ' If the icon does not come back as 32bpp ARGB, it is fetched again with
                     ' TransparentIconFlag, so the result keeps its transparency.
-                    If obj.ToBitmap.PixelFormat <> PixelFormat.Format32bppArgb Then
+                    Dim iconPixelFormat As PixelFormat
+                    Using bmp As Bitmap = obj.ToBitmap
+                        iconPixelFormat = bmp.PixelFormat
+                    End Using
+                    If iconPixelFormat <> PixelFormat.Format32bppArgb Then
                         obj.Dispose()
                         iml.GetIcon(shfi.iIcon, TransparentIconFlag, hIcon)
                         obj = DirectCast(Icon.FromHandle(hIcon).Clone(), Icon)
@@ -343,7 +347,7 @@ Partial Public Class AdvancedListView
             Try
                 ' Reading .Result blocks until the reader is ready, so this query runs
                 ' synchronously on the calling thread.
-                Dim dr As Common.DbDataReader = command.ExecuteReaderAsync.Result
+                Using dr As Common.DbDataReader = command.ExecuteReaderAsync.Result
                 If dr.HasRows Then
                     dr.Read()
                     ' Column index 2 is read as the image bytes. Only the first matching row is
@@ -351,12 +355,13 @@ Partial Public Class AdvancedListView
                     Ret = Convertor.ImageFromByte(CType(dr.GetValue(2), Byte()))
                 Else
                 End If
+                End Using
             Catch ex As Exception
                 ' Query or decode errors are logged, and Nothing is returned as if no thumbnail
                 ' were cached.
                 Debug.WriteLine(ex.Message)
             Finally
-
+                command.Dispose()
             End Try
 
             Return Ret
@@ -372,8 +377,9 @@ Partial Public Class AdvancedListView
                 SQLiteConnection.CreateFile(ThumbnailDbPath)
             End If
             Try
-                ' A new connection always replaces the shared one, including any connection opened
-                ' by an earlier lookup.
+                ' A new connection always replaces the shared one. Any connection opened by an
+                ' earlier lookup is closed first.
+                If _databaseConnection IsNot Nothing Then _databaseConnection.Dispose()
                 _databaseConnection = New SQLiteConnection($"DataSource={ThumbnailDbPath}")
             Catch ex As Exception
             End Try
@@ -381,12 +387,16 @@ Partial Public Class AdvancedListView
             Dim dt As DataTable = _databaseConnection.GetSchema("Tables")
             For Each row As DataRow In dt.Rows
                 ' Only tables whose names start with "thumbnail_" are dropped. The "thumbnails"
-                ' table used for lookups does not match this prefix.
+                ' table used for lookups is emptied instead.
                 If row("TABLE_NAME").ToString().StartsWith("thumbnail_") Then
                     ' A closing bracket is doubled so the table name stays a single bracketed
                     ' identifier.
                     Dim command As New SQLiteCommand($"drop table [{row("TABLE_NAME").ToString().Replace("]", "]]")}]", _databaseConnection)
                     command.ExecuteNonQuery()
+                ElseIf row("TABLE_NAME").ToString() = "thumbnails" Then
+                    Using command As New SQLiteCommand("delete from [thumbnails]", _databaseConnection)
+                        command.ExecuteNonQuery()
+                    End Using
                 End If
             Next
         Catch ex As Exception
