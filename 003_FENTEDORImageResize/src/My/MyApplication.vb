@@ -17,7 +17,7 @@ Partial Class MyApplication
 
             Dim s = System.IO.File.ReadAllLines(ListPath)
 
-            If s(0) = "**" Then
+            If s.Length > 0 AndAlso s(0) = "**" Then
 
                 Dim myFrm As New frmConvertor
 

@@ -723,8 +723,8 @@ Partial Public Class frmMain
 
     lstMode.SelectedIndex = _Settings.ResizeMode
 
-    tblMain.Visible = _Rows(0).Trim = "2"
-    tblConvert.Visible = _Rows(0).Trim = "3"
+    tblMain.Visible = _Rows.Length > 0 AndAlso _Rows(0).Trim = "2"
+    tblConvert.Visible = _Rows.Length > 0 AndAlso _Rows(0).Trim = "3"
 
   End Sub
 
