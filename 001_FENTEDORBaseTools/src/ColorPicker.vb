@@ -42,6 +42,7 @@ Public Class ColorPicker
         Set(ByVal Value As Color)
             If _selectedColor = Value Then
             End If
+            _selectedColor = Value
         End Set
     End Property
 
@@ -160,8 +161,8 @@ Public Class ColorPicker
 
     ''' <summary>
     ''' Sizes the sample to the screen pixels that fit the client area at the current zoom, e.g.
-    ''' a 100x60 client at zoom 4 gives 25x15. A client narrower or shorter than Zoom gives a
-    ''' zero size, and the Bitmap constructor throws.
+    ''' a 100x60 client at zoom 4 gives 25x15. A client narrower or shorter than Zoom still gets
+    ''' one pixel on that side.
     ''' </summary>
     Private Sub RecreateBitmap()
         ' Disposed before replacement so resizing does not leak GDI handles.
@@ -169,8 +170,8 @@ Public Class ColorPicker
             bmp.Dispose()
         End If
         Dim rc As RectangleF = ImageRect
-        Dim w As Integer = CInt(Math.Floor(rc.Width / Zoom))
-        Dim h As Integer = CInt(Math.Floor(rc.Height / Zoom))
+        Dim w As Integer = Math.Max(1, CInt(Math.Floor(rc.Width / Zoom)))
+        Dim h As Integer = Math.Max(1, CInt(Math.Floor(rc.Height / Zoom)))
         bmp = New Bitmap(w, h)
     End Sub
 

@@ -53,6 +53,7 @@ Partial Public Class ColorPicker
             If _selectedColor = value Then
                 Return
             End If
+            _selectedColor = value
         End Set
     End Property
 
@@ -92,6 +93,9 @@ Partial Public Class ColorPicker
         ' For example, 2160 / 1440 gives 1.5.
         Dim screenScalingFactor As Single = CSng(physicalScreenHeight) / CSng(logicalScreenHeight)
 
+        grVar.ReleaseHdc(desktopHDC)
+        grVar.Dispose()
+
         Return screenScalingFactor
     End Function
 
@@ -110,6 +114,9 @@ Partial Public Class ColorPicker
             NativeMethods.GetDeviceCaps(desktopHDC, DeviceCap.DESKTOPVERTRES)
 
         r = New Size(logicalScreenHeight, physicalScreenHeight)
+
+        grVar.ReleaseHdc(desktopHDC)
+        grVar.Dispose()
 
         Return r
     End Function
@@ -150,7 +157,9 @@ Partial Public Class ColorPicker
             gr.CloseAllFigures()
 
             dc.DrawPath(pen, gr)
+            gr.Dispose()
         End If
+        pen.Dispose()
     End Sub
 
     Function Rectangle2RectangleF(ByVal rect As Rectangle) As RectangleF
@@ -184,11 +193,11 @@ Partial Public Class ColorPicker
         End If
 
         Dim rect As RectangleF = ClientArea
-        ' The buffer holds client size divided by Zoom, floored, so drawing it scaled back by
+        ' The buffer holds client size divided by Zoom, floored but at least 1, so drawing it scaled back by
         ' Zoom fits the client area. A 100x60 client at Zoom 4 gives a 25x15 buffer drawn at
         ' 100x60.
-        Dim w As Int32 = CInt(Math.Floor(rect.Width / Zoom))
-        Dim h As Int32 = CInt(Math.Floor(rect.Height / Zoom))
+        Dim w As Int32 = Math.Max(1, CInt(Math.Floor(rect.Width / Zoom)))
+        Dim h As Int32 = Math.Max(1, CInt(Math.Floor(rect.Height / Zoom)))
         _backBuffer = New Bitmap(w, h)
     End Sub
 
@@ -207,7 +216,7 @@ Partial Public Class ColorPicker
 
         ' On OS versions above 6.2.9200 the pointer position is multiplied by the desktop
         ' scale before capture. At a factor of 1.5, the point (100, 200) becomes (150, 300).
-        If My.Computer.Info.OSVersion > "6.2.9200" Then
+        If New Version(My.Computer.Info.OSVersion) > New Version("6.2.9200") Then
             pt0.X *= sc1
             pt0.Y *= sc1
 
@@ -280,8 +289,12 @@ Partial Public Class ColorPicker
                 ' button back color.
                 e.Graphics.InterpolationMode = InterpolationMode.HighQualityBicubic
                 e.Graphics.SmoothingMode = SmoothingMode.HighQuality
-                e.Graphics.FillEllipse(New SolidBrush(_selectedColor), New Rectangle(1, 1, 8, 8))
-                e.Graphics.DrawEllipse(New Pen(Color.FromArgb(60, 60, 60), 1.6), New Rectangle(1, 1, 8, 8))
+                Using br As New SolidBrush(_selectedColor)
+                    e.Graphics.FillEllipse(br, New Rectangle(1, 1, 8, 8))
+                End Using
+                Using pn As New Pen(Color.FromArgb(60, 60, 60), 1.6F)
+                    e.Graphics.DrawEllipse(pn, New Rectangle(1, 1, 8, 8))
+                End Using
 
                 Appearance.Options.UseBackColor = True
                 Appearance.BackColor = _selectedColor
