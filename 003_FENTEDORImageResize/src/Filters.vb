@@ -88,7 +88,7 @@ Public Class Filters
     Public Shared Function GrayScale(img As Image) As Image
         Try
             Dim a As New Bitmap(img.Width, img.Height)
-            Dim g As Graphics = Graphics.FromImage(a)
+            Using g As Graphics = Graphics.FromImage(a)
             ' Rows are input channels and columns are outputs, so R, G and B each become 0.3R +
             ' 0.59G + 0.11B. The weights sum to 1, so white stays white and pure red becomes grey
             ' of about 76.
@@ -100,7 +100,7 @@ Public Class Filters
             Dim ia As New ImageAttributes
             ia.SetColorMatrix(cm)
             g.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
-            g.Dispose()
+            End Using
             Return a
         Catch ex As Exception
             Return Nothing
@@ -144,6 +144,8 @@ Public Class Filters
         Dim ac As New ColorMatrix(New Single()() {New Single() {1, 0, 0, 0, 0}, New Single() {0, 1, 0, 0, 0}, New Single() {0, 0, 1, 0, 0}, New Single() {0, 0, 0, 1, 0}, New Single() {color.R / 255.0 * intensity, color.G / 255.0 * intensity, color.B / 255.0 * intensity, 0, 1}})
         ia.SetColorMatrix(ac)
         graphics.DrawImage(b, New Rectangle(0, 0, b.Width, b.Height), 0, 0, b.Width, b.Height, GraphicsUnit.Pixel, ia)
+        graphics.Dispose()
+        ia.Dispose()
 
         Return a
     End Function
@@ -195,6 +197,8 @@ Public Class Filters
         ' Draws the bitmap onto itself, so the input is inverted in place and returned.
         Dim g As Graphics = Graphics.FromImage(bmpImage)
         g.DrawImage(bmpImage, r, r.X, r.Y, r.Width, r.Height, GraphicsUnit.Pixel, ia)
+        g.Dispose()
+        ia.Dispose()
         Return bmpImage
     End Function
     Public Shared Function XRay(bmpImage As Bitmap) As Bitmap
@@ -223,6 +227,8 @@ Public Class Filters
         Dim r As New Rectangle(0, 0, bmpImage.Width, bmpImage.Height)
         Dim g As Graphics = Graphics.FromImage(bmpImage)
         g.DrawImage(bmpImage, r, r.X, r.Y, r.Width, r.Height, GraphicsUnit.Pixel, ia)
+        g.Dispose()
+        ia.Dispose()
         Return bmpImage
     End Function
     Public Shared Function Edge(bmpImage As Bitmap) As Bitmap
@@ -304,6 +310,7 @@ Public Class Filters
 
             u += 1
         End While
+        bmp.Dispose()
         Return bmpImage
     End Function
 
@@ -319,7 +326,9 @@ Public Class Filters
             End With
             ' Fills with _c first so _c shows through the transparent and semi-transparent parts
             ' of the image drawn on top.
-            g.FillRectangle(New SolidBrush(_c), New RectangleF(0, 0, _bImg.Width, _bImg.Height))
+            Using br As New SolidBrush(_c)
+                g.FillRectangle(br, New RectangleF(0, 0, _bImg.Width, _bImg.Height))
+            End Using
             g.DrawImage(_bImg, New Rectangle(0, 0, _bImg.Width, _bImg.Height), New Rectangle(0, 0, _bImg.Width, _bImg.Height), GraphicsUnit.Pixel)
             g.Dispose()
             g = Nothing

@@ -254,14 +254,14 @@ Partial Public Class frmMainBasic
     Public Shared Function Filter_GrayScale(ByVal img As Image) As Image
         Try
             Dim newBitmap As New Bitmap(img.Width, img.Height)
-            Dim g As Graphics = Graphics.FromImage(newBitmap)
+            Using g As Graphics = Graphics.FromImage(newBitmap)
             ' The weights sum to 1.0, so white stays white. The colour 100, 150, 200 becomes about
             ' 140 on all three channels.
             Dim grayMatrix As Imaging.ColorMatrix = New Imaging.ColorMatrix(New Single()() {New Single() {0.3F, 0.3F, 0.3F, 0, 0}, New Single() {0.59F, 0.59F, 0.59F, 0, 0}, New Single() {0.11F, 0.11F, 0.11F, 0, 0}, New Single() {0, 0, 0, 1, 0}, New Single() {0, 0, 0, 0, 1}})
             Dim attributes As ImageAttributes = New ImageAttributes()
             attributes.SetColorMatrix(grayMatrix)
             g.DrawImage(img, New Rectangle(0, 0, img.Width, img.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, attributes)
-            g.Dispose()
+            End Using
             Return newBitmap
         Catch ex As Exception
             Return Nothing
