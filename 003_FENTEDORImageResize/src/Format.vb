@@ -22,17 +22,19 @@ Public Class Compressor
         Return FileIO.FileSystem.ReadAllBytes(fileName)
     End Function
     Public Shared Function Compress(ByVal img As Image, ByVal quality As Long) As Image
-        ' The name has one-second resolution, so calls within the same second write to the
-        ' same temp file.
-        Dim namefile As String = Now.ToString("yyyyMMddHHmmss") & ".jpg"
+        ' Each call writes to its own uniquely named temp file.
+        Dim namefile As String = Guid.NewGuid().ToString("N") & ".jpg"
         Dim tempPath = IO.Path.Combine(FileIO.SpecialDirectories.Temp, namefile)
 
         Dim imgEncoderParam = New EncoderParameters(1)
         imgEncoderParam.Param(0) = New EncoderParameter(Encoder.Quality, quality)
         img.Save(tempPath, GetEncoderInfo("image/jpeg"), imgEncoderParam)
 
-        ' Reading the file back gives an image that carries the JPEG quality loss.
-        Return FENTEDOR.ImageTools.ImageCodes.LoadImage(tempPath)
+        ' Reading the file back gives an image that carries the JPEG quality loss. The bytes are
+        ' read whole, so the temp file can go at once.
+        Dim compressed As Image = FENTEDOR.ImageTools.ImageCodes.LoadImage(tempPath)
+        IO.File.Delete(tempPath)
+        Return compressed
     End Function
     Private Shared Function GetEncoderInfo(ByVal mimeType As String) As ImageCodecInfo
         Dim j As Integer
@@ -86,7 +88,7 @@ Public Class Convertor
             img.Save(ImagBuffer, Imaging.ImageFormat.Png)
 
             'populate the byte array 
-            ByteTemp = ImagBuffer.GetBuffer
+            ByteTemp = ImagBuffer.ToArray()
             ImagBuffer.Close()
             ByteFromImage = ByteTemp
         Catch ex As Exception
@@ -132,7 +134,9 @@ Public Class Convertor
             Dim bytes As Byte() = Convert.FromBase64String(base64)
 
             Using ms As MemoryStream = New MemoryStream(bytes)
-                resultImage = Image.FromStream(ms)
+                Using src As Image = Image.FromStream(ms)
+                    resultImage = New Bitmap(src)
+                End Using
                 ms.Close()
                 ImageFromBase64String = resultImage
             End Using
