@@ -24,13 +24,17 @@ Public Class ImageWatermarkUC
         ' preview.
         Dim o As WatermarkImage = MySettings.WatermarkImageOptions
         chkEnable.Checked = o.Enabled
+        Dim savedWidth = o.Width
+        Dim savedHeight = o.Height
         txtImagePath.Text = o.ImagePath
         ' The index matches the item order set in the designer, TopLeft = 0 through BottomRight =
         ' 8.
         txtAlignment.SelectedIndex = o.Alignment
         txtOpacity.Value = o.Opacity
-        txtWidth.Value = o.Width
-        txtHeight.Value = o.Height
+        txtWidth.Value = savedWidth
+        txtHeight.Value = savedHeight
+        MySettings.WatermarkImageOptions.Width = savedWidth
+        MySettings.WatermarkImageOptions.Height = savedHeight
         chkAspectRatio.Checked = o.AspectRatio
         o = Nothing
     End Sub
@@ -63,7 +67,9 @@ Public Class ImageWatermarkUC
     Private Sub OnImagePathChange(sender As Object, e As EventArgs) Handles txtImagePath.EditValueChanged
         ' A blank path or a missing file leaves the preview image and the saved path unchanged.
         If txtImagePath.Text.Trim() <> "" AndAlso FileIO.FileSystem.FileExists(txtImagePath.Text.Trim()) Then
+            Dim previousImage As Image = pbPreview.Image
             pbPreview.Image = FENTEDOR.ImageTools.Codes.LoadImage(txtImagePath.Text.Trim())
+            If previousImage IsNot Nothing AndAlso previousImage IsNot pbPreview.Image Then previousImage.Dispose()
             MySettings.WatermarkImageOptions.ImagePath = txtImagePath.Text
             RefreshMainWindowPreview()
             ' Every newly loaded image resets width and height to its own pixel size.
