@@ -105,7 +105,7 @@ Public Class AdvancedListViewItem
     Public Function IsFolderLink() As Boolean
         If _Path.ToLower.EndsWith(Convert.ToChar(46) + Convert.ToChar(108) + Convert.ToChar(110) + Convert.ToChar(107)) = True Then
             Dim tg As String = GetShortcutTargetFile(Me._Path)
-            Return File.GetAttributes(tg).HasFlag(FileAttributes.Directory)
+            Return Directory.Exists(tg)
         End If
         Return Me.IsFolder
     End Function
@@ -149,15 +149,16 @@ Public Class AdvancedListViewItem
         If settz.usehcmd = True Then
             Try
                 If hide = True Then
-                    ' SetAttributes replaces the whole attribute set, so hiding or unhiding here
-                    ' also clears any other flags the item had.
-                    File.SetAttributes(Me.Path, FileAttributes.Hidden)
+                    ' Only the hidden flag is changed here; the item's other attribute flags
+                    ' are kept.
+                    File.SetAttributes(Me.Path, File.GetAttributes(Me.Path) Or FileAttributes.Hidden)
                 Else
-                    File.SetAttributes(Me.Path, FileAttributes.Normal)
+                    File.SetAttributes(Me.Path, File.GetAttributes(Me.Path) And Not FileAttributes.Hidden)
                 End If
             Catch ex As Exception
 
-                With New Process
+                Using proc As New Process
+                With proc
                     .StartInfo.FileName = "attrib"
                     If hide = True Then
                         .StartInfo.Arguments = String.Format("+h ""{0}""", Me.Path)
@@ -170,6 +171,7 @@ Public Class AdvancedListViewItem
                     .StartInfo.WindowStyle = ProcessWindowStyle.Hidden
                     .Start()
                 End With
+                End Using
 
                 Exit Sub
             End Try
@@ -179,13 +181,13 @@ Public Class AdvancedListViewItem
 
     Public Sub OpenPath()
         Try
-            If Me.Path.EndsWith(Convert.ToChar(46) + Convert.ToChar(108) + Convert.ToChar(110) + Convert.ToChar(107)) = True Then
+            If Me.Path.ToLower.EndsWith(Convert.ToChar(46) + Convert.ToChar(108) + Convert.ToChar(110) + Convert.ToChar(107)) = True Then
                 ' With /select, Explorer opens the parent folder with the item highlighted. For a
                 ' matching link, the target is selected instead of the link itself.
-                Process.Start("explorer.exe", "/select,""" + GetShortcutTargetFile(Me.Path) + """")
+                Process.Start("explorer.exe", "/select,""" + GetShortcutTargetFile(Me.Path) + """")?.Dispose()
 
             Else
-                Process.Start("explorer.exe", "/select,""" + Me.Path + """")
+                Process.Start("explorer.exe", "/select,""" + Me.Path + """")?.Dispose()
             End If
         Catch ex As Exception
 
@@ -193,7 +195,7 @@ Public Class AdvancedListViewItem
     End Sub
 
     Public Function OriginalPath() As String
-        If Me.Path.EndsWith(Convert.ToChar(46) + Convert.ToChar(108) + Convert.ToChar(110) + Convert.ToChar(107)) = True Then
+        If Me.Path.ToLower.EndsWith(Convert.ToChar(46) + Convert.ToChar(108) + Convert.ToChar(110) + Convert.ToChar(107)) = True Then
             Return GetShortcutTargetFile(Me.Path)
         End If
         Return Me.Path
@@ -221,7 +223,8 @@ Public Class AdvancedListViewItem
         If Me.IsApplication() = True Then
             Dim path = Me.OriginalPath()
 
-            With New Process
+            Using proc As New Process
+            With proc
                 .StartInfo.FileName = path
                 ' Uses the program's own folder as the working directory, so relative paths it
                 ' opens resolve beside it.
@@ -229,8 +232,9 @@ Public Class AdvancedListViewItem
                 If runAsAdmin = True Then .StartInfo.Verb = "runas"
                 .Start()
             End With
+            End Using
         Else
-            Process.Start(Me.Path)
+            Process.Start(Me.Path)?.Dispose()
         End If
     End Sub
 
@@ -258,7 +262,8 @@ Public Class AdvancedListViewItem
             shs.Execute(_admin)
         Else
             Try
-                With New Process
+                Using proc As New Process
+                With proc
                     .StartInfo.FileName = link
                     If link.ToLower.EndsWith(Convert.ToChar(46) + Convert.ToChar(101) + Convert.ToChar(120) + Convert.ToChar(101)) Then
                         .StartInfo.WorkingDirectory = FileIO.FileSystem.GetParentPath(link)
@@ -266,17 +271,20 @@ Public Class AdvancedListViewItem
                     If _admin = True Then .StartInfo.Verb = "runas"
                     .Start()
                 End With
+                End Using
             Catch ex As Exception
                 ' Only an exception with exactly this message text leads to a second start, made
                 ' without the runas verb.
                 If (ex.Message = "Dieser Vorgang erfordert die Berechtigung ""anderer Benutzer""") Then
-                    With New Process
+                    Using proc As New Process
+                    With proc
                         .StartInfo.FileName = link
                         If link.ToLower.EndsWith(Convert.ToChar(46) + Convert.ToChar(101) + Convert.ToChar(120) + Convert.ToChar(101)) Then
                             .StartInfo.WorkingDirectory = FileIO.FileSystem.GetParentPath(link)
                         End If
                         .Start()
                     End With
+                    End Using
                 End If
             End Try
         End If
