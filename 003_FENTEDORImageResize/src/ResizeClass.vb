@@ -18,10 +18,10 @@ Public Class ResizeClass
             ' The smaller ratio makes the result fit inside size without padding. 400×200 into
             ' 100×100 gives ratios 0.25 and 0.5, so the result is 100×50.
             Dim percent As Single = If(percentheight < percentwidth, percentheight, percentwidth)
-            newwidth = CInt(originalwidth * percent)
-            ' An axis that rounds to 0 makes the Bitmap constructor throw. 1000×1 into 100×100
-            ' gives a height of 0.1, which rounds to 0.
-            newheight = CInt(originalheight * percent)
+            newwidth = Math.Max(1, CInt(originalwidth * percent))
+            ' An axis that rounds to 0 is kept at 1, as the Bitmap constructor throws on 0. 1000×1
+            ' into 100×100 gives a height of 0.1, which rounds to 0.
+            newheight = Math.Max(1, CInt(originalheight * percent))
         Else
             ' Without aspect preservation the image is stretched to exactly size.
             newwidth = size.Width
@@ -102,6 +102,7 @@ Public Class ResizeClass
             Dim _x = (_SvgFile.Height - _SvgFile.Width) / 2
 
             _g.DrawImage(_SvgFile, New RectangleF(_x, 0, _SvgFile.Width, _SvgFile.Height), New RectangleF(0, 0, _SvgFile.Width, _SvgFile.Height), GraphicsUnit.Pixel)
+            _g.Dispose()
             _SvgFile = _bmp
         ElseIf _SvgFile.Width > _SvgFile.Height Then
             Dim _bmp = New Bitmap(_SvgFile.Width, _SvgFile.Width)
@@ -109,6 +110,7 @@ Public Class ResizeClass
             Dim _g = Graphics.FromImage(_bmp)
             Dim _y = (_SvgFile.Width - _SvgFile.Height) / 2
             _g.DrawImage(_SvgFile, New RectangleF(0, _y, _SvgFile.Width, _SvgFile.Height), New RectangleF(0, 0, _SvgFile.Width, _SvgFile.Height), GraphicsUnit.Pixel)
+            _g.Dispose()
             _SvgFile = _bmp
         End If
         ' A square input is returned as the same instance, not a copy.
@@ -124,6 +126,7 @@ Public Class ResizeClass
             Dim _x = (_SvgFile.Height - _SvgFile.Width) / 2
 
             _g.DrawImage(_SvgFile, New RectangleF(_x, 0, _SvgFile.Width, _SvgFile.Height), New RectangleF(0, 0, _SvgFile.Width, _SvgFile.Height), GraphicsUnit.Pixel)
+            _g.Dispose()
             _SvgFile = _bmp
         ElseIf _SvgFile.Width > _SvgFile.Height Then
             Dim _bmp = New Bitmap(_SvgFile.Width, _SvgFile.Width)
@@ -131,10 +134,11 @@ Public Class ResizeClass
             Dim _g = Graphics.FromImage(_bmp)
             Dim _y = (_SvgFile.Width - _SvgFile.Height) / 2
             _g.DrawImage(_SvgFile, New RectangleF(0, _y, _SvgFile.Width, _SvgFile.Height), New RectangleF(0, 0, _SvgFile.Width, _SvgFile.Height), GraphicsUnit.Pixel)
+            _g.Dispose()
             _SvgFile = _bmp
         End If
 
-        Return _SvgFile
+        Return ResizeImage(_SvgFile, _size)
     End Function
 
 #Region "Cropp"
@@ -146,12 +150,11 @@ Public Class ResizeClass
     ''' <param name="_h">height</param>
     ''' <returns>cropped image</returns>
     Public Shared Function CropImage(_nImage As Image, _x%, _y%, _w%, _h%) As Image
-        ' The output is one pixel larger than the region on each axis, and the region is scaled to
-        ' fill it. A 100×50 request yields 101×51, and any part of the region outside the source
+        ' The output has the size of the region. Any part of the region outside the source
         ' stays transparent.
-        Dim _nCropedImage As New Bitmap(_w + 1, _h + 1)
+        Dim _nCropedImage As New Bitmap(_w, _h)
         With Graphics.FromImage(_nCropedImage)
-            .DrawImage(_nImage, New Rectangle(0, 0, _w + 1, _h + 1), New Rectangle(_x, _y, _w, _h), GraphicsUnit.Pixel)
+            .DrawImage(_nImage, New Rectangle(0, 0, _w, _h), New Rectangle(_x, _y, _w, _h), GraphicsUnit.Pixel)
             .Dispose()
         End With
         Return _nCropedImage
@@ -164,9 +167,9 @@ Public Class ResizeClass
     ''' <returns>cropped image</returns>
     Public Shared Function CropImage(_nImage As Image, _loc As Point, _size As Size) As Image
 
-        Dim _nCropedImage As New Bitmap(_size.Width + 1, _size.Height + 1)
+        Dim _nCropedImage As New Bitmap(_size.Width, _size.Height)
         With Graphics.FromImage(_nCropedImage)
-            .DrawImage(_nImage, New Rectangle(0, 0, _size.Width + 1, _size.Height + 1), New Rectangle(_loc.X, _loc.Y, _size.Width, _size.Height), GraphicsUnit.Pixel)
+            .DrawImage(_nImage, New Rectangle(0, 0, _size.Width, _size.Height), New Rectangle(_loc.X, _loc.Y, _size.Width, _size.Height), GraphicsUnit.Pixel)
             .Dispose()
         End With
         Return _nCropedImage
@@ -181,7 +184,9 @@ Public Class ResizeClass
 
             ' validateImageData is False, so the data is not fully validated before the size is
             ' read.
-            Return Image.FromStream(_newImage, False, False).Size
+            Using _decoded As Image = Image.FromStream(_newImage, False, False)
+                Return _decoded.Size
+            End Using
         Catch ex As Exception
             ' Any failure returns a 0×0 Size, which callers must treat as failure.
             Return New Size()
@@ -193,7 +198,9 @@ Public Class ResizeClass
             Dim _img = FileIO.FileSystem.ReadAllBytes(_ImgPath)
             Dim _newImage As MemoryStream = New MemoryStream(_img)
 
-            Return Image.FromStream(_newImage, False, False).Size
+            Using _decoded As Image = Image.FromStream(_newImage, False, False)
+                Return _decoded.Size
+            End Using
         Catch ex As Exception
             Return New Size()
         End Try
