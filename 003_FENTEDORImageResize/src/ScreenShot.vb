@@ -67,6 +67,7 @@ Public Class ScreenShot
         Dim _bmp = New Bitmap(bounds.Width, bounds.Height)
         Dim _g = Graphics.FromImage(_bmp)
         _g.CopyFromScreen(New Point(0, 0), New Point(0, 0), _bmp.Size)
+        _g.Dispose()
 
         Return _bmp
 
