@@ -15,12 +15,13 @@ Public Class TextWatermarkUC
     Public Property Mainform As frmMainBasic = Nothing
 
     Public Function InstalledFonts() As Collection(Of String)
-        Dim installedFontCollection As New InstalledFontCollection
-        Dim collection As New Collection(Of String)
-        For Each fontFamily As FontFamily In installedFontCollection.Families
-            collection.Add(fontFamily.Name)
-        Next
-        Return collection
+        Using installedFontCollection As New InstalledFontCollection
+            Dim collection As New Collection(Of String)
+            For Each fontFamily As FontFamily In installedFontCollection.Families
+                collection.Add(fontFamily.Name)
+            Next
+            Return collection
+        End Using
     End Function
 
     Private Sub TextWatermarkUC_Load(sender As Object, e As EventArgs) Handles MyBase.Load
