@@ -30,10 +30,12 @@ Public Class frmGridWatermark
 
 
     Private Sub frmLogoSettings_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance is reused and Load runs just once, on
+        ' Closing by the user only hides the form, so the same instance is reused and Load runs just once, on
         ' its first Show.
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     Private Sub frmLogoSettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -23,12 +23,14 @@ Public Class frmImageWatermark
     End Sub
 
     ''' <summary>
-    ''' Closing only hides, so this instance keeps its preview image and Mainform reference for the
-    ''' next show.
+    ''' Closing by the user only hides, so this instance keeps its preview image and Mainform reference
+    ''' for the next show.
     ''' </summary>
     Private Sub frmImageWatermark_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        e.Cancel = True
-        Me.Hide()
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Hide()
+        End If
     End Sub
 
     ''' <summary>
