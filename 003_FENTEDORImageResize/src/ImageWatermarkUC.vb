@@ -80,7 +80,7 @@ Public Class ImageWatermarkUC
     End Sub
 
     Private Sub txtImagePath_ButtonClick(sender As Object, e As ButtonPressedEventArgs) Handles txtImagePath.ButtonClick
-        Dim o As OpenFileDialog = New OpenFileDialog()
+        Using o As OpenFileDialog = New OpenFileDialog()
 
         With o
             .Filter = "Image Files(*.PNG)|*.PNG"
@@ -92,7 +92,7 @@ Public Class ImageWatermarkUC
             End If
         End With
 
-        o = Nothing
+        End Using
 
     End Sub
 

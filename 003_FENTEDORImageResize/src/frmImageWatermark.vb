@@ -7,6 +7,7 @@ Imports FENTEDOR.BaseTools.My
 Public Class frmImageWatermark
 
     Private var_Mainform As frmMainBasic = Nothing
+    Private var_Loading As Boolean = False
     Public Property Mainform() As frmMainBasic
         Get
             Return var_Mainform
@@ -38,6 +39,7 @@ Public Class frmImageWatermark
     ''' Mainform.RefreshPreview.
     ''' </summary>
     Private Sub frmImageWatermark_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        var_Loading = True
         With MySettings.WatermarkImageOptions
             Me.chkEnable.Checked = .Enabled
 
@@ -54,6 +56,7 @@ Public Class frmImageWatermark
 
             Me.chkAspectRatio.Checked = .AspectRatio
         End With
+        var_Loading = False
     End Sub
 
     Private Sub btnHide_Click(sender As Object, e As EventArgs) Handles btnHide.Click
@@ -71,7 +74,9 @@ Public Class frmImageWatermark
     Private Sub txtImagePath_EditValueChanged(sender As Object, e As EventArgs) Handles txtImagePath.EditValueChanged
         ' A blank or missing file leaves the preview and the stored path unchanged.
         If Me.txtImagePath.Text.Trim <> "" AndAlso FileIO.FileSystem.FileExists(Me.txtImagePath.Text.Trim) Then
+            Dim oldImage As System.Drawing.Image = Me.pbPreview.Image
             Me.pbPreview.Image = FENTEDOR.ImageTools.Codes.LoadImage(Me.txtImagePath.Text.Trim)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             MySettings.WatermarkImageOptions.ImagePath = Me.txtImagePath.Text
             Mainform.RefreshPreview()
 
@@ -80,7 +85,7 @@ Public Class frmImageWatermark
     End Sub
 
     Private Sub txtImagePath_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtImagePath.ButtonClick
-        Dim openDialog As New OpenFileDialog
+        Using openDialog As New OpenFileDialog
         With openDialog
             .Filter = "Image files(*.png)|*.png"
             If .ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
@@ -88,6 +93,7 @@ Public Class frmImageWatermark
                 Mainform.RefreshPreview()
             End If
         End With
+        End Using
     End Sub
 
     Private Sub txtAlignment_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtAlignment.SelectedIndexChanged
@@ -110,6 +116,7 @@ Public Class frmImageWatermark
             ' 100 / 400 * 200 = 50.
             If chkAspectRatio.Checked AndAlso pbPreview.Image IsNot Nothing Then
                 Me.txtHeight.Text = CStr(Me.txtWidth.Value / pbPreview.Image.Width * pbPreview.Image.Height)
+                MySettings.WatermarkImageOptions.Height = Me.txtWidth.Value / pbPreview.Image.Width * pbPreview.Image.Height
             End If
             MySettings.WatermarkImageOptions.Width = txtWidth.Value
             Mainform.RefreshPreview()
@@ -121,6 +128,7 @@ Public Class frmImageWatermark
         If Me.txtHeight.IsEditorActive Then
             If chkAspectRatio.Checked AndAlso pbPreview.Image IsNot Nothing Then
                 Me.txtWidth.Text = CStr(Me.txtHeight.Value / pbPreview.Image.Height * pbPreview.Image.Width)
+                MySettings.WatermarkImageOptions.Width = Me.txtHeight.Value / pbPreview.Image.Height * pbPreview.Image.Width
             End If
             MySettings.WatermarkImageOptions.Height = txtHeight.Value
             Mainform.RefreshPreview()
@@ -131,6 +139,10 @@ Public Class frmImageWatermark
         If pbPreview.Image IsNot Nothing Then
             Me.txtWidth.Value = pbPreview.Image.Width
             Me.txtHeight.Value = pbPreview.Image.Height
+            If Not var_Loading Then
+                MySettings.WatermarkImageOptions.Width = Me.txtWidth.Value
+                MySettings.WatermarkImageOptions.Height = Me.txtHeight.Value
+            End If
 
             Mainform.RefreshPreview()
         End If
