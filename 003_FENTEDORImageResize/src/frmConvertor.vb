@@ -456,8 +456,9 @@ Public Class frmConvertor
 
             Dim Lines As String() = File.ReadAllLines(mduCodes.ListPath)
             ' Starts at 1, so the first line of the file is never treated as a path. Each later
-            ' line is trimmed and must exist, or GetAttributes throws.
+            ' line is trimmed, and one that does not exist is skipped, as GetAttributes throws for it.
             For i As Integer = 1 To Lines.Count - 1
+                If Not (File.Exists(Lines(i).Trim) OrElse Directory.Exists(Lines(i).Trim)) Then Continue For
                 If File.GetAttributes(Lines(i).Trim).HasFlag(FileAttributes.Directory) Then
                     ' A file inside a listed directory must pass both the list in
                     ' GetImageListForced and the ExtensionsAllowed list here.

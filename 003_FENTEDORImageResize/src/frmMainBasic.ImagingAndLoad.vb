@@ -42,6 +42,7 @@ Partial Public Class frmMainBasic
                         Gr.DrawLine(gridPen, 0, y, BitmapTargetWML.Width, y)
                     Next
                 End If
+                gridPen.Dispose()
             End If
 
             Dim texts As WatermarkText = MySettings.WatermarkTextOptions
@@ -50,6 +51,7 @@ Partial Public Class frmMainBasic
                 ' covers a style that matches no Case and a Font constructor that throws inside
                 ' the Try.
                 Dim fdefault As New Font(texts.Font, texts.FontSize, FontStyle.Regular)
+                Dim fregular As Font = fdefault
                 Try
                     Select Case texts.FontStyle
                         Case WatermarkText.WatermarkTextFontStyle.Regular
@@ -113,6 +115,7 @@ Partial Public Class frmMainBasic
                 If texts.TextBackColorEnabled Then
                     Dim brs As New SolidBrush(Color.FromArgb(texts.TextBackColorOpacity / 100 * 255, ColorHelper.HEXtoColor(texts.TextBackColor)))
                     Gr.FillRectangle(brs, textRect)
+                    brs.Dispose()
                 End If
                 textRect.Y += texts.PaddingText.Top
                 textRect.X += texts.PaddingText.Left
@@ -127,7 +130,11 @@ Partial Public Class frmMainBasic
                         .LineAlignment = StringAlignment.Center
                     End With
                     Gr.DrawString(texts.Text, fdefault, brs, textRect, drawFormat)
+                    brs.Dispose()
+                    drawFormat.Dispose()
                 End If
+                fdefault.Dispose()
+                If fregular IsNot fdefault Then fregular.Dispose()
             End If
 
             Dim Watermark As WatermarkImage = MySettings.WatermarkImageOptions
@@ -180,6 +187,7 @@ Partial Public Class frmMainBasic
         ' The GDI+ bitmap is serialised to bytes and decoded again so the result can be returned
         ' as a WPF BitmapFrame.
         b = Convertor.ByteFromImage(BitmapTargetWML)
+        BitmapTargetWML.Dispose()
         Using imageStream As Stream = New MemoryStream(b)
             Return ReadBitmapFrame(imageStream)
         End Using
@@ -187,7 +195,7 @@ Partial Public Class frmMainBasic
     Public Function ReadBitmapFrame(ByVal streamPhoto As Stream) As BitmapFrame
         ' PreservePixelFormat keeps the stored pixel format and IgnoreColorProfile skips any
         ' embedded profile. Only the first frame is returned, and further frames are ignored.
-        Dim decoder As BitmapDecoder = BitmapDecoder.Create(streamPhoto, BitmapCreateOptions.PreservePixelFormat Or BitmapCreateOptions.IgnoreColorProfile, BitmapCacheOption.None)
+        Dim decoder As BitmapDecoder = BitmapDecoder.Create(streamPhoto, BitmapCreateOptions.PreservePixelFormat Or BitmapCreateOptions.IgnoreColorProfile, BitmapCacheOption.OnLoad)
         Return decoder.Frames(0)
     End Function
     Private Function EncodeJpeg(ByVal s As BitmapFrame) As Byte()
@@ -248,6 +256,7 @@ Partial Public Class frmMainBasic
         graphic.DrawImage(img, rect, rect.X, rect.Y,
             rect.Width, rect.Height, GraphicsUnit.Pixel,
             attribs)
+        graphic.Dispose()
 
         Return img
     End Function
@@ -411,10 +420,11 @@ Partial Public Class frmMainBasic
             ' synchronous file reads below.
             Await Task.Delay(200)
             Dim Rows As String() = System.IO.File.ReadAllLines(mduCodes.ListPath)
-            ' The first line of the file is skipped. Every later line, after trimming, must be an
-            ' existing path, because GetAttributes throws for a missing file and for an empty
+            ' The first line of the file is skipped. Every later line, after trimming, that is not an
+            ' existing path is skipped, because GetAttributes throws for a missing file and for an empty
             ' line.
             For i = 1 To Rows.Count - 1
+                If Not (System.IO.File.Exists(Rows(i).Trim) OrElse System.IO.Directory.Exists(Rows(i).Trim)) Then Continue For
                 If System.IO.File.GetAttributes(Rows(i).Trim).HasFlag(System.IO.FileAttributes.Directory) Then
                     ' Folders are expanded to their images and then filtered by extension like
                     ' single files. The same file listed twice is added twice.

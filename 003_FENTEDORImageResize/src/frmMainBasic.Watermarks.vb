@@ -141,6 +141,7 @@ Partial Public Class frmMainBasic
                     g.DrawLine(p, 0, y, _newImage.Width, y)
                 Next
             End If
+            p.Dispose()
 
 
         End If
@@ -151,6 +152,7 @@ Partial Public Class frmMainBasic
         Dim TextOptions = MySettings.WatermarkTextOptions
         If TextOptions.Enabled = True Then
             Dim usedFont As New Font(TextOptions.Font, TextOptions.FontSize, FontStyle.Regular)
+            Dim regularFont As Font = usedFont
             ' If building the styled font fails, the Regular font created above stays in use.
             Try
                 Select Case TextOptions.FontStyle
@@ -224,6 +226,7 @@ Partial Public Class frmMainBasic
             If TextOptions.TextBackColorEnabled = True Then
                 Dim backBrush As SolidBrush = New SolidBrush(Color.FromArgb(TextOptions.TextBackColorOpacity / 100 * 255, ColorHelper.HEXtoColor(TextOptions.TextBackColor)))
                 g.FillRectangle(backBrush, DrawArea)
+                backBrush.Dispose()
             End If
 
             ' The background is filled over the whole box first. Padding then shrinks only the
@@ -242,7 +245,11 @@ Partial Public Class frmMainBasic
                 End With
 
                 g.DrawString(TextOptions.Text, usedFont, watermarkBrush, DrawArea, sf)
+                watermarkBrush.Dispose()
+                sf.Dispose()
             End If
+            usedFont.Dispose()
+            If regularFont IsNot usedFont Then regularFont.Dispose()
         End If
         TextOptions = Nothing
     End Sub
