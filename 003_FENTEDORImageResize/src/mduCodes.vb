@@ -15,7 +15,7 @@ Public Module mduCodes
             ' folder. Nothing happens if the file is missing or outside V23.
             Dim resizeHandlerPath As String = IO.Path.Combine(My.Application.Info.DirectoryPath, "resize.exe")
             If FileIO.FileSystem.FileExists(resizeHandlerPath) Then
-                Dim proc As New Process()
+                Using proc As New Process()
                 With proc.StartInfo
                     .FileName = resizeHandlerPath
                     .WorkingDirectory = My.Application.Info.DirectoryPath
@@ -30,6 +30,7 @@ Public Module mduCodes
                     ' finished.
                     proc.Start()
                 End With
+                End Using
             End If
         End If
     End Sub
