@@ -229,6 +229,10 @@ Partial Public Class FlatProgressBarControl
         r2 = New System.Drawing.RectangleF(r1.Location, New SizeF(CType(r, Single), CType(r, Single)))
         Dim gp As System.Drawing.Drawing2D.GraphicsPath
         gp = New System.Drawing.Drawing2D.GraphicsPath
+        If r <= 0 Then
+            gp.AddRectangle(r1)
+            Return gp
+        End If
         gp.AddArc(r2, 180, 90)
         gp.AddLine(x + CInt(r / 2), y, x + w - CInt(r / 2), y)
         r2.X = r1.Right - r
@@ -277,14 +281,15 @@ Partial Public Class FlatProgressBarControl
         ' Any exception while drawing is swallowed and leaves the last image shown.
         Try
 
-            Dim bkb As SolidBrush = New SolidBrush(Me.ProgressBackColor)
-            Dim barb As SolidBrush = New SolidBrush(Me.ProgressBarColor)
-            Dim forb As SolidBrush = New SolidBrush(Me.ForeColor)
-            Dim pen As New Pen(Me.ProgressBackColor)
+            Using bkb As SolidBrush = New SolidBrush(Me.ProgressBackColor),
+                  barb As SolidBrush = New SolidBrush(Me.ProgressBarColor),
+                  forb As SolidBrush = New SolidBrush(Me.ForeColor),
+                  pen As New Pen(Me.ProgressBackColor)
 
             ' A Bitmap cannot be zero sized. Returning here keeps the previous background image.
             If Me.Width = 0 OrElse Me.Height = 0 Then Return
 
+            Dim oldBm As Bitmap = Bm
             Bm = New Bitmap(Me.Width, Me.Height)
 
             ' One percent of the width in pixels, so Value 100 maps to the full width.
@@ -306,7 +311,9 @@ Partial Public Class FlatProgressBarControl
             ' so the visible corner radius is half of it.
             path = GapRoundedRectangle(1, 1, Me.Width - 2, Me.Height - 2, CInt((Math.Min(Me.Width - 2, Me.Height - 2) * Me.Radius / 100)))
 
-            G.FillRegion(bkb, New Region(path))
+            Using bkRegion As New Region(path)
+                G.FillRegion(bkb, bkRegion)
+            End Using
 
             Dim s As Drawing2D.GraphicsPath
 
@@ -321,7 +328,9 @@ Partial Public Class FlatProgressBarControl
 
             ' At Value 0 nothing is filled, so only the background and outline show.
             If (Me.Value > 0) Then
-                G.FillRegion(barb, New Region(s))
+                Using barRegion As New Region(s)
+                    G.FillRegion(barb, barRegion)
+                End Using
                 G.DrawPath(pen, s)
             End If
 
@@ -341,10 +350,12 @@ Partial Public Class FlatProgressBarControl
             ' The control shows its drawing through BackgroundImage, so each property change
             ' rebuilds the whole bitmap.
             Me.BackgroundImage = Bm
+            If oldBm IsNot Nothing Then oldBm.Dispose()
 
             G.Dispose()
             path.Dispose()
             s.Dispose()
+            End Using
         Catch
 
         End Try
