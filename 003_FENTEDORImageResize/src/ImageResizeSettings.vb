@@ -95,6 +95,7 @@ Imports FENTEDOR.DataBase
                     DefaultMoveTo = MoveOriginalList(0)
                 End If
                 Me.ShellMenu = .ShellMenu
+                Me.ExitWhenFinished = .ExitWhenFinished
                 ' This is the same shared list, so the four default folders reach Me.Outputs
                 ' through it.
                 Me.Outputs = .Outputs

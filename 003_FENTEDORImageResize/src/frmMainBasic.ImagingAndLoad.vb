@@ -402,6 +402,7 @@ Partial Public Class frmMainBasic
             txtMoveOriginalTo.Properties.Items.AddRange(MySettings.MoveOriginalList.ToArray())
             txtMoveOriginalTo.EditValue = MySettings.DefaultMoveTo
             chkOverwiteOrig.Checked = MySettings.OverwriteOriginal
+            chkClose.Checked = MySettings.ExitWhenFinished
 
             txtSaveTo.Properties.Items.AddRange(MySettings.Outputs.ToArray())
             txtFormat.EditValue = MySettings.DefaultFormat

@@ -60,8 +60,8 @@ Public Class ImageResizeSettings
         ' When DisableSettings is set, nothing is read and every property keeps the value it
         ' already has.
         If Not GlobalReferences.DisableSettings Then
-            ' Any failure in reading, deserializing or copying ends in SaveSettings. This includes
-            ' a Nothing list reaching Count. SaveSettings then overwrites the stored record with
+            ' Any failure in reading, deserializing or copying ends in SaveSettings. A missing list
+            ' is read as an empty one. SaveSettings then overwrites the stored record with
             ' whatever Me holds at that point, which may mix copied and earlier values.
             Try
                 Dim settings As ImageResizeSettings = DataBase.Serialization.DeserializeObject(DataBase.Transactions.GetOptions("Settings"), Me)
@@ -85,6 +85,7 @@ Public Class ImageResizeSettings
                     Me.FixedHeight = .FixedHeight
                     Me.FixedWidth = .FixedWidth
                     Me.MoveOriginal = .MoveOriginal
+                    If .MoveOriginalList Is Nothing Then .MoveOriginalList = New List(Of String)
                     Me.MoveOriginalList = .MoveOriginalList
                     Me.DefaultMoveTo = .DefaultMoveTo
                     Me.OverwriteOriginal = .OverwriteOriginal
@@ -104,7 +105,9 @@ Public Class ImageResizeSettings
                     End If
 
                     Me.ShellMenu = .ShellMenu
+                    Me.ExitWhenFinished = .ExitWhenFinished
 
+                    If .Outputs Is Nothing Then .Outputs = New List(Of String)
                     Me.Outputs = .Outputs
                     Me.DefaultFormat = .DefaultFormat
                     Me.NamingFormat = .NamingFormat
