@@ -23,3 +23,16 @@ Public Class InvokerTests
     End Sub
 
 End Class
+
+<Collection("BaseTools windows")>
+Public Class InvokerFormTests
+
+    <Fact>
+    Public Sub InvokerShowsAFormUntilItIsAnswered()
+        Using form As New Form
+            AddHandler form.Shown, Sub() form.DialogResult = DialogResult.OK
+            Assert.Equal(DialogResult.OK, New Invoker(form).Invoke())
+        End Using
+    End Sub
+
+End Class

@@ -62,6 +62,22 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
+    Public Sub DownloaderPassesOnTheErrorOfAFailedDownload()
+        Dim url As String = Nothing
+        StartServer(url).Close()
+        Dim finished As EventArgs = Nothing
+        Dim done As New Threading.ManualResetEventSlim
+        Dim downloader As New FileDownloader With {.URL = url & "setup.exe", .Path = Path.Combine(FileBrowsingTests.NewFolder(), "setup.exe")}
+        AddHandler downloader.DownloadFinished, Sub(s, e)
+                                                    finished = e
+                                                    done.Set()
+                                                End Sub
+        downloader.StartDownload()
+        Assert.True(done.Wait(10000))
+        Assert.NotNull(Assert.IsType(Of ComponentModel.AsyncCompletedEventArgs)(finished).Error)
+    End Sub
+
+    <Fact>
     Public Sub ErrorRecorderWritesItsLogAndKeepsItWhenSharingIsOff()
         Dim library = GetType(ErrorRecorder).Assembly
         Dim folder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData),
