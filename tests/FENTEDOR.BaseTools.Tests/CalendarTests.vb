@@ -51,4 +51,11 @@ Public Class CalendarTests
         Assert.Equal(pc.GetDayOfMonth(today).ToString("00"), SunCalendar.Now.Current.CurrentDay)
     End Sub
 
+    <Fact>
+    Public Sub SunCalendarNamesMonthsAndWeekdays()
+        ' 1400/01/06 is Friday, 26 March 2021.
+        Assert.Equal("فروردين", SunCalendar.SunCalendar.ShamsiMonthName(1))
+        Assert.Equal("جمعه", SunCalendar.SunCalendar.ShamsiWeekDay("1400/01/06"))
+    End Sub
+
 End Class

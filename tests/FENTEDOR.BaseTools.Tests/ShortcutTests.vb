@@ -36,4 +36,12 @@ Public Class ShortcutTests
         Assert.Equal("Datei benötigt", caption)
     End Sub
 
+    <Fact>
+    Public Sub ShortcutLinkReadsALinkWithAnUpperCaseExtension()
+        Dim folder = FileBrowsingTests.NewFolder()
+        Dim lnk = Path.Combine(folder, "Resize.LNK")
+        WriteLink(lnk, "Resize pictures", "a.jpg", folder, "")
+        Assert.Equal(Path.Combine(folder, "a.jpg"), New ShortcutLink(lnk).Path)
+    End Sub
+
 End Class
