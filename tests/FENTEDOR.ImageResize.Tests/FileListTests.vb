@@ -119,6 +119,18 @@ Public Class FileListTests
     End Sub
 
     <Fact>
+    Public Sub AnEmptyListFileStartsTheProgram()
+        Dim folder = NewFolder()
+        Dim list = Path.Combine(folder, "x.lst")
+        File.WriteAllText(list, "")
+        Dim app As New FENTEDOR.ImageResize.My.MyApplication()
+        Run(app, "MyApplication_Startup", app, New ApplicationServices.StartupEventArgs(New System.Collections.ObjectModel.ReadOnlyCollection(Of String)({list})))
+        Assert.Equal(list, mduCodes.ListPath)
+        mduCodes.ListPath = ""
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
     Public Sub AddFolderAsksToRecurseAndKeepsTheEditionsImages()
         Dim folder = NewFolder()
         Dim a = NewImage(Path.Combine(folder, "a.jpg"), Imaging.ImageFormat.Jpeg)

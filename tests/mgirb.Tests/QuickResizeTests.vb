@@ -113,4 +113,30 @@ Public Class QuickResizeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WithNothingSavedTheListsGetTheirDefaultsAndExitWhenFinishedComesBack()
+        Dim settings As Object
+        Using form = Open("2")
+            settings = Field(form, "_Settings")
+            form.Close()
+        End Using
+        FENTEDOR.DataBase.Transactions.SaveOptions("Settings", "")
+        Dim loaded = Activator.CreateInstance(settings.GetType())
+        loaded.LoadSettings()
+        Assert.Equal({"My Documents", "Pictures", "Downloads"}, CType(loaded.MoveOriginalList, List(Of String)))
+        Assert.Equal({"Same as Original", "Jpg", "Png", "Bmp"}, CType(loaded.Outputs, List(Of String)))
+        loaded.ExitWhenFinished = True
+        loaded.SaveSettings()
+        Dim restarted = Activator.CreateInstance(settings.GetType())
+        restarted.LoadSettings()
+        Assert.True(CBool(restarted.ExitWhenFinished))
+    End Sub
+
+    <Fact>
+    Public Sub TheProgressBarIsDrawnWithItsDefaultCorners()
+        Using bar As New FlatProgressBarControl With {.Size = New Size(200, 20), .ProgressBarColor = Color.SteelBlue, .Value = 50}
+            Assert.Equal(Color.SteelBlue.ToArgb(), CType(bar.BackgroundImage, Bitmap).GetPixel(50, 10).ToArgb())
+        End Using
+    End Sub
+
 End Class
