@@ -87,6 +87,24 @@ Public Class FileListTests
     End Sub
 
     <Fact>
+    Public Sub AListFileSkipsABlankLineAndAPathSinceDeleted()
+        Dim folder = NewFolder()
+        Dim a = NewImage(Path.Combine(folder, "a.jpg"), Imaging.ImageFormat.Jpeg)
+        Dim list = Path.Combine(folder, "x.lst")
+        File.WriteAllLines(list, {"0", Path.Combine(folder, "gone.png"), a, ""})
+
+        LicenseCodes.CurrentSoftwareEdition = LicenseCodes.SoftwareEdition.Personal
+        mduCodes.ListPath = list
+        Using form As New frmMainBasic()
+            form.Show()
+            WaitFor(Function() Not form._IsLoading)
+            Assert.Equal({"a.jpg"}, form.lvItems.ListItems().Select(Function(i) i.ItemName()).ToArray())
+            form.Close()
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
     Public Sub AStarListOpensTheConverterFirstAndItsResizeButtonGoesOn()
         Dim folder = NewFolder()
         Dim list = Path.Combine(folder, "x.lst")

@@ -96,4 +96,26 @@ Public Class FiltersWatermarksTests
         File.Delete(mark)
     End Sub
 
+    <Fact>
+    Public Sub TheImagePanelKeepsTheSavedWatermarkSize()
+        Dim mark = NewImage("red.png", 20, 20, Color.Red)
+        Dim saved As New ImageResizeSettings()
+        saved.WatermarkImageOptions.ImagePath = mark
+        saved.WatermarkImageOptions.Width = 50 : saved.WatermarkImageOptions.Height = 40
+        FENTEDOR.DataBase.Transactions.SaveOptions("ResizeOptions", FENTEDOR.DataBase.Serialization.SerializeObject(saved))
+        mduCodes.MySettings = New ImageResizeSettings()
+        LicenseCodes.CurrentSoftwareEdition = LicenseCodes.SoftwareEdition.PROI
+        Using form As New frmMainBasic()
+            form.Show()
+            form.grpImageW.Expanded = True
+            Application.DoEvents()
+            Assert.Equal(mark, form.ImageWatermarkUC1.txtImagePath.Text)
+            Assert.Equal({50, 40}, {CInt(form.ImageWatermarkUC1.txtWidth.Value), CInt(form.ImageWatermarkUC1.txtHeight.Value)})
+            Assert.Equal({50, 40}, {MySettings.WatermarkImageOptions.Width, MySettings.WatermarkImageOptions.Height})
+            mduCodes.MainWin = Nothing
+        End Using
+        FENTEDOR.DataBase.Transactions.SaveOptions("ResizeOptions", "")
+        File.Delete(mark)
+    End Sub
+
 End Class

@@ -139,4 +139,19 @@ Public Class ResizeTests
         Directory.Delete(folder, True)
     End Sub
 
+    <Fact>
+    Public Sub AThinPictureKeepsOnePixelOnItsShortSide()
+        Dim folder = NewFolder()
+        Dim source = NewImage(folder, "thin.png", 1000, 1, Color.Blue)
+        mduCodes.MySettings = New ImageResizeSettings()
+        MySettings.CustomWidth = 100 : MySettings.CustomHeight = 100
+        Using form As New frmMainBasic()
+            form.ucResizeOptions.ResizeMode = ResizeModes.CustomSize
+            form.ucResizeOptions.chkRatio.Checked = True
+            Run(form, "RenderPreview", source)
+            Assert.Equal(New Size(100, 1), form.pbPreview.Image.Size)
+        End Using
+        Directory.Delete(folder, True)
+    End Sub
+
 End Class
