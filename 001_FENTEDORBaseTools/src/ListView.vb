@@ -266,7 +266,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
             For I As Integer = 0 To Items.Count - 1
                 If CancelSearch Then Return "CANCELED"
                 If ContinueSearching Then Return "CANCELED"
-                Dim itm As ListViewItem = Items(I)
+                Dim itm As ListViewItem = Invoke(Function() Items(I))
 
                 Dim li As ListViewItem = CType(itm, ListViewItem)
                 If imgTypes.Contains(li.GetExtension) Then
@@ -275,14 +275,19 @@ Public Class ListView : Inherits Windows.Forms.ListView
                     ' it.
                     Dim tmp As Image = LoadThumbnailFromDb(itm.Path).Result
                     If tmp IsNot Nothing Then
-                        imList.Images.Add(tmp)
+                        ' The list and the item belong to the UI thread, so they are changed there.
                         ' Count - 1 right after Add points the item at the image just appended.
-                        itm.ImageIndex = imList.Images.Count - 1
+                        Invoke(Sub()
+                                   imList.Images.Add(tmp)
+                                   itm.ImageIndex = imList.Images.Count - 1
+                               End Sub)
                     Else
                         Dim tmp2 As Image = GetThumbnail(li.Path)
                         If tmp2 IsNot Nothing Then
-                            imList.Images.Add(tmp2)
-                            itm.ImageIndex = imList.Images.Count - 1
+                            Invoke(Sub()
+                                       imList.Images.Add(tmp2)
+                                       itm.ImageIndex = imList.Images.Count - 1
+                                   End Sub)
                             SaveThumbnail(itm.Tag, tmp2)
                         End If
                     End If
@@ -291,8 +296,10 @@ Public Class ListView : Inherits Windows.Forms.ListView
 
                     Dim tmp As Image = LoadThumbnailFromDb(itm.Path).Result
                     If tmp IsNot Nothing Then
-                        imList.Images.Add(tmp)
-                        itm.ImageIndex = imList.Images.Count - 1
+                        Invoke(Sub()
+                                   imList.Images.Add(tmp)
+                                   itm.ImageIndex = imList.Images.Count - 1
+                               End Sub)
                     Else
                         Dim img As Image
                         Dim thumbImage As MagickImage = New ImageMagick.MagickImage(itm.Tag.ToString())
@@ -306,8 +313,10 @@ Public Class ListView : Inherits Windows.Forms.ListView
                         s.Position = 0
                         thumbImage.Dispose()
                         img = ImageTools.Resize.AlignImageForIcon(Image.FromStream(s))
-                        imList.Images.Add(img)
-                        itm.ImageIndex = imList.Images.Count - 1
+                        Invoke(Sub()
+                                   imList.Images.Add(img)
+                                   itm.ImageIndex = imList.Images.Count - 1
+                               End Sub)
                         SaveThumbnail(itm.Tag, img)
                     End If
 
@@ -321,7 +330,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 Application.DoEvents()
                 Invalidate()
             Next
-            Refresh()
+            Invoke(Sub() Refresh())
 
             Return ""
         Catch ex As Exception
