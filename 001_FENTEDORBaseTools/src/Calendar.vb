@@ -234,7 +234,7 @@ Public Class Calendar
                                          DateTimeStyles.AllowWhiteSpaces)
 
             nInternalStartDate = DateTime.Parse("3/20/1952", New CultureInfo("en-US"))
-            dblDaysDiff = Shamsi2Day([Date])
+            dblDaysDiff = Shamsi2Day(fc.ToString("yyyy/MM/dd", JalaliC.DateTimeFormat))
             nInternalStartDate = DateAdd(DateInterval.Day, dblDaysDiff, nInternalStartDate)
             Return nInternalStartDate.ToString("yyyy/MM/dd", GregorianC.DateTimeFormat)
         Catch
@@ -256,7 +256,7 @@ Public Class Calendar
             ' The US culture reads this text as month/day/year: 20 March 1952, the day before
             ' 1331/01/01, day 1 of Shamsi2Day.
             nInternalStartDate = DateTime.Parse("3/20/1952", New CultureInfo("en-US"))
-            dblDaysDiff = Shamsi2Day([Date])
+            dblDaysDiff = Shamsi2Day(fc.ToString("yyyy/MM/dd", JalaliC.DateTimeFormat))
             nInternalStartDate = DateAdd(DateInterval.Day, dblDaysDiff, nInternalStartDate)
             If (i_HijriDiff <> 0) Then
                 nInternalStartDate = nInternalStartDate.AddDays(i_HijriDiff)

@@ -23,6 +23,13 @@ Public Class CalendarTests
     End Sub
 
     <Fact>
+    Public Sub CalendarConvertsTheCompactJalaliLayout()
+        Dim cal As New Calendar
+        Assert.Equal("2021/03/20", cal.JalaliToGregorian("13991230"))
+        Assert.Equal("1442/08/07", cal.JalaliToHijri("13991230"))
+    End Sub
+
+    <Fact>
     Public Sub SunCalendarConvertsKnownDatesAndLeapYearEnds()
         ' 1399 is a Persian leap year (its last month has 30 days); 1400 is not.
         Assert.Equal("1379/01/01", SunCalendar.SunCalendar.Miladi2Shamsi("2000/03/20"))
