@@ -242,12 +242,14 @@ Partial Public Class frmMainBasic
         ProcessImages()
 
 
+        ' This runs on the worker's thread, so the form is closed and the message shown on the
+        ' form's own thread.
         If Me.chkClose.Checked Then
-            Me.Close()
+            Me.Invoke(Sub() Me.Close())
         Else
 
 
-            MessageBoxMdu.ShowMessage(Me, My.Resources.FertigVerkleinert, My.Resources.Done, MessageBoxButtons.OK)
+            Me.Invoke(Sub() MessageBoxMdu.ShowMessage(Me, My.Resources.FertigVerkleinert, My.Resources.Done, MessageBoxButtons.OK))
         End If
 
 
