@@ -260,6 +260,7 @@ Partial Public Class frmMainBasic
 
             Dim watermarkImage As Image = Nothing
             watermarkImage = Codes.LoadImage(ImageOptions.ImagePath)
+            If watermarkImage IsNot Nothing Then watermarkImage.Dispose()
 
             watermarkImage = _backgroundImage.Clone
 
@@ -313,9 +314,12 @@ Partial Public Class frmMainBasic
             If ImageOptions.Enabled = True Then
                 ' The watermark is drawn only when a file exists at ImagePath.
                 If ImageOptions.ImagePath <> "" AndAlso FileIO.FileSystem.FileExists(ImageOptions.ImagePath) Then
-                    watermarkImage = Filters.SetOpacity(watermarkImage, ImageOptions.Opacity)
+                    Using copy As Image = watermarkImage
+                        watermarkImage = Filters.SetOpacity(copy, ImageOptions.Opacity)
+                    End Using
                     g.DrawImage(watermarkImage, DrawArea.X, DrawArea.Y)
-                    ' Only the copy is disposed; _backgroundImage stays for the next picture.
+                    ' Only the copy and its faded image are disposed; _backgroundImage stays for
+                    ' the next picture.
                     watermarkImage.Dispose()
                 End If
             End If
