@@ -133,6 +133,25 @@ Public Class QuickResizeTests
     End Sub
 
     <Fact>
+    Public Sub TheArrowKeysLeaveAnEmptyBoxAndStopAtTheLowerBound()
+        Using form = Open("2")
+            form.txtCompress.Text = ""
+            form.txtCompress.Decrease()
+            form.txtCompress.Increase()
+            Assert.Equal("", form.txtCompress.Text)
+            form.Close()
+        End Using
+        Using box As New FlatTextBox With {.Minimum = 5, .Step = 1, .Text = "5"}
+            box.Decrease()
+            Assert.Equal("5", box.Text)
+        End Using
+        Using box As New FlatTextBox With {.Step = 0.3, .Text = "0.2"}
+            box.Decrease()
+            Assert.Equal("0.2", box.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheProgressBarIsDrawnWithItsDefaultCorners()
         Using bar As New FlatProgressBarControl With {.Size = New Size(200, 20), .ProgressBarColor = Color.SteelBlue, .Value = 50}
             Assert.Equal(Color.SteelBlue.ToArgb(), CType(bar.BackgroundImage, Bitmap).GetPixel(50, 10).ToArgb())

@@ -372,9 +372,9 @@ Partial Public Class FlatTextBox
     End Sub
 
     Public Sub Increase()
-        ' Double.Parse throws on empty or non-numeric text. The exception is not caught here, so
-        ' it reaches the arrow-key handler.
-        Dim val As Double = Double.Parse(EditBox.Text)
+        ' Empty or non-numeric text is left as it is.
+        Dim val As Double
+        If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
         ' A Maximum of 0 disables this check. Stepping stops only when the value equals Maximum
         ' exactly.
         If Maximum <> 0 AndAlso val = Maximum Then
@@ -394,12 +394,14 @@ Partial Public Class FlatTextBox
     End Sub
 
     Public Sub Decrease()
-        Dim val As Double = Double.Parse(EditBox.Text)
-        If Maximum <> 0 AndAlso val = Minimum Then
+        Dim val As Double
+        If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
+        ' With Maximum and Minimum both 0 this check is off.
+        If (Maximum <> 0 OrElse Minimum <> 0) AndAlso val = Minimum Then
             Exit Sub
         End If
-        ' When negative values are off, only an exact 0 stops the step down.
-        If val = 0 AndAlso Not AllowNegativeValues Then Exit Sub
+        ' When negative values are off, a step that would go below 0 is not taken.
+        If val - [Step] < 0 AndAlso Not AllowNegativeValues Then Exit Sub
         If IsInteger Then
             Dim inval = Integer.Parse(EditBox.Text)
             EditBox.Text = CType(inval - [Step], String)
