@@ -1309,7 +1309,7 @@ Partial Public Class frmMain
 
                                                     If _image IsNot Nothing Then
 
-                                                      If btnExt.Text <> ".jpg" OrElse btnExt.Text <> ".ico" Then
+                                                      If btnExt.Text <> ".png" AndAlso btnExt.Text <> ".ico" Then
 
                                                         _image = Filters.SetImageBackColor(_image, Color.White)
 
