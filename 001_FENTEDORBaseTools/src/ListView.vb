@@ -185,11 +185,14 @@ Public Class ListView : Inherits Windows.Forms.ListView
             Dim proc As New Process
             proc.StartInfo.FileName = IO.Path.Combine(Environment.ExpandEnvironmentVariables("%Windir%"), "explorer.exe")
             If RunAsAdmin Then
+                ' The file itself is started with the elevation verb; explorer.exe would start it
+                ' without elevation.
+                proc.StartInfo.FileName = FilePath
                 proc.StartInfo.Verb = "runas"
             Else
                 proc.StartInfo.Verb = ""
+                proc.StartInfo.Arguments = """" & FilePath & """"
             End If
-            proc.StartInfo.Arguments = """" & FilePath & """"
             proc.Start()
         Catch ex As Exception
             Debug.WriteLine(ex.Message)
@@ -301,23 +304,28 @@ Public Class ListView : Inherits Windows.Forms.ListView
                                    itm.ImageIndex = imList.Images.Count - 1
                                End Sub)
                     Else
-                        Dim img As Image
-                        Dim thumbImage As MagickImage = New ImageMagick.MagickImage(itm.Tag.ToString())
-                        ' Needs LargeImageList to be set. In Details and List it is Nothing, and
-                        ' the exception ends the whole pass through the outer Catch.
-                        Dim resizeSettings As New MagickGeometry(LargeImageList.ImageSize.Width, LargeImageList.ImageSize.Height)
-                        resizeSettings.IgnoreAspectRatio = False
-                        thumbImage.Thumbnail(resizeSettings)
-                        Dim s As System.IO.Stream = New System.IO.MemoryStream
-                        thumbImage.Write(s, CType(181, MagickFormat))
-                        s.Position = 0
-                        thumbImage.Dispose()
-                        img = ImageTools.Resize.AlignImageForIcon(Image.FromStream(s))
-                        Invoke(Sub()
-                                   imList.Images.Add(img)
-                                   itm.ImageIndex = imList.Images.Count - 1
-                               End Sub)
-                        SaveThumbnail(itm.Tag, img)
+                        ' A program whose file the decoder cannot read keeps its icon, and the pass
+                        ' goes on with the next item.
+                        Try
+                            Dim img As Image
+                            Dim thumbImage As MagickImage = New ImageMagick.MagickImage(itm.Tag.ToString())
+                            ' imList is the list the thumbnail goes into, in every view.
+                            Dim resizeSettings As New MagickGeometry(imList.ImageSize.Width, imList.ImageSize.Height)
+                            resizeSettings.IgnoreAspectRatio = False
+                            thumbImage.Thumbnail(resizeSettings)
+                            Dim s As System.IO.Stream = New System.IO.MemoryStream
+                            thumbImage.Write(s, CType(181, MagickFormat))
+                            s.Position = 0
+                            thumbImage.Dispose()
+                            img = ImageTools.Resize.AlignImageForIcon(Image.FromStream(s))
+                            Invoke(Sub()
+                                       imList.Images.Add(img)
+                                       itm.ImageIndex = imList.Images.Count - 1
+                                   End Sub)
+                            SaveThumbnail(itm.Tag, img)
+                        Catch ex As Exception
+                            Console.WriteLine(ex.Message)
+                        End Try
                     End If
 
                 Else
@@ -357,7 +365,14 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 bmpImage = ImageTools.Resize.ResizeImage(bmpImage, thumbSize, True)
                 Return ImageTools.Resize.AlignImageForIcon(bmpImage, Enums.ViewModeToIconSize(ViewMode))
             ElseIf extension = ".webp" Then
-                Dim bmpImage As Image = ImageTools.Convertor.ImagreFromSvgFile(_path, thumbSize.Width)
+                ' WebP is decoded by Magick and handed on as PNG.
+                Dim webpImage As New MagickImage(_path)
+                webpImage.Thumbnail(New MagickGeometry(thumbSize.Width, thumbSize.Height))
+                Dim s As New System.IO.MemoryStream
+                webpImage.Write(s, CType(181, MagickFormat))
+                s.Position = 0
+                webpImage.Dispose()
+                Dim bmpImage As Image = Image.FromStream(s)
                 bmpImage = ImageTools.Resize.AlignImageForIcon(bmpImage)
                 Return bmpImage
             ElseIf imgTypes.Contains(extension) Then
@@ -987,7 +1002,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
                 flags)
             SHGetImageList(&H2, shellIconSize, iconPtrXLarge)
             SHGetImageList(&H4, shellIconSize, iconPtrJumbo)
-            SendMessage(listView.Handle, &H1003, 0, iconPtr)
+            SendMessage(listView.Handle, &H1003, 1, iconPtr)
             SendMessage(listView.Handle, &H1003, 0, iconPtrLarge)
             Select Case mode
                 Case SHIL.Large
@@ -1003,7 +1018,7 @@ Public Class ListView : Inherits Windows.Forms.ListView
             If filePath.ToLower.EndsWith(".xps") Then
             End If
             Dim shfi As New NativeMethods.SHFILEINFO()
-            Dim hImg As IntPtr = NativeMethods.SHGetFileInfo(filePath, 0, shfi, System.Runtime.InteropServices.Marshal.SizeOf(shfi), NativeMethods.SHGFI.ICONLOCATION)
+            Dim hImg As IntPtr = NativeMethods.SHGetFileInfo(filePath, 0, shfi, System.Runtime.InteropServices.Marshal.SizeOf(shfi), NativeMethods.SHGFI.ICONLOCATION Or NativeMethods.SHGFI.SYSICONINDEX)
             If hImg <> System.IntPtr.Zero Then
                 Return shfi.iIcon
             Else

@@ -403,7 +403,7 @@ Public Class ListViewOld
                                 _Icon = FT.Icons.GetIconImage(Enumerations.FileIconSizes.Small)
                                 _Icon = FENTEDOR.ImageTools.Resize.AlignImageForIcon(_Icon)
                                 SmallImageList.Images.Add(_Icon)
-                                SmallImageList.Images.Add(_Icon)
+                                LargeImageList.Images.Add(_Icon)
                             End If
                         End If
                     Else
@@ -595,6 +595,7 @@ Public Class ListViewOld
 
                                 Dim _Icon As Image = New FileTools(_Path).Icons.GetIconFrom(_Path, Enumerations.FileIconSizes.Small, False).ToBitmap()
                                 _Icon = FENTEDOR.ImageTools.Resize.AlignImageForIcon(_Icon)
+                                SmallImageList.Images.Add(_Icon)
                                 LargeImageList.Images.Add(_Icon)
 
                             Else

@@ -46,6 +46,11 @@ Public Class FileBrowsingTests
             Dim thumb = list.GetThumbnail(jpg)
             Assert.Equal(New Size(64, 64), thumb.Size)
             Assert.Equal(Color.SteelBlue.ToArgb(), thumb.GetPixel(32, 32).ToArgb(), New ArgbNear())
+            Dim webp = Path.Combine(folder, "b.webp")
+            Using picture As New ImageMagick.MagickImage(File.ReadAllBytes(jpg))
+                picture.Write(webp, ImageMagick.MagickFormat.WebP)
+            End Using
+            Assert.Equal(Color.SteelBlue.ToArgb(), list.GetThumbnail(webp).GetPixel(32, 32).ToArgb(), New ArgbNear())
 
             Assert.True(Task.Run(Function() list.CheckThumbDatabase()).Result)
             list.SaveThumbnail(jpg, thumb)
@@ -58,6 +63,50 @@ Public Class FileBrowsingTests
             Assert.True(menu.Visible)
             menu.Close()
             form.Close()
+        End Using
+    End Sub
+
+    ' In Details view the thumbnails go to the small list; a program the decoder cannot read keeps
+    ' its icon and the pass goes on to the icon after it.
+    <Fact>
+    Public Sub DetailsThumbnailsGoOnPastAProgramThatCannotBeRead()
+        Dim folder = NewFolder()
+        Dim program = Path.Combine(folder, "a.exe")
+        File.WriteAllText(program, "MZ no picture")
+        Dim icon = Path.Combine(folder, "b.ico")
+        Using bmp As New Bitmap(32, 32), s = File.Create(icon)
+            Using g = Graphics.FromImage(bmp)
+                g.Clear(Color.SteelBlue)
+            End Using
+            System.Drawing.Icon.FromHandle(bmp.GetHicon()).Save(s)
+        End Using
+        Using form As New Form With {.Size = New Size(600, 400)},
+              list As New FENTEDOR.BaseTools.ListView With {.Dock = DockStyle.Fill, .ViewMode = Enums.ViewModes.Details, .LoadThumbnail = True}
+            form.Controls.Add(list)
+            form.Show()
+            list.Items.Add(New FENTEDOR.BaseTools.ListViewItem(program))
+            list.Items.Add(New FENTEDOR.BaseTools.ListViewItem(icon))
+            list.RefreshThumbnails()
+            LicensingTests.PumpUntil(Function() list.imList.Images.Count > 0)
+            Assert.Same(list.imList, list.SmallImageList)
+            Assert.Equal(0, list.Items(1).ImageIndex)
+            form.Close()
+        End Using
+    End Sub
+
+    ' An item's ImageIndex points into both lists, so each item adds one picture to each.
+    <Fact>
+    Public Sub OldListAddsEachPictureToBothImageLists()
+        Dim folder = NewFolder()
+        Dim icon = Path.Combine(folder, "b.ico")
+        Using s = File.Create(icon)
+            SystemIcons.Application.Save(s)
+        End Using
+        Using old As New ListViewOld With {.IconSize = ListViewOld.ViewModes.Details, .LoadThumbnail = True, .AllowSmallImage = True}
+            old.AddItem(Path.Combine(folder, "notes.txt"))
+            Assert.Equal({1, 1, 0}, {old.SmallImageList.Images.Count, old.LargeImageList.Images.Count, old.Items(0).ImageIndex})
+            Dim item = old.GetItem(icon)
+            Assert.Equal({2, 2, 1}, {old.SmallImageList.Images.Count, old.LargeImageList.Images.Count, item.ImageIndex})
         End Using
     End Sub
 
