@@ -56,6 +56,9 @@ Public Class CalendarTests
         Assert.Equal(pc.GetYear(today), SunCalendar.Now.Current.CurrentYear)
         Assert.Equal(pc.GetMonth(today).ToString("00"), SunCalendar.Now.Current.CurrentMonth)
         Assert.Equal(pc.GetDayOfMonth(today).ToString("00"), SunCalendar.Now.Current.CurrentDay)
+        ' Sunday first, as DayOfWeek counts.
+        Dim names = {"یکشنبه", "دوشنبه", "سه شنبه", "چهارشنبه", "پنجشنبه", "جمعه", "شنبه"}
+        Assert.Equal(names(today.DayOfWeek), SunCalendar.Now.Current.TodayName)
     End Sub
 
     <Fact>

@@ -475,8 +475,8 @@ Partial Public Module Current
 
     ''' <summary>
     ''' Uses the same day number as ConvertDate. The remainder mod 7, minus one, gives the day
-    ''' index; -1 becomes 6 and 0 becomes 7. Example: jd = 3508, and 3508 Mod 7 = 1, so the index is
-    ''' 7.
+    ''' index; -1 becomes 6 and 0 becomes 7. The week runs from index 1, Saturday, to 7, Friday.
+    ''' Example: jd = 3508, and 3508 Mod 7 = 1, so the index is 7.
     ''' </summary>
     Private Function TodayNameS(ByVal strdate As String) As String
         Dim dv As String = ""
@@ -531,19 +531,19 @@ Partial Public Module Current
             dv = Val(dv)
             Select Case dv
                 Case "1"
-                    dv = "دوشنبه"
-                Case "2"
-                    dv = "سه شنبه"
-                Case "3"
-                    dv = "چهارشنبه"
-                Case "4"
-                    dv = "یکشنبه"
-                Case "5"
-                    dv = "پنجنبه"
-                Case "6"
-                    dv = "جمعه"
-                Case "7"
                     dv = "شنبه"
+                Case "2"
+                    dv = "یکشنبه"
+                Case "3"
+                    dv = "دوشنبه"
+                Case "4"
+                    dv = "سه شنبه"
+                Case "5"
+                    dv = "چهارشنبه"
+                Case "6"
+                    dv = "پنجشنبه"
+                Case "7"
+                    dv = "جمعه"
             End Select
         Else
             MsgBox(strdate & " is not work!", MsgBoxStyle.Critical, "Error")
