@@ -295,6 +295,7 @@ Public Class frmConvertor
         btnConvert.Enabled = Enable
         cpPicker.Enabled = Enable
         cpBack.Enabled = Enable
+        lblStatus.AllowDrop = Enable
 
     End Sub
     ''' <summary>
@@ -414,7 +415,11 @@ Public Class frmConvertor
             End Try
         Next
 
-        FENTEDOR.BaseTools.MessageBoxMdu.ShowMessage(Me, "Conversion completed", "Success", MessageBoxButtons.OK)
+        If FailedItems.Count > 0 Then
+            FENTEDOR.BaseTools.MessageBoxMdu.ShowMessage(Me, $"{FailedItems.Count} of {Items.Count} images could not be converted:{vbCrLf}{String.Join(vbCrLf, FailedItems)}", "Conversion completed with errors", MessageBoxButtons.OK)
+        Else
+            FENTEDOR.BaseTools.MessageBoxMdu.ShowMessage(Me, "Conversion completed", "Success", MessageBoxButtons.OK)
+        End If
         wasRunning = False
         areWeClosing = False
         SwitchModes(True)

@@ -13,8 +13,10 @@ Public Class ConvertTests
         Return folder
     End Function
 
+    ' The closing message tells of a file that can't be read, and no file can be dropped on the list
+    ' while the run goes on.
     <Fact>
-    Public Sub ConvertWritesAWebpFileFromAPng()
+    Public Sub ConvertWritesAWebpFileFromAPngAndNamesAFileItCouldNotRead()
         Dim folder = NewFolder()
         Dim source = Path.Combine(folder, "pic.png")
         Using bmp As New Bitmap(40, 30)
@@ -23,16 +25,21 @@ Public Class ConvertTests
             End Using
             bmp.Save(source, Imaging.ImageFormat.Png)
         End Using
+        Dim bad = Path.Combine(folder, "bad.png")
+        File.WriteAllText(bad, "no image")
         Dim target = Path.Combine(folder, "out")
         Directory.CreateDirectory(target)
         mduCodes.ListPath = ""
 
         Using frm As New frmConvertor(), closer As New Timer With {.Interval = 200}
-            frm.Items.Add(source)
-            ' Answers the "Conversion completed" message, and ends the dialog if the run hangs.
+            frm.Items.AddRange({source, bad})
+            ' Answers the closing message, and ends the dialog if the run hangs.
             Dim started = DateTime.Now
+            Dim caption As String = Nothing, dropDuringRun As Boolean
             AddHandler closer.Tick, Sub()
                                         For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x IsNot frm).ToList()
+                                            caption = f.Text
+                                            dropDuringRun = frm.lblStatus.AllowDrop
                                             f.Close()
                                         Next
                                         If (DateTime.Now - started).TotalSeconds > 30 Then frm.Close()
@@ -47,6 +54,9 @@ Public Class ConvertTests
             Assert.Equal(DialogResult.OK, frm.ShowDialog())
             Assert.Equal(Color.Transparent, frm.cpBack.Color)
             Assert.Equal(100, frm.ProgressBarControl1.Position)
+            Assert.Equal("Conversion completed with errors", caption)
+            Assert.False(dropDuringRun)
+            Assert.True(frm.lblStatus.AllowDrop)
         End Using
 
         Dim bytes = File.ReadAllBytes(Path.Combine(target, "pic.webp"))
