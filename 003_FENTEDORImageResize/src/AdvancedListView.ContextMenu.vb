@@ -212,7 +212,7 @@ Partial Public Class AdvancedListView
         Dim imageExportOptions = New DevExpress.XtraPrinting.ImageExportOptions()
         ' Only the pages in PageRange are rendered into the single image.
         imageExportOptions.ExportMode = ImageExportMode.SingleFilePageByPage
-        imageExportOptions.PageRange = "4"
+        imageExportOptions.PageRange = "1"
 
         link.ExportToImage(imageStream, imageExportOptions)
         ' ExportToImage leaves the position at the end of the stream, and the Bitmap reads from

@@ -257,7 +257,7 @@ Partial Public Class AdvancedListView
 
         Public Shared Function GetIconIndex(filePath As String) As Integer
             Dim sh As New NativeMethods.SHFILEINFO()
-            Dim imgListI As IntPtr = SHGetFileInfo(filePath, 0, sh, Marshal.SizeOf(sh), 4096)
+            Dim imgListI As IntPtr = SHGetFileInfo(filePath, 0, sh, Marshal.SizeOf(sh), 20480)
             ' A zero return from SHGetFileInfo is taken as failure and gives index 0.
             If imgListI <> IntPtr.Zero Then
                 Return sh.iIcon

@@ -355,7 +355,11 @@ Partial Public Class frmMainBasic
 
         ' The decoder reads from this in-memory copy rather than from the file.
         Dim bytes As Byte() = File.ReadAllBytes(sourceFile)
-        Dim pI = New Bitmap(sourceFile).PropertyItems
+        ' The source is released at once, so targetFile may be the source itself.
+        Dim pI As PropertyItem()
+        Using source As New Bitmap(sourceFile)
+            pI = source.PropertyItems
+        End Using
 
         Using stream As Stream = New MemoryStream(bytes)
             Dim isBitmapFrame As System.Windows.Media.Imaging.BitmapFrame = ReadBitmapFrame(stream)

@@ -141,7 +141,9 @@ Partial Public Class frmMainBasic
             If Watermark.Enabled Then
 
                 Dim imgWatermark As Image = Codes.LoadImage(Watermark.ImagePath)
-                imgWatermark = FENTEDOR.ImageTools.Resize.ResizeImage(imgWatermark, New Size(Watermark.Width, Watermark.Height), Watermark.AspectRatio)
+                Using loaded As Image = imgWatermark
+                    imgWatermark = FENTEDOR.ImageTools.Resize.ResizeImage(loaded, New Size(Watermark.Width, Watermark.Height), Watermark.AspectRatio)
+                End Using
                 Dim imageRect As New RectangleF(0, 0, imgWatermark.Width, imgWatermark.Height)
 
                 Select Case MySettings.WatermarkImageOptions.Alignment
@@ -176,7 +178,9 @@ Partial Public Class frmMainBasic
                 If Watermark.Enabled Then
                     If Watermark.ImagePath <> "" Then
                         If FileIO.FileSystem.FileExists(Watermark.ImagePath) Then
-                            imgWatermark = Filters.SetOpacity(imgWatermark, Watermark.Opacity)
+                            Using resized As Image = imgWatermark
+                                imgWatermark = Filters.SetOpacity(resized, Watermark.Opacity)
+                            End Using
                             Gr.DrawImage(imgWatermark, imageRect.X, imageRect.Y)
                             imgWatermark.Dispose()
                         End If
