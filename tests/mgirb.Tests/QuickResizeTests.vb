@@ -113,6 +113,27 @@ Public Class QuickResizeTests
         End Using
     End Sub
 
+    ' While the run pumps messages, Upload can't be clicked again.
+    <Fact>
+    Public Sub UploadCannotBeClickedAgainWhileItRuns()
+        Dim folder = NewFolder()
+        Dim files = Enumerable.Range(1, 5).Select(Function(i) Path.Combine(folder, $"bad{i}.jpg")).ToArray()
+        For Each f In files
+            File.WriteAllText(f, "no image")
+        Next
+        Using form = Open("2", files), ticker As New Timer With {.Interval = 1}
+            form.lstMode.SelectedIndex = Modes.Small
+            Dim enabledDuringRun As Boolean?
+            AddHandler ticker.Tick, Sub()
+                                        ticker.Stop()
+                                        enabledDuringRun = form.btnOK.Enabled
+                                    End Sub
+            ticker.Start()
+            form.btnOK.PerformClick()
+            Assert.Equal(False, enabledDuringRun)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WithNothingSavedTheListsGetTheirDefaultsAndExitWhenFinishedComesBack()
         Dim settings As Object
@@ -133,7 +154,7 @@ Public Class QuickResizeTests
     End Sub
 
     <Fact>
-    Public Sub TheArrowKeysLeaveAnEmptyBoxAndStopAtTheLowerBound()
+    Public Sub TheArrowKeysLeaveAnEmptyBoxAndStopAtTheirBounds()
         Using form = Open("2")
             form.txtCompress.Text = ""
             form.txtCompress.Decrease()
@@ -148,6 +169,18 @@ Public Class QuickResizeTests
         Using box As New FlatTextBox With {.Step = 0.3, .Text = "0.2"}
             box.Decrease()
             Assert.Equal("0.2", box.Text)
+        End Using
+        Using box As New FlatTextBox With {.Maximum = 1, .Step = 0.3, .Text = "0"}
+            For i = 1 To 5
+                box.Increase()
+            Next
+            Assert.Equal("0.9", box.Text)
+        End Using
+        Using box As New FlatTextBox With {.Minimum = 1, .Step = 0.3, .Text = "2"}
+            For i = 1 To 5
+                box.Decrease()
+            Next
+            Assert.Equal("1.1", box.Text)
         End Using
     End Sub
 

@@ -375,9 +375,8 @@ Partial Public Class FlatTextBox
         ' Empty or non-numeric text is left as it is.
         Dim val As Double
         If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
-        ' A Maximum of 0 disables this check. Stepping stops only when the value equals Maximum
-        ' exactly.
-        If Maximum <> 0 AndAlso val = Maximum Then
+        ' A Maximum of 0 disables this check. A step that would go past Maximum is not taken.
+        If Maximum <> 0 AndAlso Math.Round(val + [Step], 3) > Maximum Then
             Exit Sub
         End If
         If IsInteger Then
@@ -396,8 +395,9 @@ Partial Public Class FlatTextBox
     Public Sub Decrease()
         Dim val As Double
         If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
-        ' With Maximum and Minimum both 0 this check is off.
-        If (Maximum <> 0 OrElse Minimum <> 0) AndAlso val = Minimum Then
+        ' With Maximum and Minimum both 0 this check is off. A step that would go below Minimum is
+        ' not taken.
+        If (Maximum <> 0 OrElse Minimum <> 0) AndAlso Math.Round(val - [Step], 3) < Minimum Then
             Exit Sub
         End If
         ' When negative values are off, a step that would go below 0 is not taken.

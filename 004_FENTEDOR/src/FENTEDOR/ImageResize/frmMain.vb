@@ -233,6 +233,7 @@ Partial Public Class frmMain
     btnClose.Enabled = value
     btnExt.Enabled = value
     btnConvert.Enabled = value
+    btnOK.Enabled = value
 
   End Sub
 
