@@ -160,6 +160,10 @@ Public Class QuickResizeTests
             form.txtCompress.Decrease()
             form.txtCompress.Increase()
             Assert.Equal("", form.txtCompress.Text)
+            ' The size boxes have Maximum 100, and a width above it still steps on.
+            form.txtWidth.Text = "1000"
+            form.txtWidth.Increase()
+            Assert.Equal("1001", form.txtWidth.Text)
             form.Close()
         End Using
         Using box As New FlatTextBox With {.Minimum = 5, .Step = 1, .Text = "5"}

@@ -375,8 +375,9 @@ Partial Public Class FlatTextBox
         ' Empty or non-numeric text is left as it is.
         Dim val As Double
         If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
-        ' A Maximum of 0 disables this check. A step that would go past Maximum is not taken.
-        If Maximum <> 0 AndAlso Math.Round(val + [Step], 3) > Maximum Then
+        ' A Maximum of 0 disables this check. From Maximum or below, a step that would go past it is
+        ' not taken; a value typed above it steps on.
+        If Maximum <> 0 AndAlso val <= Maximum AndAlso Math.Round(val + [Step], 3) > Maximum Then
             Exit Sub
         End If
         If IsInteger Then
@@ -395,9 +396,9 @@ Partial Public Class FlatTextBox
     Public Sub Decrease()
         Dim val As Double
         If Not Double.TryParse(EditBox.Text, val) Then Exit Sub
-        ' With Maximum and Minimum both 0 this check is off. A step that would go below Minimum is
-        ' not taken.
-        If (Maximum <> 0 OrElse Minimum <> 0) AndAlso Math.Round(val - [Step], 3) < Minimum Then
+        ' With Maximum and Minimum both 0 this check is off. From Minimum or above, a step that would
+        ' go below it is not taken; a value typed below it steps on.
+        If (Maximum <> 0 OrElse Minimum <> 0) AndAlso val >= Minimum AndAlso Math.Round(val - [Step], 3) < Minimum Then
             Exit Sub
         End If
         ' When negative values are off, a step that would go below 0 is not taken.
