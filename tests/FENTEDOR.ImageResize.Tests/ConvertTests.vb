@@ -16,7 +16,7 @@ Public Class ConvertTests
     ' The closing message tells of a file that can't be read, and no file can be dropped on the list
     ' while the run goes on.
     <Fact>
-    Public Sub ConvertWritesAWebpFileFromAPngAndNamesAFileItCouldNotRead()
+    Public Sub ConvertWritesAWebpFileFromAPngAndReportsAFileItCouldNotRead()
         Dim folder = NewFolder()
         Dim source = Path.Combine(folder, "pic.png")
         Using bmp As New Bitmap(40, 30)
