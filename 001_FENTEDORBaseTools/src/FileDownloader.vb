@@ -47,7 +47,8 @@ Public Class FileDownloader
 
     End Sub
     Private Sub DownloadProgredd(ByVal e As Object, ByVal ex As System.Net.DownloadProgressChangedEventArgs)
-        Me._isDownloading = True
+        ' A progress event can arrive after the download has finished, and then the flag stays off.
+        Me._isDownloading = CType(e, WebClient).IsBusy
         Dim bytesIn As Double = Double.Parse(ex.BytesReceived.ToString())
         Dim totalBytes As Double = Double.Parse(ex.TotalBytesToReceive.ToString())
         If totalBytes <= 0 Then Return
