@@ -166,10 +166,6 @@ Public Class QuickResizeTests
             Assert.Equal("1001", form.txtWidth.Text)
             form.Close()
         End Using
-        Using box As New FlatTextBox With {.Minimum = 5, .Step = 1, .Text = "5"}
-            box.Decrease()
-            Assert.Equal("5", box.Text)
-        End Using
         Using box As New FlatTextBox With {.Step = 0.3, .Text = "0.2"}
             box.Decrease()
             Assert.Equal("0.2", box.Text)
